@@ -1,0 +1,470 @@
+Partial Public Class frmStarCourses
+    Inherits System.Windows.Forms.Form
+
+    Dim sDatain, sFillDate As String
+    Dim bAdded As Boolean
+
+    Private Sub grdStudents_LeaveCell(ByVal Sender As Object, ByVal e As FlexCell.Grid.LeaveCellEventArgs) Handles grdStudents.LeaveCell
+        Dim ash As String
+        Dim i As Integer
+        'result details
+        ReDim sRDetails(6)
+        Dim bSaverequired As Boolean = False
+        sRDetails(1) = grdStudents.Cell(e.Row, 1).Text
+        ' For "Y/N/X" columns the version is left empty, and the fill-column code in MouseDown
+        ' saves those columns the same way.
+        If grdStudents.Cell(2, e.Col).Text = "Y/N/X" Then
+            sRDetails(2) = grdStudents.Cell(0, e.Col).Text
+            sRDetails(3) = ""
+        Else
+            sRDetails(2) = grdStudents.Cell(0, e.Col).Text
+            sRDetails(3) = grdStudents.Cell(1, e.Col).Text
+        End If
+        bSaverequired = False
+        ' sDatain holds the cell text from before the edit. Every rejection below writes it back,
+        ' and rows 0 to 2 are header rows that are never saved.
+        If e.Row > 2 And sDatain <> grdStudents.Cell(e.Row, e.Col).Text Then 'changed the result
+            ' Columns 1 to 7 hold student details. bAdded lets one such edit through and is
+            ' cleared at the end of every LeaveCell, so the next edit is blocked again.
+            If e.Col > 0 And e.Col < 8 Then 'Student details 
+                If bAdded = False Then
+                    MsgBox("Right-click on a student name to make a detail change.")
+                    grdStudents.Cell(e.Row, e.Col).Text = sDatain
+                    Exit Sub
+                End If
+            End If
+            If Trim(grdStudents.Cell(e.Row, 2).Text) = "" Then
+                MsgBox("No student")
+                grdStudents.Cell(e.Row, e.Col).Text = sDatain
+            ElseIf grdStudents.Cell(1, e.Col).Text = "Comment" Then
+                sSDetails(10) = grdStudents.Cell(e.Row, e.Col).Text
+                Dim WDAl As New DORLERABase
+                WDAl.save_enrolment(Val(grdStudents.Cell(e.Row, 0).Text), "[Comment]")
+                WDAl.Dispose()
+            ElseIf Trim(grdStudents.Cell(e.Row, e.Col).Text) = "" Then
+                'is it a score or a date
+                If grdStudents.Cell(2, e.Col).Text <> "Date" Then
+                    i = MsgBox("Remove this result?", 4)
+                    If i = 6 Then
+                        sRDetails(4) = ""
+                        sRDetails(6) = ""
+                        ' Removing a result also blanks the date cell in the next column, which
+                        ' relies on each result column being followed by its date column.
+                        grdStudents.Cell(e.Row, e.Col + 1).Text = ""
+                        grdStudents.Cell(e.Row, e.Col).BackColor = Color.White
+                        Dim WDAl As New DORLERABase
+                        Dim s(4) As String
+                        ' This delete matches only on student ID and code, so rows for every
+                        ' version of that code are removed for this student.
+                        s(0) = "Delete * from [Results] where [Student ID] = "
+                        ' Val gives 0 for blank or non-numeric text, so the ID part of the WHERE
+                        ' clause is always a number.
+                        s(1) = CStr(Val(sRDetails(1)))
+                        s(2) = " and [Code] = '"
+                        ' Apostrophes are doubled so the code stays inside the SQL literal, e.g.
+                        ' O'B becomes 'O''B'.
+                        s(3) = Replace(sRDetails(2), "'", "''")
+                        s(4) = "'"
+                        ash = s(0) + s(1) + s(2) + s(3) + s(4)
+                        WDAl.update(ash)
+                        WDAl.Dispose()
+                    Else
+                        grdStudents.Cell(e.Row, e.Col).Text = sDatain
+                    End If
+                Else
+                    i = MsgBox("Remove this date?", 4)
+                    If i = 6 Then
+                        sRDetails(3) = grdStudents.Cell(1, e.Col - 1).Text
+                        sRDetails(4) = grdStudents.Cell(e.Row, e.Col - 1).Text
+                        sRDetails(6) = ""
+                        Dim WDAl As New DORLERABase
+                        Dim s(4) As String
+                        s(0) = "Delete * [Date] from [Results] where [Student ID] = "
+                        s(1) = CStr(Val(sRDetails(1)))
+                        s(2) = " and [Code] = '"
+                        s(3) = Replace(sRDetails(2), "'", "''")
+                        s(4) = "'"
+                        ash = s(0) + s(1) + s(2) + s(3) + s(4)
+                        WDAl.update(ash)
+                        WDAl.Dispose()
+                    Else
+                        grdStudents.Cell(e.Row, e.Col).Text = sDatain
+                        sFillDate = ""
+                    End If
+                End If
+            Else
+                ' The text is upper-cased before it is checked, so lower-case entries are
+                ' accepted.
+                grdStudents.Cell(e.Row, e.Col).Text = UCase(grdStudents.Cell(e.Row, e.Col).Text)
+                If grdStudents.Cell(2, e.Col).Text <> "Date" Then
+                    If sLeft(grdStudents.Cell(2, e.Col).Text, 3) = "Y/N" Then
+                        If InStr("NXY", grdStudents.Cell(e.Row, e.Col).Text) = 0 Then
+                            MsgBox("Result must be " & vbCr & "  N = Not passed" & vbCr & "  Y = Passed" & vbCr & "  X = Not taking")
+                            grdStudents.Cell(e.Row, e.Col).Text = sDatain
+                        Else
+                            If grdStudents.Cell(e.Row, e.Col).Text = "X" Then
+                                grdStudents.Cell(e.Row, e.Col).BackColor = Color.Pink
+                            Else
+                                grdStudents.Cell(e.Row, e.Col).BackColor = Color.White
+                            End If
+                            ' sFillDate persists between cells. The first result entered uses
+                            ' today's date as dd/MM/yyyy, and a column fill or a cancelled date
+                            ' removal changes what later entries receive.
+                            If sFillDate = "" Then sFillDate = Format(Today, "dd/MM/yyyy")
+                            ' The date cell to the right is filled only when it is blank, so an
+                            ' existing pass date is kept when the result changes.
+                            If grdStudents.Cell(e.Row, e.Col + 1).Text = "" Then
+                                grdStudents.Cell(e.Row, e.Col + 1).Text = sFillDate
+                            End If
+                            sRDetails(4) = grdStudents.Cell(e.Row, e.Col).Text
+                            sRDetails(6) = grdStudents.Cell(e.Row, e.Col + 1).Text
+                            bSaverequired = True
+                        End If
+                    Else
+                        ' Only the first letter is kept for these columns, e.g. "NE" becomes "N".
+                        If Len(grdStudents.Cell(e.Row, e.Col).Text) > 1 Then 'e.g. NE
+                            grdStudents.Cell(e.Row, e.Col).Text = sLeft(grdStudents.Cell(e.Row, e.Col).Text, 1)
+                        End If
+                        ' Sites whose name starts with "oakdal" (any case) also accept E. Every
+                        ' other site is limited to A, N, X, M and Y.
+                        If (InStr("ANXMY", grdStudents.Cell(e.Row, e.Col).Text) = 0 And sLeft(LCase(sSitename), 6) <> "oakdal") Or (InStr("ANXMEY", grdStudents.Cell(e.Row, e.Col).Text) = 0 And sLeft(LCase(sSitename), 6) = "oakdal") Then
+                            MsgBox("Result must be " & vbCr & "  N = Not achieved" & vbCr & "  A = Achieved" & vbCr & "  M = Merit (for particular units)" & vbCr & "  X = Not taking" & vbCr & "  Y = Failed to sit")
+                            grdStudents.Cell(e.Row, e.Col).Text = sDatain
+                        Else
+                            If grdStudents.Cell(e.Row, e.Col).Text = "X" Then
+                                grdStudents.Cell(e.Row, e.Col).BackColor = Color.Pink
+                            Else
+                                grdStudents.Cell(e.Row, e.Col).BackColor = Color.White
+                            End If
+                            If sFillDate = "" Then sFillDate = Format(Today, "dd/MM/yyyy")
+                            If grdStudents.Cell(e.Row, e.Col + 1).Text = "" Then
+                                grdStudents.Cell(e.Row, e.Col + 1).Text = sFillDate
+                            End If
+                            sRDetails(4) = grdStudents.Cell(e.Row, e.Col).Text
+                            sRDetails(6) = grdStudents.Cell(e.Row, e.Col + 1).Text
+                            bSaverequired = True
+                        End If
+                    End If
+                Else
+                    If IsDate(grdStudents.Cell(e.Row, e.Col).Text) Then
+                        grdStudents.Cell(e.Row, e.Col).Text = nodots(grdStudents.Cell(e.Row, e.Col).Text)
+                        ' CDate reads the text with the current culture before it is rewritten as
+                        ' dd/MM/yyyy.
+                        grdStudents.Cell(e.Row, e.Col).Text = Format(CDate(grdStudents.Cell(e.Row, e.Col).Text), "dd/MM/yyyy")
+                        ' A date column takes its version and result from the result column on its
+                        ' left.
+                        sRDetails(3) = grdStudents.Cell(1, e.Col - 1).Text
+                        sRDetails(4) = grdStudents.Cell(e.Row, e.Col - 1).Text
+                        sRDetails(6) = grdStudents.Cell(e.Row, e.Col).Text
+                        bSaverequired = True
+                    Else
+                        MsgBox("Invalid Date")
+                        grdStudents.Cell(e.Row, e.Col).Text = sDatain
+                    End If
+                End If
+            End If
+        End If
+        ' Only an accepted result or date is saved. Rejections, comments and deletions have
+        ' already been handled above.
+        If bSaverequired Then
+            Dim WDAl As New DORLERABase
+            WDAl.save_result()
+            WDAl.Dispose()
+        End If
+        bAdded = False
+    End Sub
+
+    Private Sub grdStudents_MouseDown(ByVal Sender As Object, ByVal e As MouseEventArgs) Handles grdStudents.MouseDown
+        Dim bCorrect, bAsked As Boolean
+        Dim i, j, yy, z As Integer
+        Dim k, l, m As Long
+        Dim ash, sData, st As String
+        Dim bFillColumn As Boolean
+        m = grdStudents.MouseRow
+        l = grdStudents.MouseCol
+        If m > -1 And l > -1 Then
+            If e.Button = Windows.Forms.MouseButtons.Right And m > 2 And l = 2 Then 'student
+                If "" & grdStudents.Cell(m, l).Text <> "" Then
+                    ' Style 3 is Yes/No/Cancel. 6 (Yes) removes the student and 7 (No) opens the
+                    ' details editor.
+                    i = MsgBox("Remove " & grdStudents.Cell(m, l).Text & " from this course?" & vbCr & "This will also change any results to 'Not taking'" & vbCr & "Reply = Yes" & vbCr & vbCr & "Edit the student's details?" & vbCr & "Reply = No", 3)
+                    If i = 6 Then 'remove the student from the course
+                        For j = 3 To grdStudents.Cols - 1
+                            If grdStudents.Cell(m, j).Text <> "" Then 'remove the student's result
+                                Dim WDAl As New DORLERABase
+                                WDAl.OpenConnection()
+                                ' Results are deleted per column using the code in row 0 and the
+                                ' version in row 1, for every non-empty cell from column 3
+                                ' onwards.
+                                WDAl.SQL = "Delete * from [Results] where [Student Id] = " & Val(grdStudents.Cell(m, 1).Text) & " and [Code] = '" & Replace(grdStudents.Cell(0, j).Text, "'", "''") & "' and [Version] = '" & Replace(grdStudents.Cell(1, j).Text, "'", "''") & "'"
+                                WDAl.InitialiseCommand()
+                                k = WDAl.Command.ExecuteNonQuery()
+                                WDAl.CloseConnection()
+                                WDAl.Dispose()
+                            End If
+                        Next
+                        Dim lStudentid As Long
+                        lStudentid = Val(grdStudents.Cell(m, 1).Text)
+                        Dim DORLERA As New DORLERABase
+                        DORLERA.OpenConnection()
+                        DORLERA.SQL = "Delete * from [Student courses] where [ID] = " & Val(grdStudents.Cell(m, 0).Text)
+                        DORLERA.InitialiseCommand()
+                        k = DORLERA.Command.ExecuteNonQuery()
+                        DORLERA.CloseConnection()
+                        DORLERA.Dispose()
+                        ' The grid row is removed only after both deletes have run. The row counts
+                        ' returned by ExecuteNonQuery are not checked.
+                        grdStudents.RemoveItem(m)
+                        update_caption()
+                    ElseIf i = 7 Then 'change student details
+                        sData = grdStudents.Cell(m, 2).Text
+                        ' Text before the first comma is the family name and the trimmed remainder
+                        ' is the first names. With no comma, the form is not shown.
+                        z = InStr(sData, ",")
+                        If z > 0 Then
+                            frmStarName.sFname = sLeft(sData, z - 1)
+                            frmStarName.sFirstnames = Trim(sRight(sData, Len(sData) - z))
+                            frmStarName.sYearhere = grdStudents.Cell(m, 3).Text
+                            frmStarName.sGender = grdStudents.Cell(m, 4).Text
+                            frmStarName.sEthnicity = grdStudents.Cell(m, 5).Text
+                            frmStarName.sNSID = grdStudents.Cell(m, 6).Text
+                            frmStarName.sDateofBirth = grdStudents.Cell(m, 7).Text
+                            frmStarName.setup(0)
+                            frmStarName.ShowDialog()
+                            If frmStarName.bOK Then
+                                bFillColumn = False
+                                ' bFillColumn is reused here to mean that a detail changed.
+                                ' Nothing is saved unless at least one field differs.
+                                If frmStarName.sFname <> sLeft(sData, z - 1) Then bFillColumn = True
+                                If frmStarName.sFirstnames <> Trim(sRight(sData, Len(sData) - z)) Then bFillColumn = True
+                                If frmStarName.sYearhere <> grdStudents.Cell(m, 3).Text Then bFillColumn = True
+                                If frmStarName.sGender <> grdStudents.Cell(m, 4).Text Then bFillColumn = True
+                                If frmStarName.sEthnicity <> grdStudents.Cell(m, 5).Text Then bFillColumn = True
+                                If frmStarName.sNSID <> grdStudents.Cell(m, 6).Text Then bFillColumn = True
+                                If frmStarName.sDateofBirth <> grdStudents.Cell(m, 7).Text Then bFillColumn = True
+                                If frmStarName.sFname = "" Then
+                                    MsgBox("Woops - no first name specified - changes abandoned")
+                                    frmStarName.Close()
+                                    Exit Sub
+                                End If
+                                If bFillColumn = True Then 'changes have been made
+                                    sSDetails(3) = frmStarName.sFname
+                                    sSDetails(4) = frmStarName.sFirstnames
+                                    sSDetails(5) = frmStarName.sYearhere
+                                    sSDetails(6) = frmStarName.sGender
+                                    sSDetails(7) = frmStarName.sEthnicity
+                                    sSDetails(8) = frmStarName.sNSID
+                                    sData = frmStarName.sDateofBirth
+                                    If IsDate(sData) Then
+                                        sData = Format(CDate(sData), "dd/MM/yyyy")
+                                    End If
+                                    sSDetails(9) = sData
+                                    ' The reformatted date of birth is written back so the grid
+                                    ' shows the same dd/MM/yyyy text that was saved.
+                                    frmStarName.sDateofBirth = sData
+                                    Dim WDAl As New DORLERABase
+                                    WDAl.save_enrolment(Val(grdStudents.Cell(m, 0).Text), "[Family name],[First names],[Year],[Gender],[Ethncity],[NSID],[DOB]")
+                                    WDAl.Dispose()
+                                    grdStudents.Cell(m, 2).Text = frmStarName.sFname & ", " & frmStarName.sFirstnames
+                                    grdStudents.Cell(m, 3).Text = frmStarName.sYearhere
+                                    grdStudents.Cell(m, 4).Text = frmStarName.sGender
+                                    grdStudents.Cell(m, 5).Text = frmStarName.sEthnicity
+                                    grdStudents.Cell(m, 6).Text = frmStarName.sNSID
+                                    grdStudents.Cell(m, 7).Text = frmStarName.sDateofBirth
+                                End If
+                            End If
+                        End If
+                        frmStarName.Close()
+                    Else
+                        MsgBox("Not a valid student entry")
+                    End If
+                End If
+            ElseIf e.Button = Windows.Forms.MouseButtons.Right And m < 3 And l > 7 And l < grdStudents.Cols - 1 Then 'result column
+                If grdStudents.Cell(2, l).Text <> "Date" Then 'not a date column
+                    sData = grdStudents.Cell(2, l).Text
+                    If InStr(sData, "Y/N") > 0 Then
+                        sData = "Y, N or X"
+                    Else
+                        If sLeft(LCase(sSitename), 6) = "oakdal" Then
+                            sData = "N, A, M, E, X or Y"
+                        Else
+                            sData = "N, A, M, X or Y"
+                        End If
+                    End If
+                    ash = InputBox("Fill the column with " & sData & vbCr & vbCr & "N.B. You cannot overwrite existing X results" & vbCr & vbCr & "Enter the required result below", "Fill column with ...")
+                    ash = Trim(UCase(ash))
+                    ' An empty reply, including Cancel, has length 0 and does nothing.
+                    If Len(ash) = 1 Then
+                        If InStr("NAMYX", ash) > 0 Or (InStr("NAMEYX", ash) > 0 And sLeft(LCase(sSitename), 6) = "oakdal") Then
+                            ' Row 2 of a result column holds its result type, and the letter must
+                            ' appear in that text. For example, "Y/N/X" accepts Y, N or X only.
+                            If InStr(grdStudents.Cell(2, l).Text, ash) > 0 Then
+                                st = InputBox("Fill the column with date passed too", "Fill column with ...", Format(Today, "dd/MM/yyyy"))
+                                st = Trim(UCase(st))
+                                If IsDate(st) Then
+                                    st = nodots(st)
+                                    st = Format(CDate(st), "dd/MM/yyyy")
+                                    sFillDate = st
+                                Else
+                                    MsgBox("Invalid date (" & st & ") - omitted")
+                                    st = ""
+                                End If
+                                bCorrect = True
+                                bFillColumn = False
+                                'need to check that no results have been entered
+                                For i = 3 To grdStudents.Rows - 1
+                                    ' Blank and X cells do not count as results already entered.
+                                    If Val(grdStudents.Cell(i, 0).Text) > 0 And grdStudents.Cell(i, l).Text <> "X" And grdStudents.Cell(i, l).Text <> "" Then
+                                        bFillColumn = True
+                                    End If
+                                Next
+                                'check if results have been entered
+                                bCorrect = False
+                                If bFillColumn = True AndAlso bAsked = False Then
+                                    bAsked = True
+                                    j = MsgBox("Overwrite existing results (except 'X' results)?", 4)
+                                    If j = 6 Then
+                                        bCorrect = True
+                                    End If
+                                End If
+                                Me.Cursor = Cursors.WaitCursor
+                                For i = 3 To grdStudents.Rows - 1
+                                    ' Only rows with a positive enrolment ID in column 0 are
+                                    ' touched. Existing X results are never overwritten, whatever
+                                    ' the reply to the overwrite question.
+                                    If Val(grdStudents.Cell(i, 0).Text) > 0 And grdStudents.Cell(i, l).Text <> "X" Then
+                                        If (grdStudents.Cell(i, l).Text = "" Or grdStudents.Cell(i, l).Text <> ash) Then ' student present on course, result empty or different
+                                            bFillColumn = False
+                                            If grdStudents.Cell(i, l).Text = "" Then
+                                                bFillColumn = True 'no result
+                                            ElseIf bCorrect Then 'only overwrite when the new result is better than the existing result
+                                                ' Existing and new results are ranked by their
+                                                ' position in "YNAME", so Y < N < A < M < E, and a
+                                                ' letter not in that list ranks 0. A new result
+                                                ' replaces an old one only if it ranks higher:
+                                                ' existing N (2) with new A (3) is overwritten,
+                                                ' existing A with new N is kept.
+                                                yy = InStr("YNAME", grdStudents.Cell(i, l).Text) 'existing result
+                                                z = InStr("YNAME", ash) 'new result
+                                                If z > yy Then bFillColumn = True 'new result is better
+                                            End If
+                                            If bFillColumn = True Then
+                                                ' The ReDim clears sRDetails for each student, so
+                                                ' entry 5 is always empty and no values carry over
+                                                ' from the previous row.
+                                                ReDim sRDetails(6)
+                                                sRDetails(1) = grdStudents.Cell(i, 1).Text
+                                                sRDetails(2) = grdStudents.Cell(0, l).Text
+                                                ' sData was rewritten to this exact text for Y/N
+                                                ' columns, so it doubles as the column-type flag.
+                                                If sData = "Y, N or X" Then
+                                                    sRDetails(3) = ""
+                                                Else
+                                                    sRDetails(3) = grdStudents.Cell(1, l).Text
+                                                End If
+                                                sRDetails(4) = ash
+                                                sRDetails(6) = st
+                                                Dim WDAl As New DORLERABase
+                                                WDAl.save_result()
+                                                WDAl.Dispose()
+                                                grdStudents.Cell(i, l).Text = ash
+                                                If ash = "X" Then
+                                                    grdStudents.Cell(i, l).BackColor = Color.Pink
+                                                Else
+                                                    grdStudents.Cell(i, l).BackColor = Color.White
+                                                End If
+                                                If st <> "" Then grdStudents.Cell(i, l + 1).Text = st
+                                            End If
+                                        End If
+                                    End If
+                                Next
+                                Me.Cursor = Cursors.Arrow
+                            Else
+                                MsgBox("Invalid entry" & vbCr & "Select from : " & sData)
+                            End If
+                        Else
+                            MsgBox("Invalid entry" & vbCr & "Select from : " & sData)
+                        End If
+                    ElseIf Len(ash) > 1 Then
+                        MsgBox("Invalid entry" & vbCr & "Select from : " & sData)
+                    End If
+                Else 'date column
+                    ash = InputBox("Fill the column with date passed", "Fill column with ...", Format(Today, "dd/MM/yyyy"))
+                    ash = Trim(UCase(ash))
+                    If IsDate(ash) Then
+                        ash = nodots(ash)
+                        ash = Format(CDate(ash), "dd/MM/yyyy")
+                        sFillDate = ash
+                        bCorrect = True
+                        bFillColumn = False
+                        'need to check that no dates have been entered
+                        For i = 3 To grdStudents.Rows - 1
+                            If Val(grdStudents.Cell(i, 0).Text) > 0 And grdStudents.Cell(i, l).Text <> "" Then
+                                bFillColumn = True
+                            End If
+                        Next
+                        If bFillColumn = True AndAlso bAsked = False Then
+                            bAsked = True
+                            j = MsgBox("Overwrite existing dates?", 4)
+                            If j <> 6 Then
+                                bCorrect = False
+                            End If
+                        End If
+                        Me.Cursor = Cursors.WaitCursor
+                        For i = 3 To grdStudents.Rows - 1
+                            ' Only rows with a non-X result on the left and a blank date cell are
+                            ' written, so existing dates are never replaced.
+                            If Val(grdStudents.Cell(i, 0).Text) > 0 And grdStudents.Cell(i, l - 1).Text <> "X" And grdStudents.Cell(i, l - 1).Text <> "" And grdStudents.Cell(i, l).Text = "" Then 'result present, date column blank
+                                ReDim sRDetails(6)
+                                sRDetails(1) = grdStudents.Cell(i, 1).Text
+                                sRDetails(2) = grdStudents.Cell(0, l).Text
+                                sRDetails(3) = grdStudents.Cell(1, l).Text
+                                sRDetails(4) = grdStudents.Cell(i, l - 1).Text
+                                sRDetails(6) = ash
+                                Dim WDAl As New DORLERABase
+                                WDAl.save_result()
+                                WDAl.Dispose()
+                                grdStudents.Cell(i, l).Text = ash
+                            End If
+                        Next
+                        Me.Cursor = Cursors.Arrow
+                    Else
+                        If ash <> "" Then MsgBox("Invalid date")
+                    End If
+                End If
+            End If
+        End If
+    End Sub
+
+    Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
+        Dim i As Integer
+        ' This scans column pairs from the right. With Cols = 20, i runs 18, 16, …, 8 and the code
+        ' checks columns 17, 15, …, 7. Only the first hidden pair is shown again.
+        For i = grdStudents.Cols - 2 To 7 Step -2
+            ' A width of 20 or less counts as hidden. Row 2 of column i must be non-empty.
+            If grdStudents.Column(i - 1).Width <= 20 And grdStudents.Cell(2, i).Text <> "" Then
+                ' The date column is widened only while the button reads "Hide Dates", meaning
+                ' dates are currently shown.
+                If cmdHideDates.Text = "Hide Dates" Then
+                    grdStudents.Column(i).Width = 80
+                End If
+                grdStudents.Column(i - 1).Width = 80
+                Exit For
+            End If
+        Next
+    End Sub
+
+    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
+        Dim i As Integer
+        For i = 8 To grdStudents.Cols - 2
+            ' The first column from 8 onwards that is at least 80 wide is hidden together with the
+            ' column to its right. Narrower non-zero columns are skipped.
+            If grdStudents.Column(i).Width >= 80 Then
+                grdStudents.Column(i).Width = 0
+                grdStudents.Column(i + 1).Width = 0
+                Exit For
+            End If
+        Next
+
+    End Sub
+End Class
