@@ -83,7 +83,7 @@ Public Function decode_password(ByVal passin As String) As String
 
             'offset result_chr by a factor which is dependent upon
             'the position of the character.
-            Result = Result & Chr$(result_chr - 3 * i)
+            Result = Result & Chr(result_chr - 3 * i)
         End If
     Next i
 

@@ -52,7 +52,7 @@ Partial Public Class frmStarCourses
         Dim dorlera As New DORLERABase
         ' This save runs before the standards and assessments are copied, so the new course row
         ' exists before rows that refer to its code.
-        dorlera.save_course(, "[Title],[Code],[Start],[End]")
+        dorlera.save_course(-999, "[Title],[Code],[Start],[End]")
         dorlera.Dispose()
 
         ist = 1 : ien = grdStandards.Rows - 1
@@ -75,7 +75,7 @@ Partial Public Class frmStarCourses
                 sUDetails(10) = grdStandards.Cell(i, 6).Text
                 sUDetails(11) = "True"
                 Dim dorlera0 = New DORLERABase
-                dorlera0.save_course_unit(, "[Course ID],[Code],[Version],[Level],[Credits],[Title],[Provider],[Location],[Domain],[Provider name]")
+                dorlera0.save_course_unit(-999, "[Course ID],[Code],[Version],[Level],[Credits],[Title],[Provider],[Location],[Domain],[Provider name]")
                 dorlera0.Dispose()
             End If
         Next
@@ -122,7 +122,7 @@ Partial Public Class frmStarCourses
                 sODetails(4) = grdOthers.Cell(i, 3).Text
                 sODetails(5) = grdOthers.Cell(i, 4).Text
                 Dim dorlera3 As New DORLERABase
-                dorlera3.save_other()
+                dorlera3.save_other(-999)
                 dorlera3.Dispose()
             End If
         Next
