@@ -57,7 +57,7 @@ Partial Public Class frmStarPrints
 
                     ' Row 5 of grdList holds the column width in centimetres; dividing by 2.54
                     ' gives inches, so 5.08 becomes 2.
-                    sTitle = sTitle & "<" & (Val(grdList.Cell(5, iCol).Text) / 2.54).ToString & "|"
+                    sTitle = sTitle & grdList.Cell(2, iCol).Text & (Val(grdList.Cell(5, iCol).Text) / 2.54).ToString & "|"
                     sHold = sKidata(Int(Val(grdList.Cell(4, iCol).Text)), drCurrent, lKidrec)
                     sData = sData & sHold & "|"
                 Else
@@ -180,6 +180,134 @@ again:
         Application.DoEvents()
         cpd1.RenderBlock(trCurrent)
 
+    End Sub
+
+    ''' <summary>
+    ''' Prints the list in grdList for the chosen courses or students, one print_kid row each, in
+    ''' groups (a year or a course) that each start a page. iMode 1 also writes the rows as csv to
+    ''' sExportfilename. With a Sort column a first pass gathers each row's key in grdHold.
+    ''' </summary>
+    Private Sub generate_UDList(ByVal iMode As Integer)
+        Dim oDA As New DORLERABase
+        Dim dt As New DataTable
+        Dim sGroups As New List(Of String), lIds As New List(Of Long)
+        Dim sDone As String = "|"
+        Dim sYears As String = "|"
+        Dim sLine As String = ""
+        Dim bSorting As Boolean = False
+        Dim i, j, k, iCol As Integer
+        Dim r As DataRow
+
+        For iCol = 1 To grdList.Cols - 1
+            ' Row 5 takes the column's width on screen in centimetres (96 pixels an inch).
+            grdList.Cell(5, iCol).Text = Format(grdList.Column(iCol).Width * 2.54 / 96, "0.00")
+            If grdList.Cell(3, iCol).Text = "Sort" Then bSorting = True
+            sLine = sLine & Replace(grdList.Cell(1, iCol).Text, ",", " ") & ","
+        Next iCol
+        If chk11.Checked Then sYears = sYears & "11|"
+        If chk12.Checked Then sYears = sYears & "12|"
+        If chk13.Checked Then sYears = sYears & "13|"
+        If chk14.Checked Then sYears = sYears & "14|"
+
+        oDA.OpenConnection()
+        If optCourses.Checked Then
+            oDA.SQL = "Select [ID],[Start],[Type] from [Courses] order by [Title], [Code]"
+        ElseIf optByyear.Checked Then
+            oDA.SQL = "Select [ID],[Student ID],[Year] from [Student courses] order by " & IIf(chkSeparate.Checked, "[Year],", "") & "[Family name],[First names]"
+        Else
+            oDA.SQL = "Select [ID],[Student ID],[Course ID] from [Student courses] order by [Family name],[First names]"
+        End If
+        oDA.InitialiseCommand()
+        oDA.InitialiseDataAdapter()
+        oDA.FillDataTable(dt)
+        If optCourses.Checked Then
+            ' Current (Type 0) or all courses, which start between the two dates.
+            For Each r In dt.Rows
+                If (optAll.Checked Or Val("" & r(2)) = 0) And IsDate(r(1)) Then
+                    If CDate(r(1)) >= CDate(txtStart.Text) And CDate(r(1)) <= CDate(txtEnd.Text) Then
+                        sGroups.Add("")
+                        lIds.Add(r(0))
+                    End If
+                End If
+            Next r
+        ElseIf optByyear.Checked Then
+            ' One row per student of the ticked years.
+            For Each r In dt.Rows
+                If InStr(sDone, "|" & r(1) & "|") = 0 And InStr(sYears, "|" & Val("" & r(2)) & "|") > 0 Then
+                    sDone = sDone & r(1) & "|"
+                    sGroups.Add(IIf(chkSeparate.Checked, "Year " & Val("" & r(2)), ""))
+                    lIds.Add(r(0))
+                End If
+            Next r
+        Else
+            ' By course: the students of each course picked (blue) in grdCourses.
+            For i = 1 To grdCourses.Rows - 1
+                If grdCourses.Cell(i, 1).BackColor = Color.LightSkyBlue Then
+                    For Each r In dt.Rows
+                        If "" & r(2) = grdCourses.Cell(i, 0).Text Then
+                            sGroups.Add(grdCourses.Cell(i, 1).Text)
+                            lIds.Add(r(0))
+                        End If
+                    Next r
+                End If
+            Next i
+        End If
+        dt.Dispose()
+        oDA.Dispose()
+
+        If iMode = 1 Then
+            iFexport = FreeFile()
+            FileOpen(iFexport, sExportfilename, OpenMode.Output)
+            Print(iFexport, sLeft(sLine, Len(sLine) - 1) & vbCrLf)
+        End If
+        ReDim sTotals(40)
+        iPurpose = 1
+        bListstarted = False
+        setup_printer(cpd1, txtListtitle.Text, optLandscape.Checked, True)
+        i = 0
+        Do
+            j = i
+            Do While j < lIds.Count AndAlso sGroups(j) = sGroups(i)
+                j = j + 1
+            Loop
+            Dim lKids() As Long = lIds.GetRange(i, j - i).ToArray
+            If bSorting Then
+                Dim sHeld() As Single = sTotals.Clone
+                Dim sKeys(j - i - 1) As String
+                grdHold.Range(0, 0, grdHold.Rows - 1, grdHold.Cols - 1).ClearAll()
+                grdHold.Rows = 1
+                grdHold.Cols = grdList.Cols + 1
+                iRowno = 0
+                bSort = True
+                For k = 0 To UBound(lKids)
+                    print_kid(lKids(k), 0, optCourses.Checked)
+                    sKeys(k) = grdHold.Cell(k + 1, grdList.Cols).Text
+                Next k
+                bSort = False
+                Array.Sort(sKeys, lKids)
+                sTotals = sHeld
+            End If
+            sHeadings = txtListtitle.Text
+            If j > i AndAlso sGroups(i) <> "" Then sHeadings = sHeadings & " - " & sGroups(i)
+            If bListstarted Then
+                cpd1.NewPage()
+            Else
+                cpd1.StartDoc()
+                bListstarted = True
+            End If
+            For k = 0 To UBound(lKids)
+                print_kid(lKids(k), iMode, optCourses.Checked)
+            Next k
+            i = j
+        Loop While i < lIds.Count
+        print_UDTotals()
+        cpd1.EndDoc()
+        If iMode = 1 Then
+            FileClose(iFexport)
+            MsgBox(sExportfilename & " complete")
+        Else
+            TabControl1.SelectedIndex = 9
+        End If
     End Sub
 
 

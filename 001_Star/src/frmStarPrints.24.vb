@@ -761,4 +761,140 @@ Partial Public Class frmStarPrints
         End If
     End Sub
 
+    ''' <summary>
+    ''' Shows the document in the preview below the design tools: its orientation, logo and text,
+    ''' merged with the first course or student, with the document preview tools above.
+    ''' </summary>
+    Private Sub display_doc()
+        Dim oDA As New DORLERABase
+        Dim dt As New DataTable
+        bDisplayingdoc = True
+        bDisplayinglogo = False
+        TabControl5.SelectedIndex = 2
+        oDA.OpenConnection()
+        If optStudent.Checked Then
+            oDA.SQL = "Select [Student ID] from [Student courses] order by [Family name],[First names]"
+        Else
+            oDA.SQL = "Select [ID] from [Courses] order by [Title], [Code]"
+        End If
+        oDA.InitialiseCommand()
+        oDA.InitialiseDataAdapter()
+        oDA.FillDataTable(dt)
+        setup_printer(cpd1, "", optDocLandscape.Checked, False)
+        cpd1.StartDoc()
+        If dt.Rows.Count > 0 Then
+            print_document(Val("" & dt.Rows(0)(0)), True)
+        Else
+            print_document(0, True)
+        End If
+        cpd1.EndDoc()
+        dt.Dispose()
+        oDA.Dispose()
+        TabControl2.SelectedIndex = 1
+    End Sub
+
+    ''' <summary>
+    ''' Shows the logo alone on a page of the document's orientation, with the logo tools above.
+    ''' </summary>
+    Private Sub display_logo()
+        bDisplayinglogo = True
+        bDisplayingdoc = False
+        TabControl5.SelectedIndex = 1
+        setup_printer(cpd1, "", optDocLandscape.Checked, False)
+        cpd1.StartDoc()
+        print_document(0, False)
+        cpd1.EndDoc()
+        TabControl2.SelectedIndex = 1
+    End Sub
+
+    ''' <summary>
+    ''' Renders the document in rtbDoc for record lRec (a course ID or a Student ID): the logo of
+    ''' txtLogo at iLogopos (0 left, 1 centre, 2 right), iLogowidth by iLogoheight pixels (96 an
+    ''' inch), then with bText the text merged by SplitandMerge, each Spec.table part in its place.
+    ''' </summary>
+    Private Sub print_document(ByVal lRec As Long, ByVal bText As Boolean)
+        Dim i As Integer
+        Dim sPart As String
+        Dim dStyle As New C1DocStyle(cpd1)
+        If txtLogo.Text <> "" And Not picLogo.Image Is Nothing Then
+            Dim ri As New RenderImage(cpd1)
+            ri.Style.ImageAlign.StretchHorz = True
+            ri.Style.ImageAlign.StretchVert = True
+            cpd1.RenderDirectImage(iLogopos * ((IIf(optDocLandscape.Checked, 11.69, 8.27) - 0.8 - iLogowidth / 96) / 2), 0, picLogo.Image, iLogowidth / 96, iLogoheight / 96, ri.Style)
+            rendertable(cpd1, "<1|", "|", 8, False, Color.White, iLogoheight / 96, "")
+        End If
+        If Not bText Then Exit Sub
+        dStyle.Font = rtbDoc.Font
+        dStyle.WordWrap = True
+        SplitandMerge(rtbDoc.Rtf, lRec)
+        For i = 1 To iRtfcount
+            sPart = sRTFs(i)
+            If sPart = "Page break" Or sPart = "Spec.table(91)" Or sPart = "Spec.table(92)" Then
+                cpd1.NewPage()
+            ElseIf sLeft(sPart, 10) = "Spec.table" Then
+                print_doctable(Val(Mid(sPart, 12)), lRec)
+            Else
+                rtb2.Rtf = sPart
+                cpd1.RenderBlockText(rtb2.Text, dStyle)
+            End If
+        Next i
+    End Sub
+
+    ''' <summary>
+    ''' Renders table iTable of a merged document for record lRec: a course's units (101) or other
+    ''' outcomes (103) and its students' results in them (102, 104); a student's units (201) or
+    ''' other outcomes (202) with results; tick boxes (93-95); frames of 1/3, 1/4, 1/5 page (96-98).
+    ''' </summary>
+    Private Sub print_doctable(ByVal iTable As Integer, ByVal lRec As Long)
+        Dim oDA As New DORLERABase
+        Dim dt As New DataTable
+        Dim r As DataRow
+        Dim sCols As String, sHead As String
+        Select Case iTable
+            Case 93, 94, 95
+                rendertable(cpd1, Choose(iTable - 92, "<7.4|", "^7.4|", ">7.4|"), "[   ]|", 14, False, Color.White, 0, "")
+                Exit Sub
+            Case 96, 97, 98
+                rendertable(cpd1, "<7.4|", "|", 8, False, Color.Cornsilk, Choose(iTable - 95, 3.3, 2.5, 2.0), "")
+                Exit Sub
+            Case 101
+                oDA.SQL = "Select u.[Code],u.[Version],u.[Level],u.[Credits],u.[Title] from [Course units] u, [Courses] c where u.[Course ID] = c.[Code] and c.[ID] = ? order by u.[Sort order]"
+                sCols = "<0.8|^0.7|^0.7|^0.7|<4.5|"
+                sHead = "Standard|Version|Level|Credits|Title|"
+            Case 102
+                oDA.SQL = "Select s.[Family name],s.[First names],u.[Code],r.[Result] from [Student courses] s, [Course units] u, [Courses] c, [Results] r where s.[Course ID] = c.[Code] and u.[Course ID] = c.[Code] and r.[Student ID] = s.[Student ID] and r.[Code] = u.[Code] and c.[ID] = ? order by s.[Family name],s.[First names],u.[Sort order]"
+                sCols = "<2|<2|<1|^1|"
+                sHead = "Family name|First names|Standard|Result|"
+            Case 103
+                oDA.SQL = "Select a.[Abbreviation],a.[Certificate],a.[Provider],a.[Code] from [Course Assessments] a, [Courses] c where a.[Course ID] = c.[Code] and c.[ID] = ?"
+                sCols = "<1|<3.4|<2|<1|"
+                sHead = "Outcome|Certificate|Provider|Code|"
+            Case 104
+                oDA.SQL = "Select s.[Family name],s.[First names],a.[Abbreviation],r.[Result] from [Student courses] s, [Course Assessments] a, [Courses] c, [Results] r where s.[Course ID] = c.[Code] and a.[Course ID] = c.[Code] and r.[Student ID] = s.[Student ID] and r.[Code] = a.[Abbreviation] and c.[ID] = ? order by s.[Family name],s.[First names]"
+                sCols = "<2|<2|<1|^1|"
+                sHead = "Family name|First names|Outcome|Result|"
+            Case 201
+                oDA.SQL = "Select Distinct u.[Code],u.[Version],u.[Level],u.[Credits],u.[Title],r.[Result] from [Student courses] s, [Course units] u, [Results] r where u.[Course ID] = s.[Course ID] and r.[Student ID] = s.[Student ID] and r.[Code] = u.[Code] and s.[Student ID] = ?"
+                sCols = "<0.8|^0.7|^0.7|^0.7|<3.8|^0.7|"
+                sHead = "Standard|Version|Level|Credits|Title|Result|"
+            Case 202
+                oDA.SQL = "Select Distinct a.[Abbreviation],a.[Certificate],a.[Provider],r.[Result] from [Student courses] s, [Course Assessments] a, [Results] r where a.[Course ID] = s.[Course ID] and r.[Student ID] = s.[Student ID] and r.[Code] = a.[Abbreviation] and s.[Student ID] = ?"
+                sCols = "<1|<3.4|<2|^1|"
+                sHead = "Outcome|Certificate|Provider|Result|"
+            Case Else
+                Exit Sub
+        End Select
+        oDA.OpenConnection()
+        oDA.InitialiseCommand()
+        oDA.Command.Parameters.AddWithValue("?", lRec)
+        oDA.InitialiseDataAdapter()
+        oDA.FillDataTable(dt)
+        rendertable(cpd1, sCols, sHead, 8, True, Color.Cornsilk, 0, "")
+        For Each r In dt.Rows
+            rendertable(cpd1, sCols, String.Join("|", Array.ConvertAll(r.ItemArray, Function(o) "" & o.ToString)) & "|", 8, False, Color.White, 0, "")
+        Next r
+        dt.Dispose()
+        oDA.Dispose()
+    End Sub
+
 End Class
