@@ -1236,5 +1236,21 @@ L0:
     cn.Close()
     cn.Dispose()
 End Sub
+Public Sub make_database(ByVal sFile As String)
+    'make a new database from the schema starbase.sql kept beside star.exe
+    Dim cn As OleDb.OleDbConnection, cm As OleDb.OleDbCommand, sSQL As String
+    IO.File.WriteAllBytes(sFile, New Byte() {})
+    cn = New System.Data.OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & sFile & ";")
+    cn.Open()
+    For Each sSQL In Split(IO.File.ReadAllText(sApppath & "\starbase.sql"), ";")
+        If Trim(sSQL) <> "" Then
+            cm = New OleDb.OleDbCommand(sSQL, cn)
+            cm.ExecuteNonQuery()
+            cm.Dispose()
+        End If
+    Next
+    cn.Close()
+    cn.Dispose()
+End Sub
 
 End Module
