@@ -1243,7 +1243,7 @@ Public Sub make_database(ByVal sFile As String)
     cn = New System.Data.OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & sFile & ";")
     cn.Open()
     For Each sSQL In Split(IO.File.ReadAllText(sApppath & "\starbase.sql"), ";")
-        If Trim(sSQL) <> "" Then
+        If sSQL.Trim <> "" Then
             cm = New OleDb.OleDbCommand(sSQL, cn)
             cm.ExecuteNonQuery()
             cm.Dispose()

@@ -136,9 +136,10 @@ Namespace Global.System.Data.OleDb
 
         ' Runs one statement: fills dt when given, else returns the rows changed (-1 for a SELECT).
         Friend Function Run(ByVal cmd As OleDbCommand, ByVal dt As DataTable) As Integer
-            Dim sSql As String = Translate(cmd.CommandText)
-            Using cn As Mono.Data.Sqlite.SqliteConnection = Connect(cmd.Connection.File), cm As New Mono.Data.Sqlite.SqliteCommand(sSql, cn)
+            Using cn As Mono.Data.Sqlite.SqliteConnection = Connect(cmd.Connection.File), cm As Mono.Data.Sqlite.SqliteCommand = cn.CreateCommand()
                 Try
+                    Dim sSql As String = Translate(cmd.CommandText)
+                    cm.CommandText = sSql
                     For i As Integer = 0 To cmd.Parameters.Items.Count - 1
                         Dim v As Object = cmd.Parameters.Items(i).Value
                         If TypeOf v Is Double AndAlso CDbl(v) = Math.Floor(CDbl(v)) AndAlso Math.Abs(CDbl(v)) < 1.0E+15 Then v = CLng(v)
@@ -162,7 +163,7 @@ Namespace Global.System.Data.OleDb
                         Return -1
                     End If
                     Return cm.ExecuteNonQuery()
-                Catch ex As Mono.Data.Sqlite.SqliteException
+                Catch ex As Exception
                     Throw New OleDbException(ex.Message, ex)
                 End Try
             End Using
