@@ -43,7 +43,7 @@ Namespace Global.C1.C1PrintDocument
         Private ReadOnly pgs As New List(Of Page)
         Private inline, starting As Boolean
 
-        Public ReadOnly Property PageSettings As New System.Drawing.Printing.PageSettings
+        Public ReadOnly Property PageSettings As New PageSettingsDef
         Public Property C1DPageSettings As String
         Public Property ColumnSpacingStr As String
         Public ReadOnly Property ColumnSpacingUnit As New UnitDef
@@ -198,6 +198,12 @@ Namespace Global.C1.C1PrintDocument
         Public Sub RenderDirectImage(ByVal x As Double, ByVal y As Double, ByVal image As System.Drawing.Image, ByVal width As Double, ByVal height As Double, ByVal style As C1DocStyle)
             Direct(String.Format("[image {0} x {1} at {2},{3}]", width, height, x, y))
         End Sub
+    End Class
+
+    ' The framework's PageSettings throws under Mono when no printer is installed; margins in 1/100 inch.
+    Public Class PageSettingsDef
+        Public Property Landscape As Boolean
+        Public ReadOnly Property Margins As New System.Drawing.Printing.Margins
     End Class
 
     Public Class UnitDef
