@@ -30,6 +30,8 @@ Partial Class frmStarConfig
     Friend WithEvents optNeither As RadioButton
     Friend WithEvents optKamar As RadioButton
     Friend WithEvents optMUSAC As RadioButton
+    Friend WithEvents optEdge As RadioButton
+    Friend WithEvents Button6 As Button
     Friend WithEvents Label2 As Label
     Friend WithEvents Label1 As Label
     Friend WithEvents Button1 As Button

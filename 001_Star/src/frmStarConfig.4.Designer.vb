@@ -62,4 +62,7 @@ Partial Class frmStarConfig
     Friend WithEvents pb1 As System.Windows.Forms.ProgressBar
     Friend WithEvents Timer2 As System.Windows.Forms.Timer
     Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents chkFade As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Friend WithEvents chkAllocate As System.Windows.Forms.CheckBox
 End Class

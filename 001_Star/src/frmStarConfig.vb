@@ -10,6 +10,20 @@ Imports C1.VisualBasic.Controls.CommandBars
 Partial Public Class frmStarConfig
     Inherits System.Windows.Forms.Form
 
+    Dim bSetting As Boolean
+    Dim currid As Long
+    Dim sDatain As String
+    Dim style4 As String = "####.00"
+    Private WithEvents client As New System.Net.WebClient
+
+    Private Sub clear_buttons()
+        For Each b As Button In New Button() {cmdSummary, cmdBudgets, cmdOverheads, CmdIncome, cmdLinks, cmdUsers, cmdOther}
+            b.BackColor = lButtonback
+            b.ForeColor = lButtonfore
+            b.Image = Nothing
+        Next
+    End Sub
+
 #Region "reports"
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Dim o, rr, ro As Integer
@@ -559,7 +573,7 @@ Partial Public Class frmStarConfig
         End If
     End Sub
 
-    Private Sub DownloadStateChanged(ByVal sender As Object, ByVal e As System.Net.DownloadProgressChangedEventArgs)
+    Private Sub DownloadStateChanged(ByVal sender As Object, ByVal e As System.Net.DownloadProgressChangedEventArgs) Handles client.DownloadProgressChanged
         pb1.Value = e.ProgressPercentage
         Dim double1 As Double = Double.Parse(e.BytesReceived.ToString())
         Dim double2 As Double = Double.Parse(e.TotalBytesToReceive.ToString())
