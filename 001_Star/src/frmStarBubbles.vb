@@ -89,7 +89,8 @@ Public Class frmStarBubbles
         sData = sOput
     End Sub
 
-    Private Sub grdCosts_AfterEdit(ByVal Row As Long, ByVal Col As Long)
+    Private Sub grdCosts_AfterEdit(ByVal Sender As Object, ByVal e As FlexCell.Grid.LeaveCellEventArgs) Handles grdCosts.LeaveCell
+        Dim Row As Integer = e.Row, Col As Integer = e.Col
         If Col = 1 And Row > 0 Then
             ' Negative amounts keep the text as typed.
             If Val(grdCosts.Cell(Row, Col).Text) >= 0 Then
@@ -118,12 +119,12 @@ Public Class frmStarBubbles
         End If
     End Sub
 
-    Private Sub grdCosts_MouseDown(ByVal Button As Integer, ByVal Shift As Integer, ByVal x As Single, ByVal y As Single)
+    Private Sub grdCosts_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles grdCosts.MouseDown
         Dim wR, nC As Integer
         Dim nx As Integer
         wR = grdCosts.MouseRow : nC = grdCosts.MouseCol
-        ' Button 2 is the right button, and row 0 is the header, which can't be deleted.
-        If Button = 2 AndAlso wR > 0 Then
+        ' Row 0 is the header, which can't be deleted.
+        If e.Button = MouseButtons.Right AndAlso wR > 0 Then
             nx = MsgBox("Delete this item?", MsgBoxStyle.YesNo)
             ' 6 is the Yes answer.
             If nx = 6 Then grdCosts.RemoveItem(wR)

@@ -15,6 +15,14 @@ Partial Public Class frmStarConfig
     Dim sDatain As String
     Dim style4 As String = "####.00"
     Private WithEvents client As New System.Net.WebClient
+    Dim style1 As String = "####0.00"
+    Dim sOverbud(7) As String
+    Dim tBud As DataTable
+    Dim txtC(), txtD(), lblB() As Control
+    Dim sCentres() As String = {"Administration Costs", "Staffing Costs (School)", "Staffing Support", "Course Costs", "Material Costs", "Travel Costs", "Capital Costs", "Other Costs"}
+    Dim sShort() As String = {"Admin", "Staff", "Support", "Course", "Materials", "Travel", "Capital", "Other"}
+    Dim sBudcols() As String = {"[Admin budget]", "[Staff school budget]", "[Staff support budget]", "[Course budget]", "[Materials budget]", "[Travel budget]", "[Capital budget]", "[Other budget]"}
+    Dim sBubcols() As String = {"[Admin bubbles]", "[Staff bubbles]", "[StaffSupport bubbles]", "[Course bubbles]", "[Materials bubbles]", "[Travel bubbles]", "[Capital bubbles]", "[Other bubble]"}
 
     Private Sub clear_buttons()
         For Each b As Button In New Button() {cmdSummary, cmdBudgets, cmdOverheads, CmdIncome, cmdLinks, cmdUsers, cmdOther}
@@ -577,7 +585,7 @@ Partial Public Class frmStarConfig
         pb1.Value = e.ProgressPercentage
         Dim double1 As Double = Double.Parse(e.BytesReceived.ToString())
         Dim double2 As Double = Double.Parse(e.TotalBytesToReceive.ToString())
-        Label2.Text = Format(double1 / 1000, style4) _
+        Label57.Text = Format(double1 / 1000, style4) _
                       & " 0f " & Format(double2 / 1000, style4) & " meg"
     End Sub
 
@@ -591,7 +599,7 @@ Partial Public Class frmStarConfig
         frmStarMain.cmdUtilities.Image = picStars.Image
         frmStarMain.cmdUtilities.ForeColor = White
         bLoadnewstandards = True
-        frmStarUtilities.MdiParent = Me
+        frmStarUtilities.MdiParent = frmStarMain
         frmStarUtilities.WindowState = FormWindowState.Maximized
         frmStarUtilities.Show()
 
@@ -713,7 +721,7 @@ Partial Public Class frmStarConfig
     End Sub
 
 
-    Private Sub chkFade_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkFade_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkFade.CheckedChanged
         If chkFade.Checked Then
             save_default("Fadein", "1")
         Else
@@ -721,7 +729,7 @@ Partial Public Class frmStarConfig
         End If
     End Sub
 
-    Private Sub chkAllocate_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkAllocate_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkAllocate.CheckedChanged
         If chkAllocate.Checked Then
             save_default("Autoallocate", "1")
         Else
@@ -730,7 +738,7 @@ Partial Public Class frmStarConfig
     End Sub
 #End Region
 
-    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         MsgBox("MUSAC's The Edge has the ability to generate an export file titled 'selbetor.csv'." & vbCr _
                    & "Use The Edge to make this file and copy it to your \star directory." & vbCr _
                    & "The student data in this file will then be available through Gateway." & vbCr & vbCr _
@@ -742,5 +750,487 @@ Partial Public Class frmStarConfig
                    & "Finally, save the exported file into your \star directory.")
     End Sub
 
+
+#Region "load and menu"
+    Private Sub frmStarConfig_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim s As String, k As Integer
+        bSetting = True
+        txtC = New Control() {txtCosts0, Nothing, txtCosts2, Nothing, txtCosts4, txtCosts5, txtCosts6, txtCosts7}
+        txtD = New Control() {txtDetails0, Nothing, txtDetails2, Nothing, txtDetails4, txtDetails5, txtDetails6, txtDetails7}
+        lblB = New Control() {lblBud0, Nothing, lblBud2, Nothing, lblBud4, lblBud5, lblBud6, lblBud7}
+        clear_buttons()
+        TabControl1.SelectedIndex = 0
+        s = get_default("CMPath")
+        optKamar.Checked = (s = "KAMAR")
+        optEdge.Checked = (s = "The Edge")
+        optNeither.Checked = (s = "Neither")
+        If s <> "" And Not (optKamar.Checked Or optEdge.Checked Or optNeither.Checked) Then
+            optMUSAC.Checked = True
+            txtCMPath.Text = s
+        End If
+        txtSchoolNo.Text = get_default("Schoolnumber")
+        optVerall.Checked = (get_default("Versions") = "All")
+        optVerlatest.Checked = Not optVerall.Checked
+        cmbAutocheck.Items.Clear()
+        cmbAutocheck.Items.AddRange(New Object() {"Every time the program starts", "Once a week", "Once a month"})
+        cmbAutocheck.SelectedIndex = Val(get_default("Auto check version"))
+        chkFade.Checked = (get_default("Fadein") = "1")
+        chkAllocate.Checked = (Val(get_default("Autoallocate")) <> 0)
+
+        lblInc0.Text = "Enter details of your annual income for " & sYear
+        lblIncome1.Text = "Total available for " & sYear
+        Label43.Text = "Star Programme Part C : Financial Budget for " & sYear
+        txtIncome0.Text = get_default("Income forward")
+        txtIncome1.Text = get_default("Income 1")
+        txtIncome2.Text = get_default("Income 2")
+        txtIncome3.Text = get_default("Income 3")
+        txtIncome4.Text = get_default("Income 4")
+        Dim w() As String = Split(get_default("Wish list"), "~")
+        grdWishes.Cols = 3
+        grdWishes.Rows = UBound(w) + 21
+        grdWishes.Column(0).Width = 0
+        grdWishes.Column(1).Width = 70
+        grdWishes.Cell(0, 1).Text = "Cost"
+        grdWishes.Cell(0, 2).Text = "Item"
+        For k = 0 To UBound(w)
+            Dim p() As String = Split(w(k) & "|", "|")
+            grdWishes.Cell(k + 1, 1).Text = p(0)
+            grdWishes.Cell(k + 1, 2).Text = p(1)
+        Next
+        grdWishes_Leave(Nothing, Nothing)
+
+        'High_level_costs: overhead budget | 8 costs | 8 details in the order the prints read them
+        Dim f() As String = Split(get_default("High_level_costs"), "|")
+        ReDim Preserve f(16)
+        sOverbud = get_list("High_level_budgets", "|")
+        For k = 0 To 7
+            If txtC(k) IsNot Nothing Then
+                txtC(k).Text = "" & f(k + 1)
+                txtD(k).Text = "" & f(9 + Array.IndexOf(New Integer() {1, 2, 4, 6, 7, 0, 3, 5}, k))
+            End If
+        Next
+        show_overheads()
+        txtOtherIncome.Text = get_default("Other income")
+        f = Split(get_default("Other expenditure") & "|", "|")
+        txtOthercosts.Text = f(0)
+        txtOtherDetails.Text = f(1)
+        show_other()
+        optDeduct1.Checked = (get_default("Deduct contingencies") = "0")
+        optDeduct0.Checked = Not optDeduct1.Checked
+        load_users()
+        clear_user()
+        bSetting = False
+    End Sub
+
+    Private Sub cmdLinks_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLinks.Click, CmdIncome.Click, cmdOverheads.Click, cmdBudgets.Click, cmdSummary.Click, cmdOther.Click, cmdUsers.Click
+        clear_buttons()
+        sender.Image = picStars.Image
+        sender.ForeColor = White
+        TabControl1.SelectedIndex = Array.IndexOf(New Object() {Nothing, cmdLinks, CmdIncome, cmdOverheads, cmdBudgets, cmdSummary, cmdOther, cmdUsers}, sender)
+        If sender Is CmdIncome Then show_income()
+        If sender Is cmdBudgets Then load_budgets()
+        If sender Is cmdSummary Then fill_report()
+    End Sub
+
+    Private Function get_list(ByVal sKey As String, ByVal sSep As String) As String()
+        Dim s() As String = Split(get_default(sKey), sSep)
+        ReDim Preserve s(7)
+        Return s
+    End Function
+
+    Private Function get_courses() As DataTable
+        Dim bad As New DORLERABase
+        get_courses = New DataTable
+        bad.OpenConnection()
+        bad.SQL = "Select * from [Courses] where [Type] = 0 order by [Title], [Code]"
+        bad.InitialiseCommand()
+        bad.InitialiseDataAdapter()
+        bad.FillDataTable(get_courses)
+        bad.Dispose()
+    End Function
+
+    Private Sub print_grid(ByVal sTitle As String, ByVal g As FlexCell.Grid, ByVal sWidths() As String, ByVal sFoot As String)
+        Dim r, c As Integer
+        cpd1.PageSettings.Landscape = (sWidths.Length > 4)
+        cpd1.PageHeader.RenderText.Text = sSitename & "      Date of printing : " & Format(Today, "dd/MM/yyyy")
+        Dim tbl As New RenderTable(cpd1)
+        tbl.Columns.AddSome(sWidths.Length)
+        For c = 0 To sWidths.Length - 1
+            tbl.Columns(c).WidthStr = sWidths(c)
+        Next
+        tbl.Body.StyleTableCell.Font = New Font("Tahoma", 8, FontStyle.Regular)
+        cpd1.StartDoc()
+        cpd1.RenderInlineText(sTitle)
+        cpd1.RenderBlockText(" ")
+        For r = 0 To g.Rows - 1
+            If g.Cell(r, 1).Text & g.Cell(r, 2).Text <> "" Then
+                tbl.Body.Rows.AddSome(1)
+                For c = 1 To sWidths.Length
+                    tbl.Body.Cell(tbl.Body.Rows.Count - 1, c - 1).RenderText.Text = "" & g.Cell(r, c).Text
+                Next
+            End If
+        Next
+        cpd1.RenderBlock(tbl)
+        cpd1.RenderBlockText(" " & vbNewLine & sFoot)
+        cpd1.EndDoc()
+        cpd1.Print(False)
+    End Sub
+#End Region
+
+#Region "default settings"
+    Private Sub optKamar_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optKamar.CheckedChanged, optEdge.CheckedChanged, optNeither.CheckedChanged
+        If bSetting Or Not sender.Checked Then Exit Sub
+        txtCMPath.Text = ""
+        save_default("CMPath", IIf(sender Is optKamar, "KAMAR", IIf(sender Is optEdge, "The Edge", "Neither")))
+    End Sub
+
+    Private Sub txtCMPath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCMPath.Click
+        If Folderdiag1.ShowDialog() <> DialogResult.OK Then Exit Sub
+        txtCMPath.Text = Folderdiag1.SelectedPath
+        bSetting = True
+        optMUSAC.Checked = True
+        bSetting = False
+        save_default("CMPath", txtCMPath.Text)
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        MsgBox("Kamar, PCSchool and IES can generate an export file titled 'selbetor.csv'." & vbCr _
+               & "Make this file in your school's SMS and copy it to your \star directory." & vbCr _
+               & "The student data in this file will then be available in this package.")
+    End Sub
+
+    Private Sub txtSchoolNo_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSchoolNo.TextChanged
+        If bSetting = False Then save_default("Schoolnumber", txtSchoolNo.Text)
+    End Sub
+
+    Private Sub optVerall_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optVerall.CheckedChanged, optVerlatest.CheckedChanged
+        If bSetting = False And sender.Checked Then save_default("Versions", IIf(optVerall.Checked, "All", "Latest"))
+    End Sub
+#End Region
+
+#Region "income"
+    Private Sub txtIncome0_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtIncome0.LostFocus, txtIncome1.LostFocus, txtIncome2.LostFocus, txtIncome3.LostFocus, txtIncome4.LostFocus
+        sender.Text = Format(Val(sender.Text), style1)
+        save_default(IIf(sender Is txtIncome0, "Income forward", "Income " & sRight(sender.Name, 1)), sender.Text)
+    End Sub
+
+    Private Sub txtIncome0_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtIncome0.TextChanged, txtIncome1.TextChanged, txtIncome2.TextChanged, txtIncome3.TextChanged, txtIncome4.TextChanged
+        lblTotal0.Text = Format(Val(txtIncome0.Text) + Val(txtIncome1.Text) + Val(txtIncome2.Text) + Val(txtIncome3.Text) + Val(txtIncome4.Text), style1)
+        lblTotal2.Text = Format(Val(lblTotal0.Text) - Val(lblOverheads.Text) - Val(lblContingencies.Text) - Val(lblTotal1.Text), style1)
+    End Sub
+
+    Private Sub show_income()
+        Dim t As DataTable = get_courses(), r As Integer, c As Single
+        For r = 0 To t.Rows.Count - 1
+            c = c + Val("" & t.Rows(r).Item("Budget"))
+        Next
+        lblOverheads.Text = lblTotalbudget.Text
+        lblContingencies.Text = Format(Val(get_default("Contingencies")), style1)
+        lblTotal1.Text = Format(c, style1)
+        txtIncome0_TextChanged(Nothing, Nothing)
+    End Sub
+
+    Private Sub cmdWhat1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdWhat1.Click, cmdWhat2.Click, cmdWhat3.Click, Label13.Click, Button2.Click, Button3.Click, Button5.Click
+        Select Case sender.Name
+            Case "cmdWhat1" : MsgBox("The Star funding rolled over from last year, less any sent back to the Ministry.")
+            Case "cmdWhat2" : MsgBox("The quarterly estimates of this year's Star funding, from the 'Operations Grant Entitlement Notice'.")
+            Case "Button5" : MsgBox("The total of the overhead budgets (see 'Overhead Costs' and 'Budget Details').")
+            Case "Button2" : MsgBox("The amount set aside for contingencies (see 'Budget Details').")
+            Case "Button3" : MsgBox("The total available, less the budgets for overheads, contingencies and courses.")
+            Case Else : MsgBox("The fourth quarter is the balance of the year's funding, after the recalculation in June.")
+        End Select
+    End Sub
+
+    Private Sub lblContingencies_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblContingencies.Click, lblOverheads.Click
+        cmdLinks_Click(IIf(sender Is lblOverheads, cmdOverheads, cmdBudgets), e)
+    End Sub
+
+    Private Sub lblTotal1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblTotal1.Click
+        Dim t As DataTable = get_courses(), r As Integer
+        grdBudgets.Cols = 3
+        grdBudgets.Rows = t.Rows.Count + 1
+        grdBudgets.Column(0).Width = 0
+        grdBudgets.Column(1).Width = 260
+        grdBudgets.Cell(0, 1).Text = "Course"
+        grdBudgets.Cell(0, 2).Text = "Budget"
+        For r = 0 To t.Rows.Count - 1
+            grdBudgets.Cell(r + 1, 1).Text = "" & t.Rows(r).Item("Title")
+            grdBudgets.Cell(r + 1, 2).Text = Format(Val("" & t.Rows(r).Item("Budget")), style1)
+        Next
+        lblInc1.Text = "Budgets for " & sYear
+        lblInc1.Visible = True
+        grdBudgets.Visible = True
+    End Sub
+
+    Private Sub grdBudgets_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles grdBudgets.Click
+        lblInc1.Visible = False
+        grdBudgets.Visible = False
+    End Sub
+
+    Private Sub grdWishes_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdWishes.Leave
+        Dim r As Integer, s As String = "", t As Single
+        For r = 1 To grdWishes.Rows - 1
+            If grdWishes.Cell(r, 1).Text & grdWishes.Cell(r, 2).Text <> "" Then
+                s = s & grdWishes.Cell(r, 1).Text & "|" & grdWishes.Cell(r, 2).Text & "~"
+                t = t + Val(grdWishes.Cell(r, 1).Text)
+            End If
+        Next
+        lblWishlisttotal.Text = Format(t, style1)
+        If bSetting = False Then save_default("Wish list", s)
+    End Sub
+
+    Private Sub grdWishes_LeaveCell(ByVal Sender As Object, ByVal e As FlexCell.Grid.LeaveCellEventArgs) Handles grdWishes.LeaveCell
+        If e.Row > 0 And e.Col = 1 And grdWishes.Cell(e.Row, 1).Text <> "" Then
+            grdWishes.Cell(e.Row, 1).Text = Format(Val(grdWishes.Cell(e.Row, 1).Text), style1)
+        End If
+        grdWishes_Leave(Sender, e)
+    End Sub
+
+    Private Sub grdWishes_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles grdWishes.MouseDown
+        If e.Button = MouseButtons.Right And grdWishes.MouseRow > 0 Then
+            If MsgBox("Delete this item?", MsgBoxStyle.YesNo) = vbYes Then
+                grdWishes.RemoveItem(grdWishes.MouseRow)
+                grdWishes_Leave(sender, e)
+            End If
+        End If
+    End Sub
+
+    Private Sub cmdPrintwishes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrintwishes.Click
+        print_grid("Wish list for " & sYear, grdWishes, New String() {"3cm", "14cm"}, "Total of wish list costs : " & lblWishlisttotal.Text)
+    End Sub
+#End Region
+
+#Region "overheads and other"
+    Private Sub show_overheads()
+        Dim k As Integer, b, c As Single
+        For k = 0 To 7
+            If lblB(k) IsNot Nothing Then
+                lblB(k).Text = Format(Val("" & sOverbud(k)), style1)
+                c = c + Val(txtC(k).Text)
+            End If
+            b = b + Val("" & sOverbud(k))
+        Next
+        lblTotalbudget.Text = Format(b, style1)
+        lblTotalCosts.Text = Format(c, style1)
+        Label48.Text = Format(b - c, style1)
+        Label49.Text = IIf(b > 0, Format(100 * (b - c) / IIf(b > 0, b, 1), style1), "")
+    End Sub
+
+    Private Sub save_overheads()
+        Dim k As Integer, s As String = "", d As String = ""
+        For k = 0 To 7
+            s = s & "|" & IIf(txtC(k) Is Nothing, "", txtC(k).Text)
+        Next
+        For Each k In New Integer() {1, 2, 4, 6, 7, 0, 3, 5}
+            d = d & "|" & IIf(txtD(k) Is Nothing, "", txtD(k).Text)
+        Next
+        save_default("High_level_budgets", String.Join("|", sOverbud))
+        show_overheads()
+        save_default("High_level_costs", lblTotalbudget.Text & s & d)
+    End Sub
+
+    Private Sub show_costs(ByVal iWhich As Integer, ByVal sCentre As String, ByVal d As Control, ByVal c As Control)
+        frmStarCosts.iWhich = iWhich : frmStarCosts.lblCentre.Text = sCentre
+        frmStarCosts.sDetails = d.Text : frmStarCosts.sBudget = c.Text
+        frmStarCosts.sCoursename = "Overheads" : frmStarCosts.sCoursecode = sYear
+        frmStarCosts.ShowDialog()
+        frmStarCosts.Close()
+    End Sub
+
+    Private Sub txtCosts0_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtCosts0.MouseClick, txtCosts2.MouseClick, txtCosts4.MouseClick, txtCosts5.MouseClick, txtCosts6.MouseClick, txtCosts7.MouseClick, txtDetails0.MouseClick, txtDetails2.MouseClick, txtDetails4.MouseClick, txtDetails5.MouseClick, txtDetails6.MouseClick, txtDetails7.MouseClick
+        Dim k As Integer = Val(sRight(sender.Name, 1))
+        show_costs(20 + k, sCentres(k), txtD(k), txtC(k))
+        save_overheads()
+    End Sub
+
+    Private Sub lblBud0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblBud0.Click, lblBud2.Click, lblBud4.Click, lblBud5.Click, lblBud6.Click, lblBud7.Click
+        Dim k As Integer = Val(sRight(sender.Name, 1))
+        Dim s() As String = get_list("Overheads bubbles", "^")
+        If show_bubbles("Overheads", k, sOverbud(k), s(k)) = False Then Exit Sub
+        save_default("Overheads bubbles", String.Join("^", s))
+        sOverbud(k) = frmStarBubbles.sBudget
+        save_overheads()
+    End Sub
+
+    Private Sub txtOtherIncome_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtOtherIncome.Leave
+        txtOtherIncome.Text = Format(Val(txtOtherIncome.Text), style1)
+        save_default("Other income", txtOtherIncome.Text)
+        show_other()
+    End Sub
+
+    Private Sub txtOtherDetails_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtOtherDetails.MouseClick, txtOthercosts.MouseClick
+        show_costs(999, "Other Expenditure", txtOtherDetails, txtOthercosts)
+        save_default("Other expenditure", txtOthercosts.Text & "|" & txtOtherDetails.Text)
+        show_other()
+    End Sub
+
+    Private Sub show_other()
+        Label50.Text = Format(Val(txtOtherIncome.Text) - Val(txtOthercosts.Text), style1)
+    End Sub
+#End Region
+
+#Region "budgets and summary"
+    Private Function show_bubbles(ByVal sCourse As String, ByVal k As Integer, ByVal sBudget As String, ByRef sData As String) As Boolean
+        frmStarBubbles.sCourse = sCourse : frmStarBubbles.sCentre = sCentres(k)
+        frmStarBubbles.sBudget = sBudget : frmStarBubbles.sData = sData
+        frmStarBubbles.display()
+        frmStarBubbles.ShowDialog()
+        If frmStarBubbles.sData = "Cancel" Then Return False
+        sData = frmStarBubbles.sData
+        Return True
+    End Function
+
+    Private Sub load_budgets()
+        Dim r, k As Integer, s() As String = get_list("Contingencies budgets", "|")
+        tBud = get_courses()
+        bSetting = True
+        With grdBudgetDetails
+            .Cols = 11
+            .Rows = tBud.Rows.Count + 3
+            .Column(0).Width = 0
+            .Column(1).Width = 180
+            .Cell(0, 1).Text = "Course"
+            .Cell(0, 2).Text = "Total"
+            .Cell(1, 0).Text = "C" : .Cell(1, 1).Text = "Contingencies"
+            .Cell(2, 0).Text = "O" : .Cell(2, 1).Text = "Overheads"
+            For r = 0 To tBud.Rows.Count - 1
+                .Cell(r + 3, 0).Text = tBud.Rows(r).Item(0)
+                .Cell(r + 3, 1).Text = "" & tBud.Rows(r).Item("Title")
+            Next
+            For k = 0 To 7
+                .Column(k + 2).Width = 65
+                .Cell(0, k + 3).Text = sShort(k)
+                .Cell(1, k + 3).Text = Format(Val("" & s(k)), style1)
+                .Cell(2, k + 3).Text = Format(Val("" & sOverbud(k)), style1)
+                For r = 0 To tBud.Rows.Count - 1
+                    .Cell(r + 3, k + 3).Text = Format(Val("" & tBud.Rows(r).Item(32 + k)), style1)
+                Next
+            Next
+            For r = 1 To .Rows - 1
+                row_total(r)
+            Next
+        End With
+        bSetting = False
+    End Sub
+
+    Private Sub row_total(ByVal r As Integer)
+        Dim k As Integer, t As Single
+        For k = 3 To 10
+            t = t + Val(grdBudgetDetails.Cell(r, k).Text)
+        Next
+        grdBudgetDetails.Cell(r, 2).Text = Format(t, style1)
+    End Sub
+
+    Private Sub save_budget(ByVal r As Integer)
+        Dim k As Integer
+        row_total(r)
+        For k = 0 To 7
+            sDetails(32 + k) = grdBudgetDetails.Cell(r, k + 3).Text
+        Next
+        Select Case grdBudgetDetails.Cell(r, 0).Text
+            Case "C"
+                save_default("Contingencies budgets", String.Join("|", sDetails, 32, 8))
+                save_default("Contingencies", grdBudgetDetails.Cell(r, 2).Text)
+            Case "O"
+                Array.Copy(sDetails, 32, sOverbud, 0, 8)
+                save_overheads()
+            Case Else
+                sDetails(0) = grdBudgetDetails.Cell(r, 0).Text
+                sDetails(8) = grdBudgetDetails.Cell(r, 2).Text
+                Dim bad As New DORLERABase
+                bad.save_course(Val(sDetails(0)), "[Budget]," & String.Join(",", sBudcols))
+                bad.Dispose()
+        End Select
+    End Sub
+
+    Private Sub budget_changed(ByVal r As Integer, ByVal c As Integer)
+        With grdBudgetDetails
+            .Cell(r, c).Text = Format(Val(.Cell(r, c).Text), style1)
+            If .Cell(r, c).Text = Format(Val(sDatain), style1) Then Exit Sub
+            If optDeduct0.Checked And r > 2 Then
+                .Cell(1, c).Text = Format(Val(.Cell(1, c).Text) - Val(.Cell(r, c).Text) + Val(sDatain), style1)
+                save_budget(1)
+            End If
+            save_budget(r)
+            sDatain = .Cell(r, c).Text
+        End With
+    End Sub
+
+    Private Sub grdBudgetDetails_LeaveCell(ByVal Sender As Object, ByVal e As FlexCell.Grid.LeaveCellEventArgs) Handles grdBudgetDetails.LeaveCell
+        If bSetting = False And e.Row > 0 And e.Col > 2 Then budget_changed(e.Row, e.Col)
+    End Sub
+
+    Private Sub grdBudgetDetails_RowColChange(ByVal Sender As Object, ByVal e As FlexCell.Grid.RowColChangeEventArgs) Handles grdBudgetDetails.RowColChange
+        If e.Row > 0 Then sDatain = grdBudgetDetails.Cell(e.Row, e.Col).Text
+    End Sub
+
+    Private Sub grdBudgetDetails_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles grdBudgetDetails.Click
+        If grdBudgetDetails.MouseRow > 0 Then sDatain = grdBudgetDetails.Cell(grdBudgetDetails.MouseRow, grdBudgetDetails.MouseCol).Text
+    End Sub
+
+    Private Sub grdBudgetDetails_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles grdBudgetDetails.MouseDown
+        'Right-click on a budget: list the anticipated expenditure that makes it up
+        Dim r As Integer = grdBudgetDetails.MouseRow, c As Integer = grdBudgetDetails.MouseCol
+        If e.Button <> MouseButtons.Right Or r < 1 Or c < 3 Then Exit Sub
+        Dim k As Integer = c - 3, sKey As String = IIf(r = 1, "Contingencies bubbles", "Overheads bubbles")
+        sDatain = grdBudgetDetails.Cell(r, c).Text
+        If r < 3 Then
+            Dim s() As String = get_list(sKey, "^")
+            If show_bubbles(grdBudgetDetails.Cell(r, 1).Text, k, sDatain, s(k)) = False Then Exit Sub
+            save_default(sKey, String.Join("^", s))
+        Else
+            sDetails(0) = grdBudgetDetails.Cell(r, 0).Text
+            sDetails(41 + k) = "" & tBud.Rows(r - 3).Item(41 + k)
+            If show_bubbles(grdBudgetDetails.Cell(r, 1).Text, k, sDatain, sDetails(41 + k)) = False Then Exit Sub
+            tBud.Rows(r - 3).Item(41 + k) = sDetails(41 + k)
+            Dim bad As New DORLERABase
+            bad.save_course(Val(sDetails(0)), sBubcols(k))
+            bad.Dispose()
+        End If
+        grdBudgetDetails.Cell(r, c).Text = frmStarBubbles.sBudget
+        budget_changed(r, c)
+    End Sub
+
+    Private Sub optDeduct0_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optDeduct0.CheckedChanged, optDeduct1.CheckedChanged
+        If bSetting = False And sender.Checked Then save_default("Deduct contingencies", IIf(optDeduct0.Checked, "1", "0"))
+    End Sub
+
+    Private Sub cmdPrintBudgets_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrintBudgets.Click
+        print_grid("Budget details for " & sYear, grdBudgetDetails, New String() {"5cm", "2cm", "2cm", "2cm", "2cm", "2cm", "2cm", "2cm", "2cm", "2cm"}, "All amounts are GST exclusive")
+    End Sub
+
+    Private Sub fill_report()
+        Dim t As DataTable = get_courses(), r, k As Integer, c(7), a, b, x As Single, s(11) As String
+        Dim sL() As String = {"Administration costs (1)", "Staffing provided by the school (2)", "Staffing - support (3)", "Course costs (fees to external providers)", "Cost of materials (4)", "Travel (transport to and from venues)", "Capital equipment (5)", "Other costs"}
+        a = Val(txtIncome1.Text) + Val(txtIncome2.Text) + Val(txtIncome3.Text) + Val(txtIncome4.Text)
+        b = Val(txtIncome0.Text)
+        s(0) = "Funding|$|Budgeted expenditure|$"
+        For k = 0 To 7
+            c(k) = Val("" & sOverbud(k))
+            For r = 0 To t.Rows.Count - 1
+                c(k) = c(k) + Val("" & t.Rows(r).Item(32 + k))
+            Next
+            x = x + c(k)
+            s(k + 1) = "||" & sL(k) & "|" & Format(c(k), style1)
+        Next
+        s(1) = "STAR Funding received for current year (A)|" & Format(a, style1) & Mid(s(1), 2)
+        s(3) = "STAR Funding rolled over from previous year (B)|" & Format(b, style1) & Mid(s(3), 2)
+        s(9) = "Total STAR funding available in year " & sYear & " (A + B)|" & Format(a + b, style1) & "|Total STAR Funding Expenditure (C)|" & Format(x, style1)
+        s(10) = "||Leftover to be rolled over to next year - difference (A+B)-C|" & Format(a + b - x, style1)
+        s(11) = "||Percentage left over|" & Format(IIf(a + b = 0, 0, 100 * (a + b - x) / IIf(a + b = 0, 1, a + b)), style1)
+        grdReport.Cols = 5
+        grdReport.Rows = 12
+        grdReport.Column(0).Width = 0
+        grdReport.Column(1).Width = 250
+        grdReport.Column(2).Width = 75
+        grdReport.Column(3).Width = 270
+        For r = 0 To 11
+            Dim p() As String = Split(s(r), "|")
+            For k = 0 To 3
+                grdReport.Cell(r, k + 1).Text = p(k)
+            Next
+        Next
+    End Sub
+#End Region
 
 End Class
