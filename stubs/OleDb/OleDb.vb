@@ -5,9 +5,6 @@
 Namespace Global.System.Data.OleDb
 
     Public Enum OleDbType
-        [Integer] = 3
-        [Boolean] = 11
-        [Date] = 7
         VarWChar = 202
     End Enum
 
@@ -19,14 +16,13 @@ Namespace Global.System.Data.OleDb
     End Class
 
     Public Class OleDbParameter
-        Public ParameterName As String
         Public Value As Object
     End Class
 
     Public Class OleDbParameterCollection
         Friend ReadOnly Items As New List(Of OleDbParameter)
         Public Function AddWithValue(ByVal name As String, ByVal value As Object) As OleDbParameter
-            Dim p As New OleDbParameter With {.ParameterName = name, .Value = value}
+            Dim p As New OleDbParameter With {.Value = value}
             Items.Add(p)
             Return p
         End Function
