@@ -323,7 +323,7 @@ Public Class DORLERABase
                         Command.Parameters.AddWithValue(sField, "" & sDetails(46))
                     Case "[Capital bubbles]"
                         Command.Parameters.AddWithValue(sField, "" & sDetails(47))
-                    Case "[Other bubble]"
+                    Case "[Other bubbles]"
                         Command.Parameters.AddWithValue(sField, "" & sDetails(48))
                     Case "[Category]"
                         Command.Parameters.AddWithValue(sField, "" & sDetails(49))
@@ -496,7 +496,7 @@ Public Class DORLERABase
                     Case "[Capital bubbles]"
                         sFields = sFields & sField & " = ?,"
                         oValues.Add("" & sDetails(47))
-                    Case "[Other bubble]"
+                    Case "[Other bubbles]"
                         sFields = sFields & sField & " = ?,"
                         oValues.Add("" & sDetails(48))
                     Case "[Category]"

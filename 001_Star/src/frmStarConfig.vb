@@ -22,7 +22,7 @@ Partial Public Class frmStarConfig
     Dim sCentres() As String = {"Administration Costs", "Staffing Costs (School)", "Staffing Support", "Course Costs", "Material Costs", "Travel Costs", "Capital Costs", "Other Costs"}
     Dim sShort() As String = {"Admin", "Staff", "Support", "Course", "Materials", "Travel", "Capital", "Other"}
     Dim sBudcols() As String = {"[Admin budget]", "[Staff school budget]", "[Staff support budget]", "[Course budget]", "[Materials budget]", "[Travel budget]", "[Capital budget]", "[Other budget]"}
-    Dim sBubcols() As String = {"[Admin bubbles]", "[Staff bubbles]", "[StaffSupport bubbles]", "[Course bubbles]", "[Materials bubbles]", "[Travel bubbles]", "[Capital bubbles]", "[Other bubble]"}
+    Dim sBubcols() As String = {"[Admin bubbles]", "[Staff bubbles]", "[StaffSupport bubbles]", "[Course bubbles]", "[Materials bubbles]", "[Travel bubbles]", "[Capital bubbles]", "[Other bubbles]"}
 
     Private Sub clear_buttons()
         For Each b As Button In New Button() {cmdSummary, cmdBudgets, cmdOverheads, CmdIncome, cmdLinks, cmdUsers, cmdOther}

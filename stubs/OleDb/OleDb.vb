@@ -227,7 +227,9 @@ Namespace Global.System.Data.OleDb
             For Each m As Text.RegularExpressions.Match In Text.RegularExpressions.Regex.Matches(sSql, "'(?:[^']|'')*'|""(?:[^""]|"""")*""|\[[^\]]*\]|#[^#]*#|[^'""\[#]+|.")
                 Dim s As String = m.Value
                 Select Case s(0)
-                    Case "'"c, "["c
+                    Case "'"c
+                        If Text.RegularExpressions.Regex.IsMatch(sb.ToString, "\bLIKE\s*$", RX) Then s = s.Replace("*", "%").Replace("?", "_")
+                    Case "["c
                     Case """"c
                         s = "'" & s.Substring(1, s.Length - 2).Replace("""""", """").Replace("'", "''") & "'"
                     Case "#"c

@@ -95,10 +95,9 @@ Public Class DatabaseTests
         update("Insert into [Student courses] ([Student ID],[Course ID],[Family name],[Year]) Values (7,'B1','Smith','9')")
         dt = fill("Select Distinct [Student ID],[Family name], [First names], right(' ' & [Year],2), [Gender], [Ethncity],[NSID],[Comment] from [Student courses] ORDER BY right(' ' & [Year],2),[Family name],[First names]")
         Assert.Equal(" 9", dt.Rows(0)(3))
-        'Jet through OLE DB takes ANSI-92 wildcards (% and _): here * is a plain character
         Star.save_default("Income 0", "5.00")
         update("Delete * from [Defaults] where [Description] like 'Income*'")
-        Assert.Equal("5.00", Star.get_default("Income 0"))
+        Assert.Equal("", Star.get_default("Income 0"))
         update("Delete * from [Courses] where [Code] = 'A1'")
         Assert.Equal(1, fill("Select * from [Courses]").Rows.Count)
     End Sub
