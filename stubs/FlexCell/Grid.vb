@@ -144,7 +144,7 @@ Namespace Global.FlexCell
 
     Friend ReadOnly rs As New List(Of GridRow), cs As New List(Of GridColumn)
     Private fc As Integer = 1, tr As Integer = 1, lft As Integer = 1, cr As Integer = 1, cc As Integer = 1
-    Private ed As Control, edR, edC As Integer, vOn, hOn As Boolean, sb As ScrollBarsEnum = ScrollBarsEnum.Both
+    Private ed As Control, edR, edC As Integer, vOn, hOn, inside As Boolean, sb As ScrollBarsEnum = ScrollBarsEnum.Both
     Private ReadOnly tb As New TextBox With {.BorderStyle = BorderStyle.None, .Visible = False}
     Private ReadOnly vs As New VScrollBar With {.Dock = DockStyle.Right, .Visible = False}
     Private ReadOnly hs As New HScrollBar With {.Dock = DockStyle.Bottom, .Visible = False}
@@ -280,9 +280,9 @@ Namespace Global.FlexCell
     Friend Sub Changed()
       cr = Math.Max(1, Math.Min(cr, rs.Count - 1)) : cc = Math.Max(fc, Math.Min(cc, cs.Count - 1))
       Dim th = rs.Sum(Function(r) r.Height), tw = cs.Sum(Function(c) c.Width)
-      vOn = sb <> ScrollBarsEnum.None AndAlso th > ClientSize.Height
-      hOn = sb = ScrollBarsEnum.Both AndAlso tw > ClientSize.Width - If(vOn, vs.Width, 0)
-      vOn = sb <> ScrollBarsEnum.None AndAlso th > ClientSize.Height - If(hOn, hs.Height, 0)
+      vOn = sb <> ScrollBarsEnum.None AndAlso rs.Count > 1 AndAlso th > ClientSize.Height
+      hOn = sb = ScrollBarsEnum.Both AndAlso cs.Count > fc AndAlso tw > ClientSize.Width - If(vOn, vs.Width, 0)
+      vOn = vOn OrElse sb <> ScrollBarsEnum.None AndAlso rs.Count > 1 AndAlso th > ClientSize.Height - If(hOn, hs.Height, 0)
       tr = Math.Max(1, Math.Min(tr, Fit(False))) : lft = Math.Max(fc, Math.Min(lft, Fit(True)))
       SetBar(vs, vOn, 1, rs.Count, tr, Fit(False))
       SetBar(hs, hOn, fc, cs.Count, lft, Fit(True))
@@ -465,11 +465,22 @@ Namespace Global.FlexCell
       MoveTo(NextVisible(False, cr, dr), NextVisible(True, cc, dc))
       Return True
     End Function
+    ' Mono raises Enter and Leave again when focus moves to or from the cell editor: Enter is passed on once, and
+    ' Leave once focus has settled outside the grid.
+    Protected Overrides Sub OnEnter(e As EventArgs)
+      If inside Then Return
+      inside = True : MyBase.OnEnter(e)
+    End Sub
     Protected Overrides Sub OnLeave(e As EventArgs)
+      If IsHandleCreated Then BeginInvoke(New MethodInvoker(AddressOf LeftGrid))
+    End Sub
+    Private Sub LeftGrid()
+      If IsDisposed OrElse Not inside OrElse ContainsFocus Then Return
+      inside = False
       Dim typed = ed IsNot Nothing
       EndEdit(True)
       If typed AndAlso HasCur() Then RaiseEvent LeaveCell(Me, New LeaveCellEventArgs(cr, cc))
-      MyBase.OnLeave(e)
+      MyBase.OnLeave(EventArgs.Empty)
     End Sub
   End Class
 End Namespace
