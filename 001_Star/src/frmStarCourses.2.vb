@@ -3,6 +3,9 @@ Partial Public Class frmStarCourses
 
     Dim bSetting As Boolean
     Dim sOldcode As String
+    Dim sOldTitle As String
+    Dim currid As Long
+    Dim irowselected As Integer = -1
     Dim iRowknown As Integer
     Dim iORowknown As Integer
     Dim iFilldown As Integer
@@ -157,6 +160,36 @@ Partial Public Class frmStarCourses
         cmdAddProvider.Top = Panel12.Height - cmdAddProvider.Height - 5
         Button4.Top = cmdAddProvider.Top
         grdProviders.Height = Panel12.Height - grdProviders.Top - cmdAddProvider.Height - 10
+    End Sub
+    Private Sub setup_grdProviders()
+        With grdProviders
+            .Range(0, 0, .Rows - 1, .Cols - 1).ClearAll()
+            .Cols = 5
+            .Column(0).Width = 0
+            .Column(1).Width = 150
+            .Column(2).Width = 60
+            .Column(3).Width = 60
+            .Column(4).Width = 70
+            .Cell(0, 1).Text = "Provider"
+            .Cell(0, 2).Text = "Code"
+            .Cell(0, 3).Text = "Location"
+            .Cell(0, 4).Text = "Accredited"
+            .Rows = 1
+        End With
+    End Sub
+    Private Sub setup_grdStandards()
+        Dim i As Integer
+        Dim sHead() As String = {"", "Code", "Ver", "Level", "Credits", "Title", "Provider", "Prov. code", "Location", "Domain", "Order"}
+        Dim iWidth() As Integer = {0, 50, 30, 40, 45, 250, 120, 60, 55, 120, 40}
+        With grdStandards
+            .Range(0, 0, .Rows - 1, .Cols - 1).ClearAll()
+            .Cols = 11
+            For i = 0 To 10
+                .Column(i).Width = iWidth(i)
+                .Cell(0, i).Text = sHead(i)
+            Next
+            .Rows = 1
+        End With
     End Sub
     Private Sub load_providers()
         Dim sTeacher As String = ""

@@ -22,6 +22,7 @@ Partial Class frmStarCourses
     Friend WithEvents cmdHide As System.Windows.Forms.Button
     Friend WithEvents cmdAddStandards As System.Windows.Forms.Button
     Friend WithEvents grdSelStandards As FlexCell.Grid
+    Friend WithEvents txtFind As System.Windows.Forms.TextBox
     Friend WithEvents Label16 As System.Windows.Forms.Label
     Friend WithEvents pb2 As System.Windows.Forms.ProgressBar
     Friend WithEvents Panel12 As System.Windows.Forms.Panel

@@ -545,6 +545,10 @@ Partial Public Class frmStarCourses
         cpd1.EndDoc()
         cpd1.Print(False)
     End Sub
+    Dim sFontnameA As String
+    Dim sFontsize As Single
+    Dim sfont8B As Font
+    Dim lDocstyleA12B As C1.C1PrintDocument.C1DocStyle
     Private Sub setup_printer(cpd As C1.C1PrintDocument.C1PrintDocument, sheadertext As String, bOrientation As Boolean, Optional bfeet As Boolean = True)
         ' Any document still held by cpd1 is discarded before the new page settings apply.
         cpd1.KillDoc()
@@ -563,8 +567,10 @@ Partial Public Class frmStarCourses
         cpd1.PageFooter.RenderText.Text = "Date printed : " & Format(Today, "dd MMMM yyyy")
         sFontnameA = "Arial" : sFontsize = 12
         sfont8B = New Font(sFontnameA, sFontsize, Drawing.FontStyle.Bold, GraphicsUnit.Pixel)
+        lDocstyleA12B = New C1.C1PrintDocument.C1DocStyle(cpd)
+        lDocstyleA12B.Font = sfont8B
     End Sub
-    Private Sub txtFind_TextChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub txtFind_TextChanged(sender As System.Object, e As System.EventArgs) Handles txtFind.TextChanged
         Dim i As Integer
         Dim sSeek As String
         sSeek = txtFind.Text

@@ -436,6 +436,257 @@ Partial Public Class frmStarCourses
         End If
     End Sub
 
+    Private Sub load_courses()
+        Dim X As Integer
+        Dim dt As New DataTable
+        Dim dorlera As New DORLERABase
+        With grdCourses
+            .Range(0, 0, .Rows - 1, .Cols - 1).ClearAll()
+            .Cols = 3
+            .Column(0).Width = 0
+            .Column(1).Width = 70
+            .Column(2).Width = 200
+            .Cell(0, 1).Text = "Code"
+            .Cell(0, 2).Text = "Title"
+            .Rows = 1
+            dorlera.OpenConnection()
+            dorlera.SQL = "Select [ID],[Code],[Title],[Type] from [Courses] order by [Title], [Code]"
+            dorlera.InitialiseCommand()
+            dorlera.InitialiseDataAdapter()
+            dorlera.FillDataTable(dt)
+            dorlera.Dispose()
+            For X = 0 To dt.Rows.Count - 1
+                .Rows = .Rows + 1
+                .Cell(.Rows - 1, 0).Text = "" & dt.Rows(X)(0)
+                .Cell(.Rows - 1, 1).Text = "" & dt.Rows(X)(1)
+                .Cell(.Rows - 1, 2).Text = "" & dt.Rows(X)(2)
+                ' Cancelled courses ([Type] = 1) stay in the list, greyed.
+                If Val("" & dt.Rows(X)(3)) = 1 Then
+                    .Cell(.Rows - 1, 1).BackColor = Color.LightGray
+                    .Cell(.Rows - 1, 2).BackColor = Color.LightGray
+                End If
+                If .Cell(.Rows - 1, 0).Text = sDetails(0) Then irowselected = .Rows - 1
+            Next
+        End With
+    End Sub
+
+    Private Sub show_course(ByVal iRow As Integer)
+        Dim i As Integer
+        Dim dt As New DataTable
+        Dim dorlera As New DORLERABase
+        dorlera.OpenConnection()
+        dorlera.SQL = "Select * from [Courses] where [ID] = " & Val(grdCourses.Cell(iRow, 0).Text)
+        dorlera.InitialiseCommand()
+        dorlera.InitialiseDataAdapter()
+        dorlera.FillDataTable(dt)
+        dorlera.Dispose()
+        If dt.Rows.Count = 0 Then Exit Sub
+        irowselected = iRow
+        ReDim sDetails(100)
+        For i = 0 To Math.Min(dt.Columns.Count - 1, 100)
+            sDetails(i) = "" & dt.Rows(0)(i)
+        Next
+        For i = 4 To 5
+            If IsDate(sDetails(i)) Then sDetails(i) = Format(CDate(sDetails(i)), "dd/MM/yyyy")
+        Next
+        show_details()
+        display_standards()
+        display_others()
+        display_students()
+        update_caption()
+    End Sub
+
+    ' Copies sDetails() into the course's fields; the columns are those of save_course.
+    Private Sub show_details()
+        Dim i As Integer
+        Dim iCost() As Integer = {9, 10, 11, 12, 13, 14, 15, 16}
+        Dim iDetail() As Integer = {28, 17, 18, 29, 19, 30, 20, 21}
+        Dim tCosts() As TextBox = {txtCosts0, txtCosts1, txtCosts2, txtCosts3, txtCosts4, txtCosts5, txtCosts6, txtCosts7}
+        Dim tDetails() As TextBox = {txtDetails0, txtDetails1, txtDetails2, txtDetails3, txtDetails4, txtDetails5, txtDetails6, txtDetails7}
+        Dim lBits() As Label = {lblBudbit0, lblBudbit1, lblBudbit2, lblBudbit3, lblBudbit4, lblBudbit5, lblBudbit6, lblBudbit7}
+        bSetting = True
+        currid = Val(sDetails(0))
+        txtCode.Text = sDetails(1) : sOldcode = sDetails(1)
+        txtTitle.Text = sDetails(2) : sOldTitle = sDetails(2)
+        optCancelled.Checked = (Val(sDetails(3)) = 1)
+        optCurrent.Checked = Not optCancelled.Checked
+        txtStart.Text = sDetails(4)
+        txtEnd.Text = sDetails(5)
+        txtHours.Text = sDetails(6)
+        txtComment.Text = sDetails(7)
+        lblBudget.Text = sDetails(8)
+        chkBools0.Checked = (sDetails(22) = "True")
+        chkBools1.Checked = (sDetails(23) = "True")
+        chkBools2.Checked = (sDetails(24) = "True")
+        chkBools3.Checked = (sDetails(25) = "True")
+        chkBools4.Checked = (sDetails(31) = "True")
+        txtStudentIncome.Text = sDetails(26)
+        txtClasses.Text = sDetails(27)
+        For i = 0 To 7
+            tCosts(i).Text = sDetails(iCost(i))
+            tDetails(i).Text = sDetails(iDetail(i))
+            lBits(i).Text = sDetails(32 + i)
+        Next
+        ' Recoveries are kept as "amount|details" (see txtCosts8_Click).
+        i = InStr(sDetails(40), "|")
+        txtCosts8.Text = sLeft(sDetails(40), i - 1)
+        txtDetails8.Text = sRight(sDetails(40), Len(sDetails(40)) - i)
+        bSetting = False
+        update_totals()
+    End Sub
+
+    Private Sub clear_course()
+        ReDim sDetails(100)
+        show_details()
+        setup_grdStandards()
+        setup_grdOthers()
+        setup_grdstudents()
+        update_caption()
+    End Sub
+
+    Private Sub update_caption()
+        Dim i, n As Integer
+        For i = 3 To grdStudents.Rows - 1
+            If Val(grdStudents.Cell(i, 0).Text) > 0 Then n = n + 1
+        Next
+        lblKidcount.Text = "Students : " & n
+        If txtTitle.Text = "" Then
+            Me.Text = "Courses"
+        Else
+            Me.Text = "Courses - " & txtTitle.Text & " (" & txtCode.Text & ")"
+        End If
+    End Sub
+
+    Private Sub setup_grdOthers()
+        Dim i As Integer
+        Dim sHead() As String = {"", "Other assessment", "Code", "Provider", "Prov. code"}
+        Dim iWidth() As Integer = {0, 250, 70, 150, 70}
+        With grdOthers
+            .Range(0, 0, .Rows - 1, .Cols - 1).ClearAll()
+            .Cols = 5
+            For i = 0 To 4
+                .Column(i).Width = iWidth(i)
+                .Cell(0, i).Text = sHead(i)
+            Next
+            .Column(1).CellType = FlexCell.CellTypeEnum.ComboBox
+            .Rows = 1
+        End With
+    End Sub
+
+    Private Sub display_others()
+        Dim i, k As Integer
+        Dim dt As New DataTable
+        Dim dorlera As New DORLERABase
+        bSetting = True
+        setup_grdOthers()
+        dorlera.OpenConnection()
+        dorlera.SQL = "Select [ID],[Certificate],[Abbreviation],[Provider],[Code] from [Course Assessments] where [Course ID] = ? order by [ID]"
+        dorlera.InitialiseCommand()
+        dorlera.Command.Parameters.AddWithValue("[Course ID]", txtCode.Text)
+        dorlera.InitialiseDataAdapter()
+        dorlera.FillDataTable(dt)
+        dorlera.Dispose()
+        grdOthers.Rows = dt.Rows.Count + 11
+        For k = 0 To dt.Rows.Count - 1
+            For i = 0 To 4
+                grdOthers.Cell(k + 1, i).Text = "" & dt.Rows(k)(i)
+            Next
+        Next
+        bSetting = False
+    End Sub
+
+    ' Students grid: rows 0-2 hold code, version and result type ("Date" for a date column);
+    ' columns 0-7 enrolment ID, student ID, name, year, gender, ethnicity, NSID, DOB, then a
+    ' result and a date column for each standard and other assessment, and a last Comment column.
+    Private Sub setup_grdstudents()
+        Dim i, j As Integer
+        Dim sType As String = "A/N/M/X/Y"
+        Dim sHead() As String = {"", "", "Student", "Year", "Gender", "Ethnicity", "NSID", "DOB"}
+        Dim iWidth() As Integer = {0, 0, 160, 40, 50, 90, 80, 80}
+        If sLeft(LCase(sSitename), 6) = "oakdal" Then sType = "A/N/M/E/X/Y"
+        With grdStudents
+            .Range(0, 0, .Rows - 1, .Cols - 1).ClearAll()
+            .Cols = 8
+            .Rows = 3
+            For i = 0 To 7
+                .Cell(0, i).Text = sHead(i)
+                .Column(i).Width = iWidth(i)
+                If i > 2 And cmdHideDetails.Text = "Show Details" Then .Column(i).Width = 0
+            Next
+            For j = 1 To grdStandards.Rows - 1
+                If grdStandards.Cell(j, 1).Text <> "" Then add_result_columns(grdStandards.Cell(j, 1).Text, grdStandards.Cell(j, 2).Text, sType)
+            Next
+            For j = 1 To grdOthers.Rows - 1
+                If grdOthers.Cell(j, 2).Text <> "" Then add_result_columns(grdOthers.Cell(j, 2).Text, "", "Y/N/X")
+            Next
+            .Cols = .Cols + 1
+            .Cell(1, .Cols - 1).Text = "Comment"
+            .Column(.Cols - 1).Width = 200
+        End With
+    End Sub
+
+    Private Sub add_result_columns(ByVal sCode As String, ByVal sVersion As String, ByVal sType As String)
+        Dim i As Integer
+        With grdStudents
+            .Cols = .Cols + 2
+            For i = .Cols - 2 To .Cols - 1
+                .Cell(0, i).Text = sCode
+                .Cell(1, i).Text = sVersion
+                .Cell(2, i).Text = sType
+                .Column(i).Width = 80
+            Next
+            .Cell(2, .Cols - 1).Text = "Date"
+            If cmdHideDates.Text = "Show Dates" Then .Column(.Cols - 1).Width = 0
+        End With
+    End Sub
+
+    Private Sub display_students()
+        Dim i, j, k As Integer
+        Dim dt As New DataTable
+        Dim dtR As DataTable
+        Dim dorlera As New DORLERABase
+        setup_grdstudents()
+        dorlera.OpenConnection()
+        dorlera.SQL = "Select * from [Student courses] where [Course ID] = ? order by [Family name], [First names]"
+        dorlera.InitialiseCommand()
+        dorlera.Command.Parameters.AddWithValue("[Course ID]", txtCode.Text)
+        dorlera.InitialiseDataAdapter()
+        dorlera.FillDataTable(dt)
+        dorlera.Dispose()
+        With grdStudents
+            For k = 0 To dt.Rows.Count - 1
+                .Rows = .Rows + 1
+                i = .Rows - 1
+                .Cell(i, 0).Text = "" & dt.Rows(k)(0)
+                .Cell(i, 1).Text = "" & dt.Rows(k)(1)
+                .Cell(i, 2).Text = dt.Rows(k)(3) & ", " & dt.Rows(k)(4)
+                For j = 3 To 7
+                    .Cell(i, j).Text = "" & dt.Rows(k)(j + 2)
+                Next
+                .Cell(i, .Cols - 1).Text = "" & dt.Rows(k)(10)
+                dorlera = New DORLERABase
+                dorlera.OpenConnection()
+                dorlera.SQL = "Select [Code],[Result],[Date] from [Results] where [Student ID] = ?"
+                dorlera.InitialiseCommand()
+                dorlera.Command.Parameters.AddWithValue("[Student ID]", Val(.Cell(i, 1).Text))
+                dorlera.InitialiseDataAdapter()
+                dtR = New DataTable
+                dorlera.FillDataTable(dtR)
+                dorlera.Dispose()
+                For Each dr As DataRow In dtR.Rows
+                    For j = 8 To .Cols - 3 Step 2
+                        If .Cell(0, j).Text = "" & dr(0) Then
+                            .Cell(i, j).Text = "" & dr(1)
+                            If .Cell(i, j).Text = "X" Then .Cell(i, j).BackColor = Color.Pink
+                            If IsDate("" & dr(2)) Then .Cell(i, j + 1).Text = Format(CDate(dr(2)), "dd/MM/yyyy")
+                        End If
+                    Next
+                Next
+            Next
+        End With
+        update_caption()
+    End Sub
+
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
         Dim i As Integer
         ' This scans column pairs from the right. With Cols = 20, i runs 18, 16, …, 8 and the code
