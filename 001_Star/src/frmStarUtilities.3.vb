@@ -89,6 +89,7 @@ Partial Public Class frmStarUtilities
         cmdExcludeds.Image = Nothing
         cmdUpdate.Image = Nothing
         cmdCompact.Image = Nothing
+        cmdCopy.Image = Nothing
 
     End Sub
 
@@ -608,7 +609,12 @@ Partial Public Class frmStarUtilities
         txtSchoolprovider.Text = get_default("School provider")
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Button2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button2.Click, Label54.Click
+        If fbd1.ShowDialog() = DialogResult.OK Then
+            sDest = fbd1.SelectedPath
+            Label54.Text = sDest
+            update_labels()
+        End If
     End Sub
 
     Private Sub txtSchoolemail_LostFocus(ByVal sender As Object, ByVal e As EventArgs) Handles txtSchoolemail.LostFocus

@@ -514,6 +514,172 @@ nextrecord:
         update_standards_from_KAMAR()
     End Sub
 
+    ''' <summary>
+    ''' Results from selbetor.csv lines "R,ID,NSID,Standard,Version,Result,Date" for the standards of
+    ''' the Star courses each student (matched by NSID) takes. A result replaces the one here only
+    ''' when it ranks higher (N, A, M, E); an X here is never altered.
+    ''' </summary>
+    Private Sub update_standards_from_KAMAR()
+        Dim sF(), sHere, sNew, sDone As String
+        Dim dtKids As DataTable
+        Dim i As Integer
+        If Dir(sApppath & "\selbetor.csv") = "" Then
+            MsgBox("The export file 'selbetor.csv' cannot be found in your \star directory.")
+            Exit Sub
+        End If
+        Me.Cursor = Cursors.WaitCursor
+        lstChanges.Items.Clear()
+        For Each sF In kamar_lines("R", 6)
+            ' "just this year" (KAMAR) keeps only results dated in this database's year
+            If GroupBox4.Visible And chkYears.Checked And sRight(sF(6), 4) <> sRight(frmStarMain.lblYear.Text, 4) Then Continue For
+            dtKids = kamar_table("Select distinct [Student courses].[Student ID], [Family name], [First names] from [Student courses] inner join [Course units] on [Student courses].[Course ID] = [Course units].[Course ID] where [NSID] = ? and [Course units].[Code] = ?", sF(2), sF(3))
+            For i = 0 To dtKids.Rows.Count - 1
+                lblWho.Text = dtKids.Rows(i)(2) & " " & dtKids.Rows(i)(1)
+                lblWho.Refresh()
+                sHere = ""
+                With kamar_table("Select [Result] from [Results] where [Student ID] = ? and [Code] = ?", dtKids.Rows(i)(0), sF(3))
+                    If .Rows.Count > 0 Then sHere = Trim("" & .Rows(0)(0))
+                End With
+                sNew = UCase(sF(5))
+                If sHere = "X" Then
+                    sDone = "X here - not altered"
+                ElseIf InStr("|N|A|M|E|", "|" & sNew & "|") > InStr("|N|A|M|E|", "|" & sHere & "|") Then
+                    sRDetails(1) = "" & dtKids.Rows(i)(0)
+                    sRDetails(2) = sF(3)
+                    sRDetails(3) = sF(4)
+                    sRDetails(4) = sNew
+                    sRDetails(6) = sF(6)
+                    Dim oDA As New DORLERABase
+                    oDA.save_result()
+                    oDA.Dispose()
+                    sDone = "CHANGED"
+                Else
+                    sDone = "no change"
+                End If
+                If optAll.Checked Or sDone = "CHANGED" Then
+                    lstChanges.Items.Add(lblWho.Text & "   " & sF(3) & "   Star: " & sHere & "   " & Mid(cmdUpdate.Text, 18) & ": " & sNew & "   " & sDone)
+                End If
+            Next
+        Next
+        lblWho.Text = ""
+        Me.Cursor = Cursors.Arrow
+        MsgBox("Update complete")
+    End Sub
+
+    Private Sub cmdData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdData.Click
+        Dim sF() As String
+        Dim dtKids As DataTable
+        Dim i As Integer
+        If cmdUpdate.Text = "Update Data from MUSAC" Then
+            ' MUSAC: gender and ethnicity (Cells4 columns 22 and 244 of cm.mdb) of the row = Student ID
+            Me.Cursor = Cursors.WaitCursor
+            lstChanges.Items.Clear()
+            dtKids = kamar_table("Select distinct [Student ID], [Family name], [First names] from [Student courses]")
+            For i = 0 To dtKids.Rows.Count - 1
+                sF = {retrievexMUSAC(22, 4, Val("" & dtKids.Rows(i)(0)), "cm.mdb"), retrievexMUSAC(244, 4, Val("" & dtKids.Rows(i)(0)), "cm.mdb")}
+                If sF(0) & sF(1) <> "" Then update_details(dtKids.Rows(i)(2) & " " & dtKids.Rows(i)(1), "[Gender],[Ethncity]", "[Student ID]", dtKids.Rows(i)(0), {sF(0), eth(sF(1))})
+            Next
+        ElseIf Dir(sApppath & "\selbetor.csv") = "" Then
+            MsgBox("The export file 'selbetor.csv' cannot be found in your \star directory.")
+            Exit Sub
+        Else
+            Me.Cursor = Cursors.WaitCursor
+            lstChanges.Items.Clear()
+            ' student lines: S,ID,NSID,Family name,First names,Year,DOB,...,Gender (14),Ethnicity (15)
+            For Each sF In kamar_lines("S", 14)
+                update_details(sF(4) & " " & sF(3), "[Family name],[First names],[Year],[Gender],[Ethncity],[DOB]", "[NSID]", sF(2), {sF(3), sF(4), sF(5), sF(13), eth(sF(14)), sF(6)})
+            Next
+        End If
+        lblWho.Text = ""
+        Me.Cursor = Cursors.Arrow
+        MsgBox("Update complete")
+    End Sub
+
+    ''' <summary>
+    ''' Puts sNew into sFields of the Star students whose sKey column equals oKey, and reports it in
+    ''' lstChanges (unchanged students only with optAll).
+    ''' </summary>
+    Private Sub update_details(ByVal sWho As String, ByVal sFields As String, ByVal sKey As String, ByVal oKey As Object, ByVal sNew() As String)
+        Dim sOld As String = ""
+        Dim i As Integer
+        Dim dt As DataTable = kamar_table("Select " & sFields & " from [Student courses] where " & sKey & " = ?", oKey)
+        If dt.Rows.Count = 0 Then Exit Sub
+        lblWho.Text = sWho
+        lblWho.Refresh()
+        For i = 0 To UBound(sNew)
+            sOld = sOld & "|" & dt.Rows(0)(i)
+        Next
+        If sOld = "|" & String.Join("|", sNew) Then
+            If optAll.Checked Then lstChanges.Items.Add(sWho & "   no change")
+        Else
+            Dim oDA As New DORLERABase
+            oDA.SQL = "Update [Student courses] set " & Replace(sFields, ",", " = ?,") & " = ? where " & sKey & " = ?"
+            oDA.InitialiseCommand()
+            For i = 0 To UBound(sNew)
+                oDA.Command.Parameters.AddWithValue("?", sNew(i))
+            Next
+            oDA.Command.Parameters.AddWithValue("?", oKey)
+            oDA.OpenConnection()
+            oDA.Command.ExecuteNonQuery()
+            oDA.Dispose()
+            lstChanges.Items.Add(sWho & "   " & Mid(sOld, 2) & "   ->   " & String.Join("|", sNew) & "   CHANGED")
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The selbetor.csv lines of one record type with an NSID and at least iLast + 1 fields, split
+    ''' at the commas (sTidy first) and trimmed.
+    ''' </summary>
+    Private Function kamar_lines(ByVal sType As String, ByVal iLast As Integer) As List(Of String())
+        Dim sF() As String
+        Dim i, iFile As Integer
+        Dim oLines As New List(Of String())
+        iFile = FreeFile()
+        FileOpen(iFile, sApppath & "\selbetor.csv", OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
+        Do Until EOF(iFile)
+            sF = Split(sTidy(LineInput(iFile) & ","), ",")
+            For i = 0 To UBound(sF)
+                sF(i) = Trim(sF(i))
+            Next
+            If sF(0) = sType And UBound(sF) > iLast AndAlso sF(2) <> "" Then oLines.Add(sF)
+        Loop
+        FileClose(iFile)
+        Return oLines
+    End Function
+
+    Private Function kamar_table(ByVal sSql As String, ByVal ParamArray oArgs() As Object) As DataTable
+        Dim dt As New DataTable
+        Dim oDA As New DORLERABase
+        oDA.OpenConnection()
+        oDA.SQL = sSql
+        oDA.InitialiseCommand()
+        For Each o As Object In oArgs
+            oDA.Command.Parameters.AddWithValue("?", o)
+        Next
+        oDA.FillDataTable(dt)
+        oDA.Dispose()
+        Return dt
+    End Function
+
+    Private Sub optAll_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optAll.CheckedChanged
+        ' The designer's Checked = True comes before the form exists and is not saved
+        If Not Me.Created Then Exit Sub
+        If optAll.Checked Then
+            save_default("optAll", "1")
+        Else
+            save_default("optAll", "0")
+        End If
+    End Sub
+
+    Private Sub optChanges_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optChanges.CheckedChanged
+        If Not Me.Created Then Exit Sub
+        If optChanges.Checked Then
+            save_default("optChanges", "1")
+        Else
+            save_default("optChanges", "0")
+        End If
+    End Sub
+
 
 #End Region
 

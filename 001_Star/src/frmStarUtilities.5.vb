@@ -43,6 +43,75 @@ Partial Public Class frmStarUtilities
         End If
     End Sub
 
+    Private sCopy, sCompacted As String
+
+    Private Sub cmdCopy_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCopy.Click
+        clear_buttons()
+        TabControl1.Visible = True
+        cmdCopy.Image = picStars.Image
+        cmdCopy.ForeColor = Color.White
+        TabControl1.SelectedIndex = 7
+        update_labels()
+    End Sub
+
+    Private Sub cmdCompact_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCompact.Click
+        clear_buttons()
+        TabControl1.Visible = True
+        cmdCompact.Image = picStars.Image
+        cmdCompact.ForeColor = Color.White
+        TabControl1.SelectedIndex = 6
+        For Each oLabel As Label In {Label40, Label41, Label42, Label43, Label44, Label45, Label46, Label47, Label48}
+            oLabel.Visible = False
+        Next
+    End Sub
+
+    Private Sub cmdCompactRepair_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCompactRepair.Click
+        ' Step 1, a copy in \backup; Timer2-4 then take steps 2-4 one after the other
+        cmdCompact_Click(eventSender, eventArgs)
+        cmdCompactRepair.Enabled = False
+        sCopy = sApppath & "\backup\" & Dir(dbname)
+        sCompacted = sApppath & "\backup\compacted " & Dir(dbname)
+        Label41.Text = Format((FileLen(dbname) / 1000000), "#.##") & "mb"
+        Label43.Visible = True
+        Label41.Visible = True
+        Try
+            FileCopy(dbname, sCopy)
+            Label47.Visible = True
+            Timer2.Enabled = True
+        Catch
+            Label48.Visible = True
+            cmdCompactRepair.Enabled = True
+        End Try
+    End Sub
+
+    Private Sub Timer2_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Timer2.Tick, Timer3.Tick, Timer4.Tick
+        ' 2. compact the copy, 3. delete the original, 4. rename the compacted copy to the original
+        eventSender.Enabled = False
+        Try
+            If eventSender Is Timer2 Then
+                If Dir(sCompacted) <> "" Then Kill(sCompacted)
+                Dim oJet As New JRO.JetEngine
+                oJet.CompactDatabase("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & sCopy, "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & sCompacted)
+                Label42.Visible = True
+                Timer3.Enabled = True
+            ElseIf eventSender Is Timer3 Then
+                Kill(dbname)
+                Label45.Visible = True
+                Timer4.Enabled = True
+            Else
+                Rename(sCompacted, dbname)
+                Label46.Visible = True
+                Label40.Text = Format((FileLen(dbname) / 1000000), "#.##") & "mb"
+                Label44.Visible = True
+                Label40.Visible = True
+                cmdCompactRepair.Enabled = True
+            End If
+        Catch
+            Label48.Visible = True
+            cmdCompactRepair.Enabled = True
+        End Try
+    End Sub
+
     Private Sub cmdCopyatob_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCopyatob.Click
         Dim g As Short
         lblCopying.Visible = True
