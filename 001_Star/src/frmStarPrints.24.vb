@@ -719,9 +719,9 @@ Partial Public Class frmStarPrints
         iDORLERA.Dispose()
     End Sub
 
-    Private Sub rtbDoc_Leave(sender As Object, e As EventArgs)
+    Private Sub rtbDoc_Leave(sender As Object, e As EventArgs) Handles rtbDoc.Leave
         If iDocrow > -1 Then
-            grdDocs.Cell(iDocrow, 4).Text = rtbDoc.Rtf
+            save_docfield(3, rtbDoc.Rtf, "[Contents]")
         End If
     End Sub
 
@@ -780,8 +780,7 @@ Partial Public Class frmStarPrints
         oDA.InitialiseCommand()
         oDA.InitialiseDataAdapter()
         oDA.FillDataTable(dt)
-        setup_printer(cpd1, "", optDocLandscape.Checked, False)
-        cpd1.StartDoc()
+        Call start_document()
         If dt.Rows.Count > 0 Then
             print_document(Val("" & dt.Rows(0)(0)), True)
         Else
@@ -800,8 +799,7 @@ Partial Public Class frmStarPrints
         bDisplayinglogo = True
         bDisplayingdoc = False
         TabControl5.SelectedIndex = 1
-        setup_printer(cpd1, "", optDocLandscape.Checked, False)
-        cpd1.StartDoc()
+        Call start_document()
         print_document(0, False)
         cpd1.EndDoc()
         TabControl2.SelectedIndex = 1
@@ -895,6 +893,231 @@ Partial Public Class frmStarPrints
         Next r
         dt.Dispose()
         oDA.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Keeps one value of the document shown in its grdDocs row and saves that field.
+    ''' </summary>
+    Private Sub save_docfield(ByVal iCol As Integer, ByVal sValue As String, ByVal sField As String)
+        If bLoading Or iDocrow < 1 Then Exit Sub
+        grdDocs.Cell(iDocrow, iCol).Text = sValue
+        Call load_docdetails()
+        Dim iDORLERA As New DORLERABase
+        Call iDORLERA.save_document(lDocrec, sField)
+        iDORLERA.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Starts cpd1 for documents: the document's orientation, no page headings or footer.
+    ''' </summary>
+    Private Sub start_document()
+        iPurpose = 0
+        setup_printer(cpd1, "", optDocLandscape.Checked, False)
+        cpd1.PageHeader.RenderText.Text = ""
+        cpd1.PageFooter.RenderText.Text = ""
+        cpd1.StartDoc()
+    End Sub
+
+    Private Sub Button11_Click(sender As Object, e As EventArgs) Handles Button11.Click
+        Call display_logo()
+    End Sub
+
+    Private Sub cmdPreview_Click(sender As Object, e As EventArgs) Handles cmdPreview.Click
+        Call display_doc()
+    End Sub
+
+    ''' <summary>
+    ''' "Return to document design" from the logo or the document preview.
+    ''' </summary>
+    Private Sub Button16_Click(sender As Object, e As EventArgs) Handles Button16.Click, Button21.Click
+        bDisplayingdoc = False
+        bDisplayinglogo = False
+        TabControl5.SelectedIndex = 0
+        TabControl2.SelectedIndex = 0
+    End Sub
+
+    ''' <summary>
+    ''' B, I and U switch bold, italic or underline on the selected text.
+    ''' </summary>
+    Private Sub Button15_Click(sender As Object, e As EventArgs) Handles Button15.Click, Button13.Click, Button14.Click
+        If rtbDoc.SelectionFont Is Nothing Then Exit Sub
+        rtbDoc.SelectionFont = New Font(rtbDoc.SelectionFont, rtbDoc.SelectionFont.Style Xor CType(Choose(InStr("BIU", sender.Text), FontStyle.Bold, FontStyle.Italic, FontStyle.Underline), FontStyle))
+        rtbDoc.Focus()
+    End Sub
+
+    ''' <summary>
+    ''' Button12 colours the selected text with the colour in Panel12; a click on Panel12 picks it.
+    ''' </summary>
+    Private Sub Button12_Click(sender As Object, e As EventArgs) Handles Button12.Click
+        rtbDoc.SelectionColor = Panel12.BackColor
+        rtbDoc.Focus()
+    End Sub
+
+    Private Sub Panel12_Click(sender As Object, e As EventArgs) Handles Panel12.Click
+        cdl1.Color = Panel12.BackColor
+        If cdl1.ShowDialog() = DialogResult.OK Then
+            Panel12.BackColor = cdl1.Color
+            Button12.PerformClick()
+        End If
+    End Sub
+
+    Private Sub cmbFontName_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbFontName.SelectedIndexChanged, cmbFontsize.SelectedIndexChanged
+        If bSetting Then Exit Sub
+        rtbDoc.SelectionFont = New Font(cmbFontName.Text, CSng(Val(cmbFontsize.Text)), If(rtbDoc.SelectionFont Is Nothing, FontStyle.Regular, rtbDoc.SelectionFont.Style))
+        rtbDoc.Focus()
+    End Sub
+
+    ''' <summary>
+    ''' The logo's size in steps of 20 pixels: Button20 narrower, Button19 wider, Button18 lower,
+    ''' Button17 taller.
+    ''' </summary>
+    Private Sub Button17_Click(sender As Object, e As EventArgs) Handles Button17.Click, Button18.Click, Button19.Click, Button20.Click
+        If sender Is Button19 Or sender Is Button20 Then
+            iLogowidth = Math.Max(20, iLogowidth + IIf(sender Is Button19, 20, -20))
+            save_docfield(6, iLogowidth.ToString, "[Width]")
+        Else
+            iLogoheight = Math.Max(20, iLogoheight + IIf(sender Is Button17, 20, -20))
+            save_docfield(7, iLogoheight.ToString, "[Height]")
+        End If
+        Call display_logo()
+    End Sub
+
+    Private Sub optLogoleft_CheckedChanged(sender As Object, e As EventArgs) Handles optLogoleft.CheckedChanged, optLogocentre.CheckedChanged, optLogoright.CheckedChanged
+        If Not sender.Checked Then Exit Sub
+        iLogopos = IIf(optLogoleft.Checked, 0, IIf(optLogocentre.Checked, 1, 2))
+        save_docfield(5, iLogopos.ToString, "[Position]")
+        If bDisplayinglogo Then Call display_logo()
+    End Sub
+
+    Private Sub optDocLandscape_CheckedChanged(sender As Object, e As EventArgs) Handles optDocLandscape.CheckedChanged
+        If bLoading Or Not optDocLandscape.Checked Then Exit Sub
+        save_docfield(8, "1", "[Format]")
+        iOrientation = 1
+        If bDisplayingdoc Then
+            Call display_doc()
+        ElseIf bDisplayinglogo Then
+            Call display_logo()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Picks the logo picture; one from elsewhere is copied beside the program, where logos are kept.
+    ''' </summary>
+    Private Sub txtLogo_Click(sender As Object, e As EventArgs) Handles txtLogo.Click
+        ofd1.Filter = "Pictures|*.jpg;*.jpeg;*.gif;*.bmp;*.png"
+        ofd1.InitialDirectory = sApppath
+        ofd1.FileName = ""
+        If ofd1.ShowDialog() = DialogResult.OK Then
+            If Dir(sApppath & "\" & System.IO.Path.GetFileName(ofd1.FileName)) = "" Then
+                FileCopy(ofd1.FileName, sApppath & "\" & System.IO.Path.GetFileName(ofd1.FileName))
+            End If
+            txtLogo.Text = System.IO.Path.GetFileName(ofd1.FileName)
+        End If
+    End Sub
+
+    Private Sub txtLogo_TextChanged(sender As Object, e As EventArgs) Handles txtLogo.TextChanged
+        If txtLogo.Text <> "" AndAlso Dir(sApppath & "\" & txtLogo.Text) <> "" Then picLogo.Load(sApppath & "\" & txtLogo.Text)
+        save_docfield(4, txtLogo.Text, "[Logo]")
+        If bDisplayinglogo Then Call display_logo()
+    End Sub
+
+    Private Sub cmdNone_Click(sender As Object, e As EventArgs) Handles cmdNone.Click
+        txtLogo.Text = ""
+        picLogo.Image = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' "Print Documents": pick a document, then the courses or students to print it for.
+    ''' </summary>
+    Private Sub cmdDocprint_Click(sender As Object, e As EventArgs) Handles cmdDocprint.Click
+        Call clear_buttons()
+        cmdDocprint.Image = picStars.Image
+        cmdDocprint.ForeColor = Color.White
+        TabControl1.Visible = True
+        TabControl1.SelectedIndex = 11
+        Call load_design_documents()
+        grdStudents.Rows = 1
+        grdStudents.Column(0).Width = 0
+        grdStudents.Row(0).Height = 0
+        cmdSelect.Text = "Select all"
+    End Sub
+
+    Private Sub lstDocs_Click(sender As Object, e As EventArgs) Handles lstDocs.Click
+
+    End Sub
+
+    ''' <summary>
+    ''' Loads the document picked (item i is grdDocs row i + 1) and lists its courses or students.
+    ''' </summary>
+    Private Sub lstDocs_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lstDocs.SelectedIndexChanged
+        Dim oDA As New DORLERABase
+        Dim dt As New DataTable
+        Dim r As DataRow
+        If lstDocs.SelectedIndex < 0 Then Exit Sub
+        iDocrow = lstDocs.SelectedIndex + 1
+        Call load_the_document(iDocrow)
+        oDA.OpenConnection()
+        If optStudent.Checked Then
+            Label63.Text = "Select the students"
+            oDA.SQL = "Select Distinct [Student ID],[Family name] & ', ' & [First names],[Family name],[First names] from [Student courses] order by [Family name],[First names]"
+        Else
+            Label63.Text = "Select the courses"
+            oDA.SQL = "Select [ID],[Title] from [Courses] where [Type] = 0 order by [Title], [Code]"
+        End If
+        oDA.InitialiseCommand()
+        oDA.InitialiseDataAdapter()
+        oDA.FillDataTable(dt)
+        grdStudents.Rows = 1
+        For Each r In dt.Rows
+            grdStudents.Rows = grdStudents.Rows + 1
+            grdStudents.Cell(grdStudents.Rows - 1, 0).Text = "" & r(0)
+            grdStudents.Cell(grdStudents.Rows - 1, 1).Text = "" & r(1)
+            grdStudents.Cell(grdStudents.Rows - 1, 1).BackColor = Color.White
+        Next r
+        oDA.Dispose()
+        cmdSelect.Text = "Select all"
+    End Sub
+
+    Private Sub grdStudents_Click(sender As Object, e As EventArgs) Handles grdStudents.Click
+        Dim iRow As Integer = grdStudents.MouseRow
+        If iRow < 1 Then Exit Sub
+        grdStudents.Cell(iRow, 1).BackColor = IIf(grdStudents.Cell(iRow, 1).BackColor = Color.LightSkyBlue, Color.White, Color.LightSkyBlue)
+    End Sub
+
+    Private Sub cmdSelect_Click(sender As Object, e As EventArgs) Handles cmdSelect.Click
+        Dim i As Integer
+        For i = 1 To grdStudents.Rows - 1
+            grdStudents.Cell(i, 1).BackColor = IIf(cmdSelect.Text = "Select all", Color.LightSkyBlue, Color.White)
+        Next i
+        cmdSelect.Text = IIf(cmdSelect.Text = "Select all", "Deselect all", "Select all")
+    End Sub
+
+    ''' <summary>
+    ''' Prints the document merged for each course or student picked, each from a new page, and
+    ''' shows what was printed in the Preview tab.
+    ''' </summary>
+    Private Sub cmdProcPrint_Click(sender As Object, e As EventArgs) Handles cmdProcPrint.Click
+        Dim i As Integer
+        Dim bBegun As Boolean = False
+        If lstDocs.SelectedIndex < 0 Then
+            MsgBox("Please select the document to print")
+            Exit Sub
+        End If
+        Call start_document()
+        For i = 1 To grdStudents.Rows - 1
+            If grdStudents.Cell(i, 1).BackColor = Color.LightSkyBlue Then
+                If bBegun Then cpd1.NewPage()
+                bBegun = True
+                Call print_document(Val(grdStudents.Cell(i, 0).Text), True)
+            End If
+        Next i
+        cpd1.EndDoc()
+        If Not bBegun Then
+            MsgBox("Please select the " & IIf(optStudent.Checked, "students", "courses"))
+            Exit Sub
+        End If
+        TabControl1.SelectedIndex = 9
+        cpd1.Print(False)
     End Sub
 
 End Class
