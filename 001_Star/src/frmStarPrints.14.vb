@@ -149,9 +149,9 @@ Partial Public Class frmStarPrints
         '
         iK = FreeFile()
         ' OpenMode.Output truncates an existing file, so a second run on the same day replaces
-        ' that day's CSV. The "emailed returns" folder under sApppath must already exist, or
+        ' that day's CSV. The "Emailed returns" folder under sApppath must already exist, or
         ' FileOpen throws.
-        FileOpen(iK, sApppath & "\emailed returns\Returns data " & sSitename2 & " " & Format(Today, "ddMMyyyy") & ".csv", OpenMode.Output, OpenAccess.Write, OpenShare.Shared)
+        FileOpen(iK, sApppath & "\Emailed returns\Returns data " & sSitename2 & " " & Format(Today, "ddMMyyyy") & ".csv", OpenMode.Output, OpenAccess.Write, OpenShare.Shared)
         Print(iK, "Returns summary information from " & sSitename)
         Print(iK, "Date " & Format(Today, "dd/MM/yyyy"))
         Print(iK, "")

@@ -40,7 +40,7 @@ Partial Public Class frmStarPrints
                     If optFinancials.Checked Then
                         ' Areas in column order 9-16, with their details (17-21, 28-30) and budgets (32-39).
                         For j = 0 To 7
-                            printout("" & r(Choose(j + 1, 28, 17, 18, 29, 19, 30, 20, 21)), "" & r(9 + j), Choose(j + 1, "Administration", "School staff", "Support staff", "Course costs", "Materials", "Travel", "Capital", "Other"), "" & r(32 + j))
+                            If "" & r(Choose(j + 1, 28, 17, 18, 29, 19, 30, 20, 21)) <> "" Or Val("" & r(9 + j)) <> 0 Or Val("" & r(32 + j)) <> 0 Then printout("" & r(Choose(j + 1, 28, 17, 18, 29, 19, 30, 20, 21)), "" & r(9 + j), Choose(j + 1, "Administration", "School staff", "Support staff", "Course costs", "Materials", "Travel", "Capital", "Other"), "" & r(32 + j))
                         Next j
                     Else
                         oDA = New DORLERABase
@@ -90,7 +90,7 @@ Partial Public Class frmStarPrints
                                 For j = 0 To UBound(sCodes)
                                     sCell = ""
                                     For Each dr As DataRow In dtC.Select("[Code] = '" & Replace(sCodes(j), "'", "''") & "'")
-                                        sCell = dr("Result") & IIf(optDates.Checked And IsDate(dr("Date")), " " & Format(dr("Date"), "dd/MM/yy"), "")
+                                        sCell = dr("Result") & If(optDates.Checked AndAlso IsDate(dr("Date")), " " & Format(CDate(dr("Date")), "dd/MM/yy"), "")
                                     Next dr
                                     sRow = sRow & sCell & "|"
                                 Next j
