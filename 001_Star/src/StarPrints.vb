@@ -49,10 +49,13 @@ Public Class textprint
         Dim iChars, iLines As Integer
         Dim sf As New StringFormat(StringFormatFlags.LineLimit)
         Dim sRest As String = Mid(sText, iPos + 1)
+        ' Drawn in points: the margins, in hundredths of an inch, times 0.72.
+        Dim rArea As New RectangleF(e.MarginBounds.Left * 0.72F, e.MarginBounds.Top * 0.72F, e.MarginBounds.Width * 0.72F, e.MarginBounds.Height * 0.72F)
 
         MyBase.OnPrintPage(e)
-        e.Graphics.MeasureString(sRest, fFont, New SizeF(e.MarginBounds.Width, e.MarginBounds.Height), sf, iChars, iLines)
-        e.Graphics.DrawString(sRest, fFont, Brushes.Black, e.MarginBounds, sf)
+        e.Graphics.PageUnit = GraphicsUnit.Point
+        e.Graphics.MeasureString(sRest, fFont, rArea.Size, sf, iChars, iLines)
+        e.Graphics.DrawString(sRest, fFont, Brushes.Black, rArea, sf)
         iPos = iPos + iChars
         e.HasMorePages = iChars > 0 And iPos < Len(sText)
     End Sub
