@@ -7,7 +7,7 @@ Partial Public Class frmStarPrints
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Builds the printed booklet and the CSV file in one pass. Every Print(iK, ...) writes the CSV
+    ''' Builds the printed booklet and the CSV file in one pass. Every PrintLine(iK, ...) writes the CSV
     ''' in step with the rendered section, so reordering sections reorders the file as well.
     ''' </summary>
     Private Sub cmdGenerateFRF_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdGenerateFRF.Click
@@ -152,9 +152,9 @@ Partial Public Class frmStarPrints
         ' that day's CSV. The "Emailed returns" folder under sApppath must already exist, or
         ' FileOpen throws.
         FileOpen(iK, sApppath & "\Emailed returns\Returns data " & sSitename2 & " " & Format(Today, "ddMMyyyy") & ".csv", OpenMode.Output, OpenAccess.Write, OpenShare.Shared)
-        Print(iK, "Returns summary information from " & sSitename)
-        Print(iK, "Date " & Format(Today, "dd/MM/yyyy"))
-        Print(iK, "")
+        PrintLine(iK, "Returns summary information from " & sSitename)
+        PrintLine(iK, "Date " & Format(Today, "dd/MM/yyyy"))
+        PrintLine(iK, "")
         bOrientation = True
         ' bFoot is True only while setup_printer runs. Everything rendered afterwards sees it
         ' False.
@@ -182,10 +182,10 @@ Partial Public Class frmStarPrints
             cpd1.PageSettings.Margins.Left = 60
             cpd1.PageSettings.Margins.Right = 60
             cpd1.NewPage()
-            Print(iK, "Part A : Courses with Unit Standards")
-            Print(iK, "")
-            Print(iK, "Course,Domain,Students,Standards,Achieved,Credits,Length,Provider,Prov. Code")
-            Print(iK, "")
+            PrintLine(iK, "Part A : Courses with Unit Standards")
+            PrintLine(iK, "")
+            PrintLine(iK, "Course,Domain,Students,Standards,Achieved,Credits,Length,Provider,Prov. Code")
+            PrintLine(iK, "")
             '
             'draw the A columns.
             '
@@ -357,7 +357,7 @@ Partial Public Class frmStarPrints
                 If bWarning = True Then
                     cpd1.RenderBlockText(vbCr)
                 End If
-                Print(iK, sOutLine)
+                PrintLine(iK, sOutLine)
                 ' The standard and credit totals are taken from the second-last row and the
                 ' student total from the last row. This relies on ReturnsA ending with its total
                 ' rows in that order.
@@ -371,8 +371,8 @@ Partial Public Class frmStarPrints
                 End If
             Loop
         End If
-        Print(iK, "")
-        Print(iK, "")
+        PrintLine(iK, "")
+        PrintLine(iK, "")
         picDot.Top = 52
         picDot.Left = 10
         grpProgress.Refresh()
@@ -384,10 +384,10 @@ Partial Public Class frmStarPrints
             iNoness = 0
             iPurpose = 102
             cpd1.NewPage()
-            Print(iK, "Part B : Courses with other assessments")
-            Print(iK, "")
-            Print(iK, "Course,Students,Outcome,Passes,Length,Provider,Prov. Code")
-            Print(iK, "")
+            PrintLine(iK, "Part B : Courses with other assessments")
+            PrintLine(iK, "")
+            PrintLine(iK, "Course,Students,Outcome,Passes,Length,Provider,Prov. Code")
+            PrintLine(iK, "")
             '
             ' finally, do part B
             '
@@ -539,7 +539,7 @@ Partial Public Class frmStarPrints
                 If bWarning = True Then
                     cpd1.RenderBlockText(vbCr)
                 End If
-                Print(iK, sOutLine)
+                PrintLine(iK, sOutLine)
                 If iJ = iCountB Then
                     bEnd = True
                 End If
@@ -559,8 +559,8 @@ Partial Public Class frmStarPrints
             cpd1.RenderDirectText(0, 7.35, sBCol3, 10, 1, lDocstyleA12R)
             sBCol3 = "by the institution through a banking system awaiting their enrolment at that institution."
             cpd1.RenderDirectText(0, 7.51, sBCol3, 10, 1, lDocstyleA12R)
-            Print(iK, "")
-            Print(iK, "")
+            PrintLine(iK, "")
+            PrintLine(iK, "")
         End If
         picDot.Top = 76
         picDot.Left = 10
@@ -589,13 +589,13 @@ Partial Public Class frmStarPrints
         sBCol2 = "Student Group||Students assisted by STAR||Total School Roll (Star assisted years only (3))|"
         rendertable(cpd1, sBCol3, sBCol2, 8, True, Drawing.Color.Cornsilk, 0, "")
         sOutLinep = "Student Group,Students assisted by STAR,Total School Roll"
-        Print(iK, sOutLinep)
+        PrintLine(iK, sOutLinep)
 
         sBCol3 = "^1.0|^0.05|^1.1|^1.1|^1.1|^0.05|^1.1|^1.1|^1.1|"
         sBCol2 = "||Male|Female|Total||Male|Female|Total|"
         rendertable(cpd1, sBCol3, sBCol2, 8, True, Drawing.Color.Cornsilk, 0, "")
         sOutLinep = ",Male,Female,Total,Male,Female,Total"
-        Print(iK, sOutLinep)
+        PrintLine(iK, sOutLinep)
         sBCol3 = "^1.0|^0.05|^0.55|^0.55|^0.55|^0.55|^0.55|^0.55|^0.05|^0.55|^0.55|^0.55|^0.55|^0.55|^0.55|"
         sBCol2 = "||No.|% (1)|No.|%|No.|%||No.|% (2)|No.|%|No.|%|"
         rendertable(cpd1, sBCol3, sBCol2, 8, True, Drawing.Color.Cornsilk, 0, "")
@@ -650,7 +650,7 @@ Partial Public Class frmStarPrints
                 Else
                     rendertable(cpd1, sBCol3, sBCol2, 8, True, Drawing.Color.White, 0.3, "")
                 End If
-                Print(iK, sOutLinep)
+                PrintLine(iK, sOutLinep)
             Else
                 cpd1.RenderBlockText(vbCr)
             End If
@@ -666,20 +666,20 @@ Partial Public Class frmStarPrints
         grpProgress.Refresh()
         sBCol3 = vbCr & vbCr & "Table 2     Global Statistics" & vbCr & vbCr
         cpd1.RenderBlockText(sBCol3, lDocstyleA12B)
-        Print(iK, "")
+        PrintLine(iK, "")
         sBCol3 = "^0.5|<6.45|>0.75|"
-        Print(iK, "Parts A and B : Overall summary information")
+        PrintLine(iK, "Parts A and B : Overall summary information")
         sBCol2 = "1|Net number of courses / experiences|" & (iSchoolprovided + iNonschoolprovided) & "|"
         sOutLinep = "Net number of courses / experiences," & (iSchoolprovided + iNonschoolprovided)
-        Print(iK, sOutLinep)
+        PrintLine(iK, sOutLinep)
         rendertable(cpd1, sBCol3, sBCol2, 8, False, Drawing.Color.White, 0, "")
         sBCol2 = "2|Total number of enrolments in courses / experiences|" & iNetstudents & "|"
         sOutLinep = "Total number of enrolments in courses / experiences," & iNetstudents
-        Print(iK, sOutLinep)
+        PrintLine(iK, sOutLinep)
         rendertable(cpd1, sBCol3, sBCol2, 8, False, Drawing.Color.White, 0, "")
         sBCol2 = "3|Net number of students taking courses / experiences|" & iStudents & "|"
         sOutLinep = "Net number of students taking courses / experiences," & iStudents
-        Print(iK, sOutLinep)
+        PrintLine(iK, sOutLinep)
         rendertable(cpd1, sBCol3, sBCol2, 8, False, Drawing.Color.White, 0, "")
         ' The guard avoids dividing by zero when there are no courses. For example, 18
         ' school-provided courses out of 24 gives 75.00.
@@ -691,7 +691,7 @@ Partial Public Class frmStarPrints
         End If
         sBCol2 = "4|Percentage of all courses / experiences which are school-provided *|" & sProvider.ToString & "|"
         sOutLinep = "Percentage of all courses / experiences which are school-provided," & sProvider
-        Print(iK, sOutLinep)
+        PrintLine(iK, sOutLinep)
         rendertable(cpd1, sBCol3, sBCol2, 8, False, Drawing.Color.White, 0, "")
         If (iSchoolprovided + iNonschoolprovided) > 0 Then
             sProvider = Format(100 * iNonschoolprovided / (iSchoolprovided + iNonschoolprovided), "##0.00")
@@ -700,11 +700,11 @@ Partial Public Class frmStarPrints
         End If
         sBCol2 = "5|Percentage of all courses / experiences which are provided externally|" & sProvider.ToString & "|"
         sOutLinep = "Percentage of all courses / experiences which are provided externally," & sProvider
-        Print(iK, sOutLinep)
+        PrintLine(iK, sOutLinep)
         rendertable(cpd1, sBCol3, sBCol2, 8, False, Drawing.Color.White, 0, "")
         sBCol2 = "6|Net number of providers used|" & iNetProviders.ToString & "|"
         sOutLinep = "Net number of providers used," & iNetProviders
-        Print(iK, sOutLinep)
+        PrintLine(iK, sOutLinep)
         rendertable(cpd1, sBCol3, sBCol2, 8, False, Drawing.Color.White, 0, "")
         sBCol2 = vbCr & "* School-provided courses are deemed to be those for whom the provider code of the first assessment is that of the school itself."
         cpd1.RenderBlockText(sBCol2, lDocstyleA12R)
@@ -731,13 +731,13 @@ Partial Public Class frmStarPrints
         sBCol2 = "|Analysis|European|Māori|Pasifika|Asian|Other|Total|"
         sOutLinep = "Analysis,Europen,Māori,Pasifika,Asian,Other,Total"
 
-        Print(iK, sOutLinep)
+        PrintLine(iK, sOutLinep)
 
         rendertable(cpd1, sBCol3, sBCol2, 8, True, Drawing.Color.Cornsilk, 0, "")
         sBCol3 = "^0.2|^1.37|^0.46|^0.52|^0.47|^0.46|^0.52|^0.47|^0.46|^0.52|^0.47|^0.46|^0.52|^0.47|^0.46|^0.52|^0.47|^0.46|^0.52|^0.47|"
         sBCol2 = "||Male|Female|Total|Male|Female|Total|Male|Female|Total|Male|Female|Total|Male|Female|Total|Male|Female|Total|"
         sOutLinep = ",Male,Female,Total,Male,Female,Total,Male,Female,Total,Male,Female,Total,Male,Female,Total,Male,Female,Total"
-        Print(iK, sOutLinep)
+        PrintLine(iK, sOutLinep)
         rendertable(cpd1, sBCol3, sBCol2, 8, True, Drawing.Color.Cornsilk, 0, "")
         picDot.Top = 28
         picDot.Left = 212
@@ -757,7 +757,7 @@ Partial Public Class frmStarPrints
         Next iH
         sOutLinep = "1|Number of unit standards being pursued," & sBCol2
 
-        Print(iK, sOutLinep)
+        PrintLine(iK, sOutLinep)
 
         rendertable(cpd1, sBCol3, sBCol2, 8, False, Drawing.Color.White, 0, "")
 
@@ -766,7 +766,7 @@ Partial Public Class frmStarPrints
             sBCol2 = sBCol2 & grdHold2.Cell(4, iH).Text & "|"
         Next iH
         sOutLinep = "2|Number of unit standards achieved,"
-        Print(iK, sOutLinep)
+        PrintLine(iK, sOutLinep)
 
         rendertable(cpd1, sBCol3, sBCol2, 8, False, Drawing.Color.White, 0, "")
 
@@ -775,7 +775,7 @@ Partial Public Class frmStarPrints
             sBCol2 = sBCol2 & grdHold2.Cell(5, iH).Text & "|"
         Next iH
         sOutLinep = "3|Success rate for students pursuing unit standards,"
-        Print(iK, sOutLinep)
+        PrintLine(iK, sOutLinep)
         rendertable(cpd1, sBCol3, sBCol2, 8, False, Drawing.Color.White, 0, "")
         '
         ' render a second line or two
@@ -786,7 +786,7 @@ Partial Public Class frmStarPrints
             sBCol2 = sBCol2 & grdHold2.Cell(6, iH).Text & "|"
         Next iH
         sOutLinep = "4|Number of Part B outcomes being pursued," & sBCol2
-        Print(iK, sOutLinep)
+        PrintLine(iK, sOutLinep)
         rendertable(cpd1, sBCol3, sBCol2, 8, False, Drawing.Color.White, 0, "")
 
         sBCol2 = "5|Number of Part B outcomes achieved|"
@@ -794,7 +794,7 @@ Partial Public Class frmStarPrints
             sBCol2 = sBCol2 & grdHold2.Cell(7, iH).Text & "|"
         Next iH
         sOutLinep = "5|Number of Part B outcomes achieved,"
-        Print(iK, sOutLinep)
+        PrintLine(iK, sOutLinep)
         rendertable(cpd1, sBCol3, sBCol2, 8, False, Drawing.Color.White, 0, "")
 
 
@@ -803,7 +803,7 @@ Partial Public Class frmStarPrints
             sBCol2 = sBCol2 & grdHold2.Cell(8, iH).Text & "|"
         Next iH
         sOutLinep = "6|Success rate for students pursuing Part B outcomes,"
-        Print(iK, sOutLinep)
+        PrintLine(iK, sOutLinep)
         rendertable(cpd1, sBCol3, sBCol2, 8, False, Drawing.Color.White, 0, "")
         '
         ' render the combined results second set of lines
@@ -815,7 +815,7 @@ Partial Public Class frmStarPrints
             sBCol2 = sBCol2 & grdHold2.Cell(9, iH).Text & "|"
         Next iH
         sOutLinep = "7|Total number of outcomes / assesments being pursued," & sBCol2
-        Print(iK, sOutLinep)
+        PrintLine(iK, sOutLinep)
         rendertable(cpd1, sBCol3, sBCol2, 8, False, Drawing.Color.White, 0, "")
 
         sBCol2 = "8|Total number of outcomes / assessments achieved|"
@@ -823,7 +823,7 @@ Partial Public Class frmStarPrints
             sBCol2 = sBCol2 & grdHold2.Cell(10, iH).Text & "|"
         Next iH
         sOutLinep = "8|Total number of outcomes / assessments achieved,"
-        Print(iK, sOutLinep)
+        PrintLine(iK, sOutLinep)
         rendertable(cpd1, sBCol3, sBCol2, 8, False, Drawing.Color.White, 0, "")
 
         sBCol2 = "9|Overall success rate|"
@@ -831,7 +831,7 @@ Partial Public Class frmStarPrints
             sBCol2 = sBCol2 & grdHold2.Cell(11, iH).Text & "|"
         Next iH
         sOutLinep = "9|Overall success rate,"
-        Print(iK, sOutLinep)
+        PrintLine(iK, sOutLinep)
         rendertable(cpd1, sBCol3, sBCol2, 8, False, Drawing.Color.White, 0, "")
 
 
@@ -876,8 +876,8 @@ Partial Public Class frmStarPrints
 
         DataTable3.Dispose()
         DORLERATitles.Dispose()
-        Print(iK, "")
-        Print(iK, "")
+        PrintLine(iK, "")
+        PrintLine(iK, "")
         picDot.Top = 76
         picDot.Left = 212
         grpProgress.Refresh()
@@ -896,7 +896,7 @@ Partial Public Class frmStarPrints
         sBCol3 = "<3.5|^1.5|^0.75|"
         sBCol2 = "Cost centre|Total Expenditure|Percentage of total|"
         sOutLinep = "Cost centre,Total Expenditure,Percentage of total"
-        Print(iK, sOutLinep)
+        PrintLine(iK, sOutLinep)
         rendertable(cpd1, sBCol3, sBCol2, 8, True, Drawing.Color.Cornsilk, 0, "")
         sBCol3 = "<3.5|>1.5|>0.75|"
         ' vResult is total expenditure over cost centres 8 to 15 across cTotalsA, B and C: 8
@@ -918,7 +918,7 @@ Partial Public Class frmStarPrints
         End If
         sTemp = "Administration costs|" & Format(Val(line), Style1) & "|" & Format(vPercent, Style1) & "|"
         sOutLinep = "Administration costs," & sTemp & "," & Format(vPercent, Style1)
-        Print(iK, sOutLinep)
+        PrintLine(iK, sOutLinep)
         rendertable(cpd1, sBCol3, sTemp, 8, False, Drawing.Color.White, 0, "")
 
         line = Format(cTotalsA(9) + cTotalsB(9) + cTotalsC(9), Style1)
@@ -929,7 +929,7 @@ Partial Public Class frmStarPrints
         End If
         sTemp = "Staffing provided by the school|" & Format(Val(line), Style1) & "|" & Format(vPercent, Style1) & "|"
         sOutLinep = "Staffing provided by the school," & sTemp & "," & Format(vPercent, Style1)
-        Print(iK, sOutLinep)
+        PrintLine(iK, sOutLinep)
         rendertable(cpd1, sBCol3, sTemp, 8, False, Drawing.Color.White, 0, "")
 
         line = Format(cTotalsA(10) + cTotalsB(10) + cTotalsC(10), Style1)
@@ -940,7 +940,7 @@ Partial Public Class frmStarPrints
         End If
         sTemp = "Staffing - support|" & Format(Val(line), Style1) & "|" & Format(vPercent, Style1) & "|"
         sOutLinep = "Staffing - support," & sTemp & "," & Format(vPercent, Style1)
-        Print(iK, sOutLinep)
+        PrintLine(iK, sOutLinep)
         rendertable(cpd1, sBCol3, sTemp, 8, False, Drawing.Color.White, 0, "")
 
         line = Format(cTotalsA(11) + cTotalsB(11) + cTotalsC(11), Style1)
@@ -951,7 +951,7 @@ Partial Public Class frmStarPrints
         End If
         sTemp = "Course costs (fees to external providers)|" & Format(Val(line), Style1) & "|" & Format(vPercent, Style1) & "|"
         sOutLinep = "Course costs (fees to external providers)," & sTemp & "," & Format(vPercent, Style1)
-        Print(iK, sOutLinep)
+        PrintLine(iK, sOutLinep)
         rendertable(cpd1, sBCol3, sTemp, 8, False, Drawing.Color.White, 0, "")
 
         line = Format(cTotalsA(12) + cTotalsB(12) + cTotalsC(12), Style1)
@@ -962,7 +962,7 @@ Partial Public Class frmStarPrints
         End If
         sTemp = "Cost of materials|" & Format(Val(line), Style1) & "|" & Format(vPercent, Style1) & "|"
         sOutLinep = "Cost of materials," & sTemp & "," & Format(vPercent, Style1)
-        Print(iK, sOutLinep)
+        PrintLine(iK, sOutLinep)
         rendertable(cpd1, sBCol3, sTemp, 8, False, Drawing.Color.White, 0, "")
 
         line = Format(cTotalsA(13) + cTotalsB(13) + cTotalsC(13), Style1)
@@ -973,7 +973,7 @@ Partial Public Class frmStarPrints
         End If
         sTemp = "Travel (transport to and from venues)|" & Format(Val(line), Style1) & "|" & Format(vPercent, Style1) & "|"
         sOutLinep = "Travel (transport to and from venues)," & sTemp & "," & Format(vPercent, Style1)
-        Print(iK, sOutLinep)
+        PrintLine(iK, sOutLinep)
         rendertable(cpd1, sBCol3, sTemp, 8, False, Drawing.Color.White, 0, "")
 
         line = Format(cTotalsA(14) + cTotalsB(14) + cTotalsC(14), Style1)
@@ -984,7 +984,7 @@ Partial Public Class frmStarPrints
         End If
         sTemp = "Capital equipment|" & Format(Val(line), Style1) & "|" & Format(vPercent, Style1) & "|"
         sOutLinep = "Capital equipment," & sTemp & "," & Format(vPercent, Style1)
-        Print(iK, sOutLinep)
+        PrintLine(iK, sOutLinep)
         rendertable(cpd1, sBCol3, sTemp, 8, False, Drawing.Color.White, 0, "")
 
         line = Format(cTotalsA(15) + cTotalsB(15) + cTotalsC(15), Style1)
@@ -995,13 +995,13 @@ Partial Public Class frmStarPrints
         End If
         sTemp = "Other costs|" & Format(Val(line), Style1) & "|" & Format(vPercent, Style1) & "|"
         sOutLinep = "Other costs," & sTemp & "," & Format(vPercent, Style1)
-        Print(iK, sOutLinep)
+        PrintLine(iK, sOutLinep)
         rendertable(cpd1, sBCol3, sTemp, 8, False, Drawing.Color.White, 0, "")
 
         line = Format(vResult, Style1)
         sTemp = "Total Expenditure" & "|" & Format(Val(line), Style1) & "|100.00|"
         sOutLinep = "Total expenditure," & sTemp & ",100.00"
-        Print(iK, sOutLinep)
+        PrintLine(iK, sOutLinep)
         rendertable(cpd1, sBCol3, sTemp, 8, False, Drawing.Color.White, 0, "")
 
         sTemp = "|||"
@@ -1018,7 +1018,7 @@ Partial Public Class frmStarPrints
         End If
         sTemp = "Expenditure on school-provided courses" & "|" & Format(Val(line), Style1) & "|" & Format(vPercent, Style1) & "|"
         sOutLinep = "Expenditure on school-provided courses," & sTemp & "," & Format(vPercent, Style1)
-        Print(iK, sOutLinep)
+        PrintLine(iK, sOutLinep)
         rendertable(cpd1, sBCol3, sTemp, 8, False, Drawing.Color.White, 0, "")
 
         For iH = 0 To 7
@@ -1077,8 +1077,8 @@ Partial Public Class frmStarPrints
         '                                           PART D : Financial summary information
         iPurpose = 104
         cpd1.NewPage()
-        Print(iK, "Financial summary information")
-        Print(iK, "")
+        PrintLine(iK, "Financial summary information")
+        PrintLine(iK, "")
         '
         'now to print the page 4 headings
         '
@@ -1086,8 +1086,8 @@ Partial Public Class frmStarPrints
         sHeadings = ""
         outline_page_bottom("4", 0)
         cpd1.RenderDirectRectangle(0, 0.5, 9.75, 1.14, lBlocksolid)
-        Print(iK, "Part C : Financial Record")
-        Print(iK, "")
+        PrintLine(iK, "Part C : Financial Record")
+        PrintLine(iK, "")
 
         sBCol3 = "STAR PROGRAMME PART C: FINANCIAL RECORD"
         cpd1.RenderDirectText(2.1, 0.55, sBCol3, 8, 1, lDocstyle20TB)
@@ -1104,41 +1104,41 @@ Partial Public Class frmStarPrints
         Next iW
         line = Format(cTot1, Style3)
         cTot2 = 0
-        Print(iK, "STAR Funding received for current year (A)*," & line)
+        PrintLine(iK, "STAR Funding received for current year (A)*," & line)
 
         sBCol2 = "STAR Funding received for current year (A)*|" & Format(cTot1, Style3) & "|" & "Administration costs (1)|" & Format(cTotalsA(8) + cTotalsB(8) + cTotalsC(8), Style3) & "|"
 
         sBCol3 = "<3.75|>1.0|<3.75|>1.25|"
         rendertable(cpd1, sBCol3, sBCol2, 10, False, Drawing.Color.White, 0, "T")
         line = Format(cTotalsA(8) + cTotalsB(8) + cTotalsC(8), Style3)
-        Print(iK, "Administration costs (1)," & line)
+        PrintLine(iK, "Administration costs (1)," & line)
         sBCol2 = "||Staffing provided by the school (2) (Details attached)|" & Format(cTotalsA(9) + cTotalsB(9) + cTotalsC(9), Style3) & "|"
 
         rendertable(cpd1, sBCol3, sBCol2, 10, False, Drawing.Color.White, 0, "T")
-        Print(iK, "Staffing provided by the school (2) (Details attached)," & Format(cTotalsA(9) + cTotalsB(9) + cTotalsC(9), Style3))
+        PrintLine(iK, "Staffing provided by the school (2) (Details attached)," & Format(cTotalsA(9) + cTotalsB(9) + cTotalsC(9), Style3))
         cTot2 = Val(get_default("Income forward"))
         sBCol2 = "STAR Funding rolled over from previous year (B)|" & Format(cTot2, Style3) & "|" & "Staffing - support (3) (Details attached)|" & Format(cTotalsA(10) + cTotalsB(10) + cTotalsC(10), Style3) & "|"
-        Print(iK, "STAR Funding rolled over from previous year (B)," & Format(cTot2, Style3))
-        Print(iK, "Staffing - support (3) (Details attached)," & Format(cTotalsA(10) + cTotalsB(10) + cTotalsC(10), Style3))
+        PrintLine(iK, "STAR Funding rolled over from previous year (B)," & Format(cTot2, Style3))
+        PrintLine(iK, "Staffing - support (3) (Details attached)," & Format(cTotalsA(10) + cTotalsB(10) + cTotalsC(10), Style3))
 
         rendertable(cpd1, sBCol3, sBCol2, 10, False, Drawing.Color.White, 0, "T")
         sBCol2 = "||Course costs (fees to external providers)|" & Format(cTotalsA(11) + cTotalsB(11) + cTotalsC(11), Style3) & "|"
         rendertable(cpd1, sBCol3, sBCol2, 10, False, Drawing.Color.White, 0, "T")
-        Print(iK, "Course costs (fees to external providers)," & Format(cTotalsA(11) + cTotalsB(11) + cTotalsC(11), Style3))
+        PrintLine(iK, "Course costs (fees to external providers)," & Format(cTotalsA(11) + cTotalsB(11) + cTotalsC(11), Style3))
         sBCol2 = "||Cost of materials (4) (Details attached)|" & Format(cTotalsA(12) + cTotalsB(12) + cTotalsC(12), Style3) & "|"
         rendertable(cpd1, sBCol3, sBCol2, 10, False, Drawing.Color.White, 0, "T")
-        Print(iK, "Cost of materials (4) (Details attached)," & Format(cTotalsA(12) + cTotalsB(12) + cTotalsC(12), Style3))
+        PrintLine(iK, "Cost of materials (4) (Details attached)," & Format(cTotalsA(12) + cTotalsB(12) + cTotalsC(12), Style3))
         sBCol2 = "||Travel (transport to and from venues)|" & Format(cTotalsA(13) + cTotalsB(13) + cTotalsC(13), Style3) & "|"
         rendertable(cpd1, sBCol3, sBCol2, 10, False, Drawing.Color.White, 0, "T")
-        Print(iK, "Travel (transport to and from venues)," & Format(cTotalsA(13) + cTotalsB(13) + cTotalsC(13), Style3))
+        PrintLine(iK, "Travel (transport to and from venues)," & Format(cTotalsA(13) + cTotalsB(13) + cTotalsC(13), Style3))
 
         sBCol2 = "||Capital equipment (5) (Details attached)|" & Format(cTotalsA(14) + cTotalsB(14) + cTotalsC(14), Style3) & "|"
         rendertable(cpd1, sBCol3, sBCol2, 10, False, Drawing.Color.White, 0, "T")
-        Print(iK, "Capital equipment (5) (Details attached)," & Format(cTotalsA(14) + cTotalsB(14) + cTotalsC(14), Style3))
+        PrintLine(iK, "Capital equipment (5) (Details attached)," & Format(cTotalsA(14) + cTotalsB(14) + cTotalsC(14), Style3))
 
         sBCol2 = "||Other costs (Details attached)|" & Format(cTotalsA(15) + cTotalsB(15) + cTotalsC(15), Style3) & "|"
         rendertable(cpd1, sBCol3, sBCol2, 10, False, Drawing.Color.White, 0, "T")
-        Print(iK, "Other costs (Details attached)," & Format(cTotalsA(15) + cTotalsB(15) + cTotalsC(15), Style3))
+        PrintLine(iK, "Other costs (Details attached)," & Format(cTotalsA(15) + cTotalsB(15) + cTotalsC(15), Style3))
 
         ' put in lines and totals which are missing
         cTot1 = cTot1 + cTot2
@@ -1150,12 +1150,12 @@ Partial Public Class frmStarPrints
         Next iH
 
         sBCol2 = "Total STAR funding available in year " & sYear & " (A + B)|" & Format(cTot1, Style3) & "|" & "Total STAR Funding Expenditure (C)|" & Format(cTot2, Style3) & "|"
-        Print(iK, "Total STAR funding available in year " & sYear & " (A + B)," & Format(cTot1, Style3))
-        Print(iK, "Total STAR Funding Expenditure (C)," & Format(cTot2, Style3))
+        PrintLine(iK, "Total STAR funding available in year " & sYear & " (A + B)," & Format(cTot1, Style3))
+        PrintLine(iK, "Total STAR Funding Expenditure (C)," & Format(cTot2, Style3))
         rendertable(cpd1, sBCol3, sBCol2, 10, True, Drawing.Color.White, 0, "T")
         sBCol2 = "||Leftover to be rolled over to next year - difference (A+B)-C|" & Format(cTot1 - cTot2, Style3) & "|"
         rendertable(cpd1, sBCol3, sBCol2, 10, False, Drawing.Color.White, 0, "T")
-        Print(iK, "Leftover to be rolled over to next year - difference (A+B)-C," & Format(cTot1 - cTot2, Style3))
+        PrintLine(iK, "Leftover to be rolled over to next year - difference (A+B)-C," & Format(cTot1 - cTot2, Style3))
 
         ' The guard avoids dividing by zero when no funding is recorded. For example, A + B =
         ' 45000 and C = 42000 leaves 3000, about 6.67 percent; overspending gives a negative
@@ -1167,9 +1167,9 @@ Partial Public Class frmStarPrints
         End If
         sBCol2 = "||Percentage left over|" & Format(vPercent, Style1) & "|"
         rendertable(cpd1, sBCol3, sBCol2, 10, False, Drawing.Color.White, 0, "T")
-        Print(iK, "Percentage left over," & Format(vPercent, Style1))
-        Print(iK, "")
-        Print(iK, "")
+        PrintLine(iK, "Percentage left over," & Format(vPercent, Style1))
+        PrintLine(iK, "")
+        PrintLine(iK, "")
         sBCol2 = vbCr & vbCr & vbCr & "Explanatory notes:" & vbCr
 
         cpd1.RenderBlockText(sBCol2, lDocstyle16TB)
@@ -1205,8 +1205,8 @@ Partial Public Class frmStarPrints
         iPurpose = 105
         cpd1.NewPage()
         cpd1.RenderBlockText(vbCr)
-        Print(iK, "Course cost details")
-        Print(iK, "")
+        PrintLine(iK, "Course cost details")
+        PrintLine(iK, "")
         sBCol2 = ""
         sHeading = ""
         sTotal = 0
@@ -1250,10 +1250,10 @@ Partial Public Class frmStarPrints
                     sBCol2 = "Select [Title], [Other], [Details other] from [Courses] where val('' & [Other]) <>0 order by [Title], [Code]" 'number sorts out the annoying characters!!
                     sTotal = cTotalsC(15)
             End Select
-            Print(iK, sHeading)
-            Print(iK, "")
-            Print(iK, "Course,Cost,Details")
-            Print(iK, "")
+            PrintLine(iK, sHeading)
+            PrintLine(iK, "")
+            PrintLine(iK, "Course,Cost,Details")
+            PrintLine(iK, "")
             ' Each cost centre opens its own connection and table. Both are disposed at the end of
             ' the pass.
             Dim DORLERA As New DORLERABase
@@ -1313,7 +1313,7 @@ Partial Public Class frmStarPrints
                             End If
                             sBCol3 = "<2.5|>1.0|<4.5|"
                             rendertable(cpd1, sBCol3, sSq & "|", 10, False, Drawing.Color.White, 0, "")
-                            Print(iK, DataTable2.Rows(j).Item(0) & "," & Format(Val("" & DataTable2.Rows(j).Item(1)), Style1) & "," & DataTable2.Rows(j).Item(2))
+                            PrintLine(iK, DataTable2.Rows(j).Item(0) & "," & Format(Val("" & DataTable2.Rows(j).Item(1)), Style1) & "," & DataTable2.Rows(j).Item(2))
                         End If
                         iPipe = InStr(sTemp, "~")
                     Loop
@@ -1362,12 +1362,12 @@ Partial Public Class frmStarPrints
                     End If
                     iPipe = InStr(sTemp, "~")
                 Loop
-                Print(iK, "Overhead costs," & Format(sTotal, "####0.00") & "," & sHigh(iOrgpage - 1))
+                PrintLine(iK, "Overhead costs," & Format(sTotal, "####0.00") & "," & sHigh(iOrgpage - 1))
                 vTotal = vTotal + sTotal
                 sBCol3 = "<2.5|>1.0|<4.5|"
                 rendertable(cpd1, sBCol3, "Total|" & Format(vTotal, Style1) & "|", 10, True, Drawing.Color.White, 0, "")
-                Print(iK, "Total," & Format(vTotal, Style1))
-                Print(iK, "")
+                PrintLine(iK, "Total," & Format(vTotal, Style1))
+                PrintLine(iK, "")
                 cpd1.RenderBlockText(vbCr)
 
             End If
