@@ -611,10 +611,9 @@ Partial Public Class frmStarPrints
         iRow = grdData.MouseRow
         If iRow > 0 Then
             rtbDoc.Focus()
-            ' SendKeys treats braces and parentheses as special, so each is wrapped in braces to
-            ' be typed literally. Code 102 types "{Spec.col(102)} " at the caret in rtbDoc, which
-            ' is why rtbDoc takes focus first.
-            SendKeys.Send("{{}Spec.col{(}" + grdData.Cell(iRow, 0).Text.ToString + "{)}{}} ")
+            ' Code 102 puts "{Spec.col(102)} " at the caret in rtbDoc (Mono's SendKeys cannot type
+            ' braces), before the contents are saved below.
+            rtbDoc.SelectedText = "{Spec.col(" + grdData.Cell(iRow, 0).Text.ToString + ")} "
             grdDocs.Cell(iDocrow, 3).Text = rtbDoc.Rtf
             Call load_docdetails()
             Dim iDORLERA As New DORLERABase
@@ -632,10 +631,9 @@ Partial Public Class frmStarPrints
         iRow = grdTables.MouseRow
         If iRow > 0 Then
             rtbDoc.Focus()
-            ' Same escaping as for data fields, so code 91 types "{Spec.table(91)} ". Table codes
-            ' 101 to 104 overlap the course data codes, and only the col or table prefix tells
-            ' them apart.
-            SendKeys.Send("{{}Spec.table{(}" + grdTables.Cell(iRow, 0).Text.ToString + "{)}{}} ")
+            ' As for data fields, code 91 puts "{Spec.table(91)} ". Table codes 101 to 104 overlap
+            ' the course data codes, and only the col or table prefix tells them apart.
+            rtbDoc.SelectedText = "{Spec.table(" + grdTables.Cell(iRow, 0).Text.ToString + ")} "
             grdDocs.Cell(iDocrow, 3).Text = rtbDoc.Rtf
             Call load_docdetails()
             Dim iDORLERA As New DORLERABase
@@ -763,7 +761,8 @@ Partial Public Class frmStarPrints
 
     ''' <summary>
     ''' Shows the document in the preview below the design tools: its orientation, logo and text,
-    ''' merged with the first course or student, with the document preview tools above.
+    ''' merged with the first course or student, with the document preview tools (TabControl5,
+    ''' moved onto the preview page) above.
     ''' </summary>
     Private Sub display_doc()
         Dim oDA As New DORLERABase
@@ -789,6 +788,7 @@ Partial Public Class frmStarPrints
         cpd1.EndDoc()
         dt.Dispose()
         oDA.Dispose()
+        TabPage18.Controls.Add(TabControl5)
         TabControl2.SelectedIndex = 1
     End Sub
 
@@ -802,6 +802,7 @@ Partial Public Class frmStarPrints
         Call start_document()
         print_document(0, False)
         cpd1.EndDoc()
+        TabPage18.Controls.Add(TabControl5)
         TabControl2.SelectedIndex = 1
     End Sub
 
@@ -933,6 +934,8 @@ Partial Public Class frmStarPrints
         bDisplayingdoc = False
         bDisplayinglogo = False
         TabControl5.SelectedIndex = 0
+        TabPage17.Controls.Add(TabControl5)
+        TabControl5.BringToFront()
         TabControl2.SelectedIndex = 0
     End Sub
 
