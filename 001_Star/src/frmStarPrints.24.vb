@@ -229,6 +229,7 @@ Partial Public Class frmStarPrints
         s5.Height = 1
         TabControl5.ItemSize = s5
         TabControl5.SelectedIndex = 0
+        rtbDoc.Top = TabControl5.Bottom
         Panel12.BackColor = Color.Black
         Call load_fonts()
         Call load_design_documents()
@@ -367,7 +368,7 @@ Partial Public Class frmStarPrints
             ' The logo loads only when the file exists under sApppath. Otherwise picLogo keeps its
             ' previous image.
             If Not Dir(sApppath & "\" & txtLogo.Text) = "" Then
-                picLogo.Load(sApppath & "\" & txtLogo.Text)
+                picLogo.Load(System.IO.Path.Combine(sApppath, txtLogo.Text))
             End If
         End If
         iLogopos = Val(grdDocs.Cell(iRow, 5).Text)
@@ -1019,7 +1020,7 @@ Partial Public Class frmStarPrints
     End Sub
 
     Private Sub txtLogo_TextChanged(sender As Object, e As EventArgs) Handles txtLogo.TextChanged
-        If txtLogo.Text <> "" AndAlso Dir(sApppath & "\" & txtLogo.Text) <> "" Then picLogo.Load(sApppath & "\" & txtLogo.Text)
+        If txtLogo.Text <> "" AndAlso Dir(sApppath & "\" & txtLogo.Text) <> "" Then picLogo.Load(System.IO.Path.Combine(sApppath, txtLogo.Text))
         save_docfield(4, txtLogo.Text, "[Logo]")
         If bDisplayinglogo Then Call display_logo()
     End Sub
