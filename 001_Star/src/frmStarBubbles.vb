@@ -11,7 +11,7 @@ Public Class frmStarBubbles
     Private Style1 As String = "###0.00"
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
         sData = "Cancel"
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub frmStarBubbles_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -93,8 +93,8 @@ Public Class frmStarBubbles
         Dim Row As Integer = e.Row, Col As Integer = e.Col
         If Col = 1 And Row > 0 Then
             ' Negative amounts keep the text as typed.
-            If Val(grdCosts.Cell(Row, Col).Text) >= 0 Then
-                grdCosts.Cell(Row, Col).Text = Format(grdCosts.Cell(Row, Col).Text, Style1)
+            If Val(grdCosts.Cell(Row, Col).Text) >= 0 And grdCosts.Cell(Row, Col).Text <> "" Then
+                grdCosts.Cell(Row, Col).Text = Format(Val(grdCosts.Cell(Row, Col).Text), Style1)
             End If
             Call accumulate()
             lblTotal.Text = sBudget
@@ -133,7 +133,7 @@ Public Class frmStarBubbles
 
     Private Sub cmdProceed_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdProceed.Click
         accumulate()
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub cmdPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrint.Click

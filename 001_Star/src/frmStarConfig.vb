@@ -987,9 +987,10 @@ Partial Public Class frmStarConfig
     End Sub
 
     Private Sub grdWishes_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles grdWishes.MouseDown
-        If e.Button = MouseButtons.Right And grdWishes.MouseRow > 0 Then
+        Dim r As Integer = grdWishes.MouseRow
+        If e.Button = MouseButtons.Right And r > 0 Then
             If MsgBox("Delete this item?", MsgBoxStyle.YesNo) = vbYes Then
-                grdWishes.RemoveItem(grdWishes.MouseRow)
+                grdWishes.RemoveItem(r)
                 grdWishes_Leave(sender, e)
             End If
         End If
@@ -1013,16 +1014,16 @@ Partial Public Class frmStarConfig
         lblTotalbudget.Text = Format(b, style1)
         lblTotalCosts.Text = Format(c, style1)
         Label48.Text = Format(b - c, style1)
-        Label49.Text = IIf(b > 0, Format(100 * (b - c) / IIf(b > 0, b, 1), style1), "")
+        Label49.Text = If(b > 0, Format(100 * (b - c) / b, style1), "")
     End Sub
 
     Private Sub save_overheads()
         Dim k As Integer, s As String = "", d As String = ""
         For k = 0 To 7
-            s = s & "|" & IIf(txtC(k) Is Nothing, "", txtC(k).Text)
+            s = s & "|" & If(txtC(k) Is Nothing, "", txtC(k).Text)
         Next
         For Each k In New Integer() {1, 2, 4, 6, 7, 0, 3, 5}
-            d = d & "|" & IIf(txtD(k) Is Nothing, "", txtD(k).Text)
+            d = d & "|" & If(txtD(k) Is Nothing, "", txtD(k).Text)
         Next
         save_default("High_level_budgets", String.Join("|", sOverbud))
         show_overheads()
@@ -1072,7 +1073,7 @@ Partial Public Class frmStarConfig
 #Region "budgets and summary"
     Private Function show_bubbles(ByVal sCourse As String, ByVal k As Integer, ByVal sBudget As String, ByRef sData As String) As Boolean
         frmStarBubbles.sCourse = sCourse : frmStarBubbles.sCentre = sCentres(k)
-        frmStarBubbles.sBudget = sBudget : frmStarBubbles.sData = sData
+        frmStarBubbles.sBudget = Format(Val(sBudget), style1) : frmStarBubbles.sData = sData
         frmStarBubbles.display()
         frmStarBubbles.ShowDialog()
         If frmStarBubbles.sData = "Cancel" Then Return False
@@ -1217,7 +1218,7 @@ Partial Public Class frmStarConfig
         s(3) = "STAR Funding rolled over from previous year (B)|" & Format(b, style1) & Mid(s(3), 2)
         s(9) = "Total STAR funding available in year " & sYear & " (A + B)|" & Format(a + b, style1) & "|Total STAR Funding Expenditure (C)|" & Format(x, style1)
         s(10) = "||Leftover to be rolled over to next year - difference (A+B)-C|" & Format(a + b - x, style1)
-        s(11) = "||Percentage left over|" & Format(IIf(a + b = 0, 0, 100 * (a + b - x) / IIf(a + b = 0, 1, a + b)), style1)
+        s(11) = "||Percentage left over|" & If(a + b = 0, "0.00", Format(100 * (a + b - x) / (a + b), style1))
         grdReport.Cols = 5
         grdReport.Rows = 12
         grdReport.Column(0).Width = 0
