@@ -22,7 +22,7 @@ Partial Public Class frmStarConfig
     Dim sCentres() As String = {"Administration Costs", "Staffing Costs (School)", "Staffing Support", "Course Costs", "Material Costs", "Travel Costs", "Capital Costs", "Other Costs"}
     Dim sShort() As String = {"Admin", "Staff", "Support", "Course", "Materials", "Travel", "Capital", "Other"}
     Dim sBudcols() As String = {"[Admin budget]", "[Staff school budget]", "[Staff support budget]", "[Course budget]", "[Materials budget]", "[Travel budget]", "[Capital budget]", "[Other budget]"}
-    Dim sBubcols() As String = {"[Admin bubbles]", "[Staff bubbles]", "[StaffSupport bubbles]", "[Course bubbles]", "[Materials bubbles]", "[Travel bubbles]", "[Capital bubbles]", "[Other bubble]"}
+    Dim sBubcols() As String = {"[Admin bubbles]", "[Staff bubbles]", "[StaffSupport bubbles]", "[Course bubbles]", "[Materials bubbles]", "[Travel bubbles]", "[Capital bubbles]", "[Other bubbles]"}
 
     Private Sub clear_buttons()
         For Each b As Button In New Button() {cmdSummary, cmdBudgets, cmdOverheads, CmdIncome, cmdLinks, cmdUsers, cmdOther}
@@ -960,6 +960,7 @@ Partial Public Class frmStarConfig
         lblInc1.Text = "Budgets for " & sYear
         lblInc1.Visible = True
         grdBudgets.Visible = True
+        grdBudgets.BringToFront()
     End Sub
 
     Private Sub grdBudgets_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles grdBudgets.Click
@@ -1222,8 +1223,8 @@ Partial Public Class frmStarConfig
         grdReport.Cols = 5
         grdReport.Rows = 12
         grdReport.Column(0).Width = 0
-        grdReport.Column(1).Width = 250
-        grdReport.Column(2).Width = 75
+        grdReport.Column(1).Width = 270
+        grdReport.Column(2).Width = 65
         grdReport.Column(3).Width = 270
         For r = 0 To 11
             Dim p() As String = Split(s(r), "|")
