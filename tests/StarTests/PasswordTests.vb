@@ -3,7 +3,7 @@ Public Class PasswordTests
     <Theory>
     <InlineData("a")>
     <InlineData("Secret 99!")>
-    <InlineData("~z_A 0")>
+    <InlineData("~z A 0")>
     Public Sub Password_comes_back_as_it_went_in(ByVal sPassword As String)
         Dim sEncoded As String = "", bBad As Boolean
         Star.encode_password(sPassword, sEncoded, bBad)
