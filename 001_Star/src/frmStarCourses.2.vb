@@ -117,6 +117,7 @@ Partial Public Class frmStarCourses
                         dorleraC = New DORLERABase
                         dorleraC.save_course_unit(l, "[Course ID],[Code],[Version],[Level],[Credits],[Title],[Provider],[Location],[Domain],[Provider name]")
                         dorleraC.Dispose()
+                        grdStandards.Cell(iRow, 0).Text = l.ToString
 
                         dorleraL.Dispose()
                     End If
@@ -149,6 +150,105 @@ Partial Public Class frmStarCourses
         sDatain = grdStandards.Cell(iRow, iCol).Text
     End Sub
 
+
+    Private Sub cmdStandards_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdStandards.Click
+        Dim i, j As Integer
+        Dim dt As New DataTable
+        If currid <= 0 Then
+            MsgBox("No course selected")
+            Exit Sub
+        End If
+        TabControl1.SelectedIndex = 1
+        Dim dorleraL As New DORLERABase
+        dorleraL.OpenConnection()
+        dorleraL.SQL = "Select [Code],[Version],[Title],[Level],[Credits] from [Units] order by [Code],[Version]"
+        dorleraL.InitialiseCommand()
+        dorleraL.InitialiseDataAdapter()
+        dorleraL.FillDataTable(dt)
+        dorleraL.Dispose()
+        With grdSelStandards
+            .Range(1, 0, .Rows - 1, .Cols - 1).ClearAll()
+            .Rows = dt.Rows.Count + 1
+            pb2.Maximum = .Rows
+            For i = 1 To .Rows - 1
+                pb2.Value = i
+                For j = 0 To 4
+                    .Cell(i, j).Text = "" & dt.Rows(i - 1)(j)
+                Next
+                ' Standards already on the course are marked in the code column.
+                For j = 1 To grdStandards.Rows - 1
+                    If grdStandards.Cell(j, 1).Text = .Cell(i, 0).Text Then .Cell(i, 0).BackColor = Color.LightGreen
+                Next
+            Next
+        End With
+        pb2.Value = 0
+        If dt.Rows.Count = 0 Then MsgBox("No unit standards have been imported (see Utilities).")
+    End Sub
+
+    Private Sub grdSelStandards_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdSelStandards.Load
+        Dim i As Integer
+        With grdSelStandards
+            .Cols = 5
+            For i = 0 To 4
+                .Column(i).Width = Choose(i + 1, 50, 30, 300, 40, 45)
+                .Cell(0, i).Text = Choose(i + 1, "Code", "Ver", "Title", "Level", "Credits")
+            Next
+        End With
+    End Sub
+
+    Private Sub grdSelStandards_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdSelStandards.Click
+        Dim k As Integer = grdSelStandards.MouseRow
+        If k < 1 Then Exit Sub
+        ' A click chooses a standard (LightSkyBlue) for cmdAddStandards, a second click undoes it.
+        If grdSelStandards.Cell(k, 2).BackColor = Color.LightSkyBlue Then
+            grdSelStandards.Cell(k, 1).BackColor = Color.White
+            grdSelStandards.Cell(k, 2).BackColor = Color.White
+        Else
+            grdSelStandards.Cell(k, 1).BackColor = Color.LightSkyBlue
+            grdSelStandards.Cell(k, 2).BackColor = Color.LightSkyBlue
+        End If
+    End Sub
+
+    Private Sub cmdHide_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdHide.Click, Button4.Click
+        TabControl1.SelectedIndex = 0
+    End Sub
+
+    Private Sub Panel11_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel11.Resize
+        fit_panel(Panel11, grdSelStandards, New Control() {Label16, pb2}, cmdAddStandards, cmdHide)
+    End Sub
+
+    Private Sub grdStandards_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles grdStandards.MouseClick
+        Dim k As Integer = grdStandards.MouseRow
+        Dim j As Integer = grdStandards.MouseCol
+        iRowknown = k
+        ' The provider columns of a unit open the provider list; the choice comes back through
+        ' grdProviders_MouseClick.
+        If (j >= 6 And j <= 8) And k > 0 Then
+            If grdStandards.Cell(k, 1).Text <> "" Then
+                sFrom = "Standards"
+                load_providers()
+                TabControl1.SelectedIndex = 2
+            End If
+        End If
+    End Sub
+
+    Private Sub grdStandards_LeaveCell(ByVal Sender As Object, ByVal e As FlexCell.Grid.LeaveCellEventArgs) Handles grdStandards.LeaveCell
+        If grdStandards.Cell(e.Row, e.Col).Text = sDatain Then Exit Sub
+        ' Only the order of a saved unit (column 10) is typed in; anything else is put back.
+        If e.Col = 10 And Val(grdStandards.Cell(e.Row, 0).Text) > 0 Then
+            ReDim sUDetails(12)
+            sUDetails(12) = Val(grdStandards.Cell(e.Row, 10).Text).ToString
+            Dim dorleraU As New DORLERABase
+            dorleraU.save_course_unit(Val(grdStandards.Cell(e.Row, 0).Text), "[Sort order]")
+            dorleraU.Dispose()
+        Else
+            grdStandards.Cell(e.Row, e.Col).Text = sDatain
+        End If
+    End Sub
+
+    Private Sub grdOthers_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdOthers.Load
+        load_outcomes()
+    End Sub
 
     Private Sub Panel12_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Panel12.Paint
 
@@ -516,7 +616,7 @@ Partial Public Class frmStarCourses
                 dorlera1.OpenConnection()
                 ' Collects the IDs of results recorded against this assessment's code for this
                 ' course, skipping any that are already voided with 'X'.
-                dorlera1.SQL = "SELECT [Course Assessments].[Course ID], Results.Code, Results.ID FROM [Course Assessments] INNER JOIN Results ON [Course Assessments].Abbreviation = Results.Code WHERE ((([Course Assessments].[Course ID])='" & twinapostrophes(txtCode.Text) & "') AND ((Results.Code)='" & twinapostrophes(grdOthers.Cell(k, 1).Text) & "') AND ((Results.Result)<>'X'))"
+                dorlera1.SQL = "SELECT [Course Assessments].[Course ID], Results.Code, Results.ID FROM [Course Assessments] INNER JOIN Results ON [Course Assessments].Abbreviation = Results.Code WHERE ((([Course Assessments].[Course ID])='" & twinapostrophes(txtCode.Text) & "') AND ((Results.Code)='" & twinapostrophes(grdOthers.Cell(k, 2).Text) & "') AND ((Results.Result)<>'X'))"
                 dorlera1.InitialiseCommand()
                 dorlera1.InitialiseDataAdapter()
                 Dim dt As New DataTable

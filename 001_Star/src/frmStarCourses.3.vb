@@ -158,7 +158,7 @@ Partial Public Class frmStarCourses
             Dim dorlera0 = New DORLERABase
             dorlera0.update(sSQL)
             dorlera0.Dispose()
-            sSQL = "Delete * from [Course Assessments] where [Code] = '" & sCodeSafe & "'"
+            sSQL = "Delete * from [Course Assessments] where [Course ID] = '" & sCodeSafe & "'"
             Dim dorlera1 = New DORLERABase
             dorlera1.update(sSQL)
             dorlera1.Dispose()
@@ -416,7 +416,6 @@ Partial Public Class frmStarCourses
         End If
     End Sub
     Private Sub cmdAddOther_Click(sender As System.Object, e As System.EventArgs) Handles cmdAddOther.Click
-        Dim alist As New ArrayList
         Dim i As Integer
         frmStarpopups.sWhich = "Other Outcomes"
         frmStarpopups.setup()
@@ -431,7 +430,12 @@ Partial Public Class frmStarCourses
         ' Setting the default instance to Nothing means the next use of frmStarpopups gets a fresh
         ' form.
         frmStarpopups = Nothing
-
+        load_outcomes()
+    End Sub
+    ' Fills the other assessments' drop-down from the Defaults "Outcomes" list.
+    Private Sub load_outcomes()
+        Dim alist As New ArrayList
+        Dim i As Integer
         Dim sValues As String
         sValues = get_default("Outcomes")
         ' With no stored default, this fixed list supplies the outcome options.

@@ -3,6 +3,7 @@ Partial Public Class frmStarCourses
 
     Dim sDatain, sFillDate As String
     Dim bAdded As Boolean
+    Dim iStudentwidths() As Integer = {0, 0, 160, 40, 50, 90, 80, 80}
 
     Private Sub grdStudents_LeaveCell(ByVal Sender As Object, ByVal e As FlexCell.Grid.LeaveCellEventArgs) Handles grdStudents.LeaveCell
         Dim ash As String
@@ -436,6 +437,174 @@ Partial Public Class frmStarCourses
         End If
     End Sub
 
+    Private Sub frmStarCourses_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        load_courses()
+        clear_course()
+    End Sub
+
+    ' Puts the buttons 5 pixels above the panel's bottom, stacks the other controls upwards from
+    ' them and stretches cFill down to the lowest of those.
+    Private Sub fit_panel(ByVal pnl As Panel, ByVal cFill As Control, ByVal cStack() As Control, ByVal ParamArray cButtons() As Control)
+        Dim iTop As Integer = pnl.Height - cButtons(0).Height - 5
+        For Each c As Control In cButtons
+            c.Top = iTop
+        Next
+        For Each c As Control In cStack
+            iTop = iTop - c.Height - 4
+            c.Top = iTop
+            c.Width = Math.Max(20, pnl.Width - 2 * c.Left)
+        Next
+        cFill.Width = Math.Max(20, pnl.Width - 2 * cFill.Left)
+        cFill.Height = Math.Max(20, iTop - cFill.Top - 4)
+    End Sub
+
+    Private Sub Panel3_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel3.Resize
+        fit_panel(Panel3, grdCourses, New Control() {lblCancelled}, cmdAddcourse, cmdDuplicate, cmdDelcourse)
+    End Sub
+
+    Private Sub Panel2_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel2.Resize
+        fit_panel(Panel2, grdSelStudents, New Control() {lstSelStudents}, cmdSelect, cmdGoBack, cmdGoAway)
+    End Sub
+
+    Private Sub Panel4_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel4.Resize
+        fit_panel(Panel4, grdStudents, New Control() {}, cmdAttach1, Button8, Button9, cmdHideDates, cmdHideDetails, cmdPrintGrid, cmdUpdateResults, cmdReturn)
+    End Sub
+
+    Private Sub Panel1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel1.Resize
+        ' The standards and other assessments fill the space below the course's details.
+        TabControl3.SetBounds(0, Panel5.Height, Panel1.Width, Math.Max(20, Panel1.Height - Panel5.Height))
+    End Sub
+
+    Private Sub Panel5_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel5.Resize
+        lblKidcount.Left = Math.Max(cmdStandards.Right + 10, Panel5.Width - lblKidcount.Width - 10)
+    End Sub
+
+    Private Sub grdCourses_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles grdCourses.MouseClick
+        Dim iRow As Integer = grdCourses.MouseRow
+        If iRow > 0 Then
+            If grdCourses.Cell(iRow, 0).Text <> "" Then show_course(iRow)
+        End If
+    End Sub
+
+    Private Sub cmdAddcourse_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdAddcourse.Click
+        clear_course()
+        ' -999 marks a new course; it is saved once its title is entered.
+        currid = -999
+        TabControl2.SelectedIndex = 0
+        txtTitle.Focus()
+    End Sub
+
+    Private Sub txtTitle_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTitle.GotFocus, txtCode.GotFocus, txtStart.GotFocus, txtEnd.GotFocus, txtHours.GotFocus, txtComment.GotFocus, txtClasses.GotFocus, txtComment.Click, txtClasses.Click
+        ' Keeps the text as it was on entering the box, to tell whether it changed.
+        sDatain = sender.Text
+    End Sub
+
+    Private Sub txtTitle_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtTitle.KeyDown, txtCode.KeyDown, txtStart.KeyDown, txtEnd.KeyDown, txtHours.KeyDown
+        ' Enter or Down moves to the next box and Up to the one before; leaving a box saves it.
+        If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Up Then
+            Panel5.SelectNextControl(sender, e.KeyCode <> Keys.Up, True, False, False)
+            e.SuppressKeyPress = True
+        End If
+    End Sub
+
+    Private Sub txtTitle_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTitle.LostFocus
+        If txtTitle.Text = sDatain Then Exit Sub
+        If txtTitle.Text = "" Then
+            txtTitle.Text = sDatain
+            Exit Sub
+        End If
+        sDetails(2) = txtTitle.Text
+        Dim dorlera As New DORLERABase
+        If currid = -999 Then
+            ' A new course is saved with what has been entered so far.
+            sDetails(1) = txtCode.Text
+            sDetails(3) = "0"
+            dorlera.save_course(currid, "[Title],[Code],[Type],[Start],[End],[Hours],[Comment],[CMClasses],[RecResults],[AttRecord],[RecCert],[EntResults],[Invoiced]")
+        ElseIf currid > 0 Then
+            dorlera.save_course(currid, "[Title]")
+        End If
+        dorlera.Dispose()
+        sDatain = txtTitle.Text
+        sOldTitle = txtTitle.Text
+        load_courses()
+        If irowselected > 0 Then show_course(irowselected)
+    End Sub
+
+    Private Sub txtCode_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCode.LostFocus
+        If txtCode.Text = sDatain Or currid <= 0 Then Exit Sub
+        If Trim(txtCode.Text) = "" Or retrieve_field("Courses", "Code", "Code", txtCode.Text) <> "" Then
+            MsgBox("The code '" & txtCode.Text & "' is blank or used by another course")
+            txtCode.Text = sDatain
+            Exit Sub
+        End If
+        sDetails(1) = txtCode.Text
+        Dim dorlera As New DORLERABase
+        dorlera.save_course(currid, "[Code]")
+        dorlera.Dispose()
+        ' The course's units, assessments and students are kept under its code.
+        For Each sTable As String In New String() {"Course units", "Course Assessments", "Student courses"}
+            dorlera = New DORLERABase
+            dorlera.OpenConnection()
+            dorlera.SQL = "Update [" & sTable & "] set [Course ID] = ? where [Course ID] = ?"
+            dorlera.InitialiseCommand()
+            dorlera.Command.Parameters.AddWithValue("[Course ID]", txtCode.Text)
+            dorlera.Command.Parameters.AddWithValue("[Old ID]", sDatain)
+            dorlera.Command.ExecuteNonQuery()
+            dorlera.Dispose()
+        Next
+        sDatain = txtCode.Text
+        sOldcode = txtCode.Text
+        load_courses()
+        update_caption()
+    End Sub
+
+    ' Saves a course box that changed through save_course; a date that check_date refuses is put back.
+    Private Sub txtStart_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtStart.LostFocus, txtEnd.LostFocus, txtHours.LostFocus, txtHours.TextChanged, txtComment.TextChanged, txtClasses.TextChanged
+        Dim tBox As TextBox = sender
+        Dim i As Integer = Array.IndexOf(New TextBox() {txtStart, txtEnd, txtHours, txtComment, txtClasses}, tBox)
+        If bSetting Or tBox.Text = sDatain Then Exit Sub
+        If i < 2 And tBox.Text <> "" Then
+            If check_date(tBox.Text) = "" Then
+                tBox.Text = sDatain
+                Exit Sub
+            End If
+            tBox.Text = check_date(tBox.Text)
+        End If
+        sDatain = tBox.Text
+        sDetails(Choose(i + 1, 4, 5, 6, 7, 27)) = tBox.Text
+        If currid > 0 Then
+            Dim dorlera As New DORLERABase
+            dorlera.save_course(currid, Choose(i + 1, "[Start]", "[End]", "[Hours]", "[Comment]", "[CMClasses]"))
+            dorlera.Dispose()
+        End If
+    End Sub
+
+    Private Sub chkBools0_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkBools0.CheckedChanged, chkBools1.CheckedChanged, chkBools2.CheckedChanged, chkBools3.CheckedChanged, chkBools4.CheckedChanged
+        If bSetting Then Exit Sub
+        sDetails(22) = chkBools0.Checked.ToString
+        sDetails(23) = chkBools1.Checked.ToString
+        sDetails(24) = chkBools2.Checked.ToString
+        sDetails(25) = chkBools3.Checked.ToString
+        sDetails(31) = chkBools4.Checked.ToString
+        If currid > 0 Then
+            Dim dorlera As New DORLERABase
+            dorlera.save_course(currid, "[RecResults],[AttRecord],[RecCert],[EntResults],[Invoiced]")
+            dorlera.Dispose()
+        End If
+    End Sub
+
+    Private Sub optCurrent_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optCurrent.CheckedChanged, optCancelled.CheckedChanged
+        If bSetting Or Not sender.Checked Then Exit Sub
+        ' [Type] is 0 for a current course and 1 for a cancelled one.
+        sDetails(3) = IIf(optCancelled.Checked, "1", "0")
+        If currid > 0 Then
+            Dim dorlera As New DORLERABase
+            dorlera.save_course(currid, "[Type]")
+            dorlera.Dispose()
+            load_courses()
+        End If
+    End Sub
+
     Private Sub load_courses()
         Dim X As Integer
         Dim dt As New DataTable
@@ -449,6 +618,7 @@ Partial Public Class frmStarCourses
             .Cell(0, 1).Text = "Code"
             .Cell(0, 2).Text = "Title"
             .Rows = 1
+            irowselected = -1
             dorlera.OpenConnection()
             dorlera.SQL = "Select [ID],[Code],[Title],[Type] from [Courses] order by [Title], [Code]"
             dorlera.InitialiseCommand()
@@ -550,6 +720,7 @@ Partial Public Class frmStarCourses
             If Val(grdStudents.Cell(i, 0).Text) > 0 Then n = n + 1
         Next
         lblKidcount.Text = "Students : " & n
+        lblStudents0.Text = txtTitle.Text & " (" & txtCode.Text & ")"
         If txtTitle.Text = "" Then
             Me.Text = "Courses"
         Else
@@ -602,7 +773,6 @@ Partial Public Class frmStarCourses
         Dim i, j As Integer
         Dim sType As String = "A/N/M/X/Y"
         Dim sHead() As String = {"", "", "Student", "Year", "Gender", "Ethnicity", "NSID", "DOB"}
-        Dim iWidth() As Integer = {0, 0, 160, 40, 50, 90, 80, 80}
         If sLeft(LCase(sSitename), 6) = "oakdal" Then sType = "A/N/M/E/X/Y"
         With grdStudents
             .Range(0, 0, .Rows - 1, .Cols - 1).ClearAll()
@@ -610,7 +780,7 @@ Partial Public Class frmStarCourses
             .Rows = 3
             For i = 0 To 7
                 .Cell(0, i).Text = sHead(i)
-                .Column(i).Width = iWidth(i)
+                .Column(i).Width = iStudentwidths(i)
                 If i > 2 And cmdHideDetails.Text = "Show Details" Then .Column(i).Width = 0
             Next
             For j = 1 To grdStandards.Rows - 1
@@ -685,6 +855,197 @@ Partial Public Class frmStarCourses
             Next
         End With
         update_caption()
+    End Sub
+
+    Private Sub cmdViewstudents_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdViewstudents.Click
+        If txtTitle.Text = "" Then
+            MsgBox("No course selected")
+            Exit Sub
+        End If
+        TabControl2.SelectedIndex = 1
+    End Sub
+
+    Private Sub cmdReturn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdReturn.Click
+        TabControl2.SelectedIndex = 0
+    End Sub
+
+    Private Sub cmdUpdateResults_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdUpdateResults.Click
+        display_students()
+    End Sub
+
+    Private Sub grdStudents_RowColChange(ByVal Sender As System.Object, ByVal e As FlexCell.Grid.RowColChangeEventArgs) Handles grdStudents.RowColChange
+        ' Keeps the cell text as it was on entering the cell, for LeaveCell.
+        sDatain = grdStudents.Cell(e.Row, e.Col).Text
+    End Sub
+
+    Private Sub cmdHideDates_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdHideDates.Click
+        Dim i As Integer
+        If cmdHideDates.Text = "Hide Dates" Then cmdHideDates.Text = "Show Dates" Else cmdHideDates.Text = "Hide Dates"
+        ' Date columns are 9, 11, ...; a date is shown again only beside a result column on view.
+        For i = 9 To grdStudents.Cols - 2 Step 2
+            If cmdHideDates.Text = "Show Dates" Then
+                grdStudents.Column(i).Width = 0
+            ElseIf grdStudents.Column(i - 1).Width > 20 Then
+                grdStudents.Column(i).Width = 80
+            End If
+        Next
+    End Sub
+
+    Private Sub cmdHideDetails_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdHideDetails.Click
+        Dim i As Integer
+        If cmdHideDetails.Text = "Hide Details" Then cmdHideDetails.Text = "Show Details" Else cmdHideDetails.Text = "Hide Details"
+        For i = 3 To 7
+            grdStudents.Column(i).Width = IIf(cmdHideDetails.Text = "Show Details", 0, iStudentwidths(i))
+        Next
+    End Sub
+
+    ' The school's students, from selbetor.csv (KAMAR or The Edge) or MUSAC's cm.mdb as the
+    ' Defaults CMPath says, go into lstHold as "ID|Family|First names|Year|Gender|Ethnicity|NSID|DOB".
+    Private Sub load_school_students()
+        Dim i As Integer
+        Dim sLine As String
+        Dim s() As String
+        Dim sPath As String = get_default("CMPath")
+        lstHold.Items.Clear()
+        If sPath = "KAMAR" Or sPath = "The Edge" Then
+            If Dir(sApppath & "\selbetor.csv") = "" Then
+                MsgBox("The export file 'selbetor.csv' cannot be found in the star folder.")
+                Exit Sub
+            End If
+            ' Student lines: S,ID,NSID,Family name,First names,Year,DOB,...,13 age,14 gender,15 ethnicity
+            i = FreeFile()
+            FileOpen(i, sApppath & "\selbetor.csv", OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
+            Do Until EOF(i)
+                sLine = sTidy(LineInput(i) & ",")
+                s = Split(sLine, ",")
+                If s(0) = "S" And s.Length > 15 Then lstHold.Items.Add(s(1) & "|" & s(3) & "|" & s(4) & "|" & s(5) & "|" & s(13) & "|" & s(14) & "|" & s(2) & "|" & s(6))
+            Loop
+            FileClose(i)
+        ElseIf sPath <> "" And sPath <> "Neither" And sPath <> "Not using CM" Then
+            ' MUSAC keeps one row per student: names, NSID and DOB in Cells1, the year level in
+            ' Cells0 and gender and ethnicity as Enumerated entries in Cells4.
+            Dim dt As New DataTable
+            Dim cn As New System.Data.OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & sPath & "\cm.mdb;Jet OLEDB:Database Password=YOUR_MUSAC_PASSWORD")
+            Dim da As New System.Data.OleDb.OleDbDataAdapter
+            da.SelectCommand = New System.Data.OleDb.OleDbCommand("SELECT [Row] FROM [Cells1] WHERE [Col] = 1", cn)
+            da.Fill(dt)
+            da.Dispose()
+            cn.Dispose()
+            lblLoading.Visible = True
+            pb1.Maximum = dt.Rows.Count + 1
+            For i = 0 To dt.Rows.Count - 1
+                pb1.Value = i + 1
+                Dim r As Long = Val("" & dt.Rows(i)(0))
+                lstHold.Items.Add(r & "|" & retrievexMUSAC(1, 1, r, "cm.mdb") & "|" & retrievexMUSAC(2, 1, r, "cm.mdb") & "|" & retrievexMUSAC(17, 0, r, "cm.mdb") & "|" _
+                    & retrievexMUSAC(22, 4, r, "cm.mdb") & "|" & retrievexMUSAC(244, 4, r, "cm.mdb") & "|" & retrievexMUSAC(3, 1, r, "cm.mdb") & "|" & retrievexMUSAC(4, 1, r, "cm.mdb"))
+            Next
+            lblLoading.Visible = False
+            pb1.Value = 0
+        Else
+            MsgBox("No student management system is set in Configuration (Defaults CMPath).")
+        End If
+    End Sub
+
+    ' Fills grdSelStudents from lstHold with the students of the ticked years (all when none is ticked).
+    Private Sub show_school_students()
+        Dim i, j As Integer
+        Dim s() As String
+        Dim sYears As String = ""
+        Dim chks() As CheckBox = {chk9, chk10, chk11, chk12, chk13, chk14}
+        For i = 0 To 5
+            If chks(i).Checked Then sYears = sYears & "|" & (i + 9) & "|"
+        Next
+        lstSelStudents.Items.Clear()
+        With grdSelStudents
+            .Range(0, 0, .Rows - 1, .Cols - 1).ClearAll()
+            .Cols = 8
+            .Rows = 1
+            For i = 0 To 7
+                .Column(i).Width = iStudentwidths(i)
+                .Cell(0, i).Text = Choose(i + 1, "ID", "", "Student", "Year", "Gender", "Ethnicity", "NSID", "DOB")
+            Next
+            .Column(1).Width = 0
+            For Each sItem As String In lstHold.Items
+                s = Split(sItem, "|")
+                If sYears = "" Or InStr(sYears, "|" & Val(s(3)) & "|") > 0 Then
+                    .Rows = .Rows + 1
+                    .Cell(.Rows - 1, 0).Text = s(0)
+                    .Cell(.Rows - 1, 2).Text = s(1) & ", " & s(2)
+                    For j = 3 To 7
+                        .Cell(.Rows - 1, j).Text = s(j)
+                    Next
+                End If
+            Next
+        End With
+    End Sub
+
+    Private Sub cmdAttach0_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdAttach0.Click, cmdAttach1.Click
+        If currid <= 0 Then
+            MsgBox("No course selected")
+            Exit Sub
+        End If
+        TabControl2.SelectedIndex = 0
+        TabControl1.SelectedIndex = 3
+        If lstHold.Items.Count = 0 Then load_school_students()
+        show_school_students()
+    End Sub
+
+    Private Sub chk9_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk9.CheckedChanged, chk10.CheckedChanged, chk11.CheckedChanged, chk12.CheckedChanged, chk13.CheckedChanged, chk14.CheckedChanged
+        show_school_students()
+    End Sub
+
+    Private Sub grdSelStudents_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdSelStudents.Click
+        Dim k As Integer = grdSelStudents.MouseRow
+        If k < 1 Then Exit Sub
+        ' A chosen student is shown LightSkyBlue and listed in lstSelStudents; a second click undoes it.
+        If grdSelStudents.Cell(k, 2).BackColor = Color.LightSkyBlue Then
+            grdSelStudents.Cell(k, 2).BackColor = Color.White
+            lstSelStudents.Items.Remove(grdSelStudents.Cell(k, 2).Text)
+        Else
+            grdSelStudents.Cell(k, 2).BackColor = Color.LightSkyBlue
+            lstSelStudents.Items.Add(grdSelStudents.Cell(k, 2).Text)
+        End If
+    End Sub
+
+    Private Sub cmdSelect_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSelect.Click
+        Dim i, j As Integer
+        Dim l As Long
+        Dim bOn As Boolean
+        For i = 1 To grdSelStudents.Rows - 1
+            If grdSelStudents.Cell(i, 2).BackColor = Color.LightSkyBlue Then
+                bOn = False
+                For j = 3 To grdStudents.Rows - 1
+                    If grdStudents.Cell(j, 1).Text = grdSelStudents.Cell(i, 0).Text Then bOn = True
+                Next
+                If Not bOn Then
+                    ReDim sSDetails(12)
+                    ' A student with no ID gets one below 1000 from save_enrolment.
+                    sSDetails(1) = "" & Val(grdSelStudents.Cell(i, 0).Text)
+                    sSDetails(2) = txtCode.Text
+                    j = InStr(grdSelStudents.Cell(i, 2).Text, ",")
+                    sSDetails(3) = sLeft(grdSelStudents.Cell(i, 2).Text, j - 1)
+                    sSDetails(4) = Trim(sRight(grdSelStudents.Cell(i, 2).Text, Len(grdSelStudents.Cell(i, 2).Text) - j))
+                    For j = 3 To 7
+                        sSDetails(j + 2) = grdSelStudents.Cell(i, j).Text
+                    Next
+                    l = -999
+                    Dim WDAl As New DORLERABase
+                    WDAl.save_enrolment(l, "")
+                    WDAl.Dispose()
+                End If
+                grdSelStudents.Cell(i, 2).BackColor = Color.White
+            End If
+        Next
+        lstSelStudents.Items.Clear()
+        display_students()
+    End Sub
+
+    Private Sub cmdGoBack_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdGoBack.Click
+        TabControl1.SelectedIndex = 0
+    End Sub
+
+    Private Sub cmdGoAway_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdGoAway.Click
+        show_school_students()
     End Sub
 
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
