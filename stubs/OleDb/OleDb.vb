@@ -5,9 +5,6 @@
 Namespace Global.System.Data.OleDb
 
     Public Enum OleDbType
-        [Integer] = 3
-        [Boolean] = 11
-        [Date] = 7
         VarWChar = 202
     End Enum
 
@@ -19,14 +16,13 @@ Namespace Global.System.Data.OleDb
     End Class
 
     Public Class OleDbParameter
-        Public ParameterName As String
         Public Value As Object
     End Class
 
     Public Class OleDbParameterCollection
         Friend ReadOnly Items As New List(Of OleDbParameter)
         Public Function AddWithValue(ByVal name As String, ByVal value As Object) As OleDbParameter
-            Dim p As New OleDbParameter With {.ParameterName = name, .Value = value}
+            Dim p As New OleDbParameter With {.Value = value}
             Items.Add(p)
             Return p
         End Function
@@ -136,9 +132,10 @@ Namespace Global.System.Data.OleDb
 
         ' Runs one statement: fills dt when given, else returns the rows changed (-1 for a SELECT).
         Friend Function Run(ByVal cmd As OleDbCommand, ByVal dt As DataTable) As Integer
-            Dim sSql As String = Translate(cmd.CommandText)
-            Using cn As Mono.Data.Sqlite.SqliteConnection = Connect(cmd.Connection.File), cm As New Mono.Data.Sqlite.SqliteCommand(sSql, cn)
+            Using cn As Mono.Data.Sqlite.SqliteConnection = Connect(cmd.Connection.File), cm As Mono.Data.Sqlite.SqliteCommand = cn.CreateCommand()
                 Try
+                    Dim sSql As String = Translate(cmd.CommandText)
+                    cm.CommandText = sSql
                     For i As Integer = 0 To cmd.Parameters.Items.Count - 1
                         Dim v As Object = cmd.Parameters.Items(i).Value
                         If TypeOf v Is Double AndAlso CDbl(v) = Math.Floor(CDbl(v)) AndAlso Math.Abs(CDbl(v)) < 1.0E+15 Then v = CLng(v)
@@ -162,7 +159,7 @@ Namespace Global.System.Data.OleDb
                         Return -1
                     End If
                     Return cm.ExecuteNonQuery()
-                Catch ex As Mono.Data.Sqlite.SqliteException
+                Catch ex As Exception
                     Throw New OleDbException(ex.Message, ex)
                 End Try
             End Using
@@ -230,7 +227,9 @@ Namespace Global.System.Data.OleDb
             For Each m As Text.RegularExpressions.Match In Text.RegularExpressions.Regex.Matches(sSql, "'(?:[^']|'')*'|""(?:[^""]|"""")*""|\[[^\]]*\]|#[^#]*#|[^'""\[#]+|.")
                 Dim s As String = m.Value
                 Select Case s(0)
-                    Case "'"c, "["c
+                    Case "'"c
+                        If Text.RegularExpressions.Regex.IsMatch(sb.ToString, "\bLIKE\s*$", RX) Then s = s.Replace("*", "%").Replace("?", "_")
+                    Case "["c
                     Case """"c
                         s = "'" & s.Substring(1, s.Length - 2).Replace("""""", """").Replace("'", "''") & "'"
                     Case "#"c
