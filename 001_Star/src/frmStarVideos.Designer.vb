@@ -44,6 +44,7 @@ Partial Class frmStarVideos
         Me.lstVideos.Location = New System.Drawing.Point(20, 42)
         Me.lstVideos.Name = "lstVideos"
         Me.lstVideos.Size = New System.Drawing.Size(500, 404)
+        Me.lstVideos.Sorted = True
         Me.lstVideos.TabIndex = 1
         '
         'frmStarVideos
