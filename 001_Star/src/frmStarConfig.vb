@@ -649,6 +649,7 @@ Partial Public Class frmStarConfig
         pnlVersion.Top = (Me.Height - pnlVersion.Height) / 2
         Application.DoEvents()
         pnlVersion.Visible = True
+        pnlVersion.BringToFront()
         Me.Refresh()
 
         Dim sStar As String = ""
