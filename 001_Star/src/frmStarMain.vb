@@ -32,7 +32,7 @@ Public Class frmStarMain
         Dim sAvcreds As String
         Dim sfilename As String
         Dim idig As Integer
-        sYear = sRight(lblYear.Text, 4)
+        sYear = sDefault_year
         cmdDownload.Enabled = True
         cmdSkip.Enabled = True
         sCMPath = [get_default]("CMPath")
