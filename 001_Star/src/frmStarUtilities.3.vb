@@ -258,7 +258,7 @@ Partial Public Class frmStarUtilities
                 oDR = oDT.Rows(i)
                 If "" & oDR(4).ToString <> "" Then
                     If IsDate(oDR(4)) Then
-                        s = "Update [Courses] SET [Start] = #" & CDate(Update_date(CDate(oDR(4)))) & "# WHERE [Code] = '" & oDR(1) & "'"
+                        s = "Update [Courses] SET [Start] = #" & Format(CDate(Update_date(CDate(oDR(4)))), "yyyy-MM-dd") & "# WHERE [Code] = '" & oDR(1) & "'"
                         Dim oDA23 As New DORLERABase
                         oDA23.update(s)
                         oDA23.Dispose()
@@ -266,7 +266,7 @@ Partial Public Class frmStarUtilities
                 End If
                 If "" & oDR(5).ToString <> "" Then
                     If IsDate(oDR(5)) Then
-                        s = "Update [Courses] SET [End] = #" & CDate(Update_date(CDate(oDR(5)))) & "# WHERE [Code] = '" & oDR(1) & "'"
+                        s = "Update [Courses] SET [End] = #" & Format(CDate(Update_date(CDate(oDR(5)))), "yyyy-MM-dd") & "# WHERE [Code] = '" & oDR(1) & "'"
                         Dim oDA24 As New DORLERABase
                         oDA24.update(s)
                         oDA24.Dispose()
@@ -493,7 +493,7 @@ Partial Public Class frmStarUtilities
                     End If
 
                     If chkKamar.Checked Then
-                        zip.AddFile(sApppath & "\SELBETOR.CSV")
+                        zip.AddFile(sApppath & "\selbetor.csv")
                     End If
 
                     zip.Save(sApppath & "\" & sSitename & ".zip")

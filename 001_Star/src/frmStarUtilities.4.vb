@@ -425,13 +425,13 @@ nextrecord:
                         grdCheck.Rows = grdCheck.Rows + 1
                         grdCheck.Cell(grdCheck.Rows - 1, 0).Text = "     " & dtUnits.Rows(j)(2) & " " & dtUnits.Rows(j)(3) & " " & dtUnits.Rows(j)(6)
                         grdCheck.Cell(grdCheck.Rows - 1, 1).Text = dtUnits.Rows(j)(9)
-                        If InStr(sExclusions, "|" & dtUnits.Rows(j)(6) & "|") = 0 Then
+                        If InStr(sExclusions, "|" & dtUnits.Rows(j)(9) & "|") = 0 Then
                             grdCheck.Cell(grdCheck.Rows - 1, 4).Text = "OK"
                         Else
                             grdCheck.Cell(grdCheck.Rows - 1, 4).Text = "Excluded"
                             iCount = iCount + 1
                         End If
-                        grdCheck.Cell(grdCheck.Rows - 1, 2).Text = "" & dtUnits.Rows(j)(0)
+                        grdCheck.Cell(grdCheck.Rows - 1, 2).Text = "" & dtUnits.Rows(j)(1)
                         grdCheck.Cell(grdCheck.Rows - 1, 3).Text = "" & dtUnits.Rows(j)(2)
                     Next
                 End If
