@@ -1017,6 +1017,7 @@ Partial Public Class frmStarPrints
             End If
             txtLogo.Text = System.IO.Path.GetFileName(ofd1.FileName)
         End If
+        ofd1.Filter = ""
     End Sub
 
     Private Sub txtLogo_TextChanged(sender As Object, e As EventArgs) Handles txtLogo.TextChanged
