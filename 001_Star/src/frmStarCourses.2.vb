@@ -233,16 +233,13 @@ Partial Public Class frmStarCourses
     End Sub
 
     Private Sub grdStandards_LeaveCell(ByVal Sender As Object, ByVal e As FlexCell.Grid.LeaveCellEventArgs) Handles grdStandards.LeaveCell
-        If grdStandards.Cell(e.Row, e.Col).Text = sDatain Then Exit Sub
-        ' Only the order of a saved unit (column 10) is typed in; anything else is put back.
-        If e.Col = 10 And Val(grdStandards.Cell(e.Row, 0).Text) > 0 Then
+        ' The order of a saved unit (column 10) is the one column typed in and saved.
+        If e.Col = 10 And Val(grdStandards.Cell(e.Row, 0).Text) > 0 And grdStandards.Cell(e.Row, e.Col).Text <> sDatain Then
             ReDim sUDetails(12)
             sUDetails(12) = Val(grdStandards.Cell(e.Row, 10).Text).ToString
             Dim dorleraU As New DORLERABase
             dorleraU.save_course_unit(Val(grdStandards.Cell(e.Row, 0).Text), "[Sort order]")
             dorleraU.Dispose()
-        Else
-            grdStandards.Cell(e.Row, e.Col).Text = sDatain
         End If
     End Sub
 

@@ -131,6 +131,8 @@ Partial Public Class frmStarCourses
         ' course list is reloaded.
         currid = Val(sDetails(0))
         sOldTitle = sDetails(2)
+        ' The copy is shown from the database, so its grids hold its own rows.
+        If irowselected > 0 Then show_course(irowselected)
         MsgBox("A new code has been automatically allocated to the new course." & Chr(13) _
                & "You might wish to change it." & Chr(13) & "This also applies to any 'Other Assessments' involved in the copy.")
     End Sub

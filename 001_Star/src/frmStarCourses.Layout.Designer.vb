@@ -259,6 +259,7 @@ Partial Class frmStarCourses
         Me.SplitContainer1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.SplitContainer1.FixedPanel = System.Windows.Forms.FixedPanel.Panel1
         Me.SplitContainer1.Name = "SplitContainer1"
+        Me.SplitContainer1.Size = New System.Drawing.Size(1092, 674)
         Me.SplitContainer1.SplitterDistance = 320
         Me.SplitContainer1.TabIndex = 0
         '
@@ -335,23 +336,23 @@ Partial Class frmStarCourses
         '
         Me.cmdAddcourse.Location = New System.Drawing.Point(5, 540)
         Me.cmdAddcourse.Name = "cmdAddcourse"
-        Me.cmdAddcourse.Size = New System.Drawing.Size(95, 28)
+        Me.cmdAddcourse.Size = New System.Drawing.Size(90, 28)
         Me.cmdAddcourse.TabIndex = 3
         Me.cmdAddcourse.Text = "Add course"
         Me.cmdAddcourse.UseVisualStyleBackColor = True
         '
         'cmdDuplicate
         '
-        Me.cmdDuplicate.Location = New System.Drawing.Point(105, 540)
+        Me.cmdDuplicate.Location = New System.Drawing.Point(100, 540)
         Me.cmdDuplicate.Name = "cmdDuplicate"
-        Me.cmdDuplicate.Size = New System.Drawing.Size(95, 28)
+        Me.cmdDuplicate.Size = New System.Drawing.Size(90, 28)
         Me.cmdDuplicate.TabIndex = 4
         Me.cmdDuplicate.Text = "Duplicate"
         Me.cmdDuplicate.UseVisualStyleBackColor = True
         '
         'cmdDelcourse
         '
-        Me.cmdDelcourse.Location = New System.Drawing.Point(205, 540)
+        Me.cmdDelcourse.Location = New System.Drawing.Point(195, 540)
         Me.cmdDelcourse.Name = "cmdDelcourse"
         Me.cmdDelcourse.Size = New System.Drawing.Size(100, 28)
         Me.cmdDelcourse.TabIndex = 5
@@ -520,49 +521,49 @@ Partial Class frmStarCourses
         '
         'chk9
         '
-        Me.chk9.Location = New System.Drawing.Point(50, 28)
+        Me.chk9.Location = New System.Drawing.Point(48, 28)
         Me.chk9.Name = "chk9"
-        Me.chk9.Size = New System.Drawing.Size(42, 22)
+        Me.chk9.Size = New System.Drawing.Size(40, 22)
         Me.chk9.TabIndex = 2
         Me.chk9.Text = "9"
         '
         'chk10
         '
-        Me.chk10.Location = New System.Drawing.Point(92, 28)
+        Me.chk10.Location = New System.Drawing.Point(88, 28)
         Me.chk10.Name = "chk10"
-        Me.chk10.Size = New System.Drawing.Size(42, 22)
+        Me.chk10.Size = New System.Drawing.Size(40, 22)
         Me.chk10.TabIndex = 3
         Me.chk10.Text = "10"
         '
         'chk11
         '
-        Me.chk11.Location = New System.Drawing.Point(134, 28)
+        Me.chk11.Location = New System.Drawing.Point(128, 28)
         Me.chk11.Name = "chk11"
-        Me.chk11.Size = New System.Drawing.Size(42, 22)
+        Me.chk11.Size = New System.Drawing.Size(40, 22)
         Me.chk11.TabIndex = 4
         Me.chk11.Text = "11"
         '
         'chk12
         '
-        Me.chk12.Location = New System.Drawing.Point(176, 28)
+        Me.chk12.Location = New System.Drawing.Point(168, 28)
         Me.chk12.Name = "chk12"
-        Me.chk12.Size = New System.Drawing.Size(42, 22)
+        Me.chk12.Size = New System.Drawing.Size(40, 22)
         Me.chk12.TabIndex = 5
         Me.chk12.Text = "12"
         '
         'chk13
         '
-        Me.chk13.Location = New System.Drawing.Point(218, 28)
+        Me.chk13.Location = New System.Drawing.Point(208, 28)
         Me.chk13.Name = "chk13"
-        Me.chk13.Size = New System.Drawing.Size(42, 22)
+        Me.chk13.Size = New System.Drawing.Size(40, 22)
         Me.chk13.TabIndex = 6
         Me.chk13.Text = "13"
         '
         'chk14
         '
-        Me.chk14.Location = New System.Drawing.Point(260, 28)
+        Me.chk14.Location = New System.Drawing.Point(248, 28)
         Me.chk14.Name = "chk14"
-        Me.chk14.Size = New System.Drawing.Size(42, 22)
+        Me.chk14.Size = New System.Drawing.Size(40, 22)
         Me.chk14.TabIndex = 7
         Me.chk14.Text = "14"
         '
@@ -600,14 +601,14 @@ Partial Class frmStarCourses
         '
         Me.cmdSelect.Location = New System.Drawing.Point(5, 540)
         Me.cmdSelect.Name = "cmdSelect"
-        Me.cmdSelect.Size = New System.Drawing.Size(140, 28)
+        Me.cmdSelect.Size = New System.Drawing.Size(130, 28)
         Me.cmdSelect.TabIndex = 12
         Me.cmdSelect.Text = "Attach to course"
         Me.cmdSelect.UseVisualStyleBackColor = True
         '
         'cmdGoBack
         '
-        Me.cmdGoBack.Location = New System.Drawing.Point(150, 540)
+        Me.cmdGoBack.Location = New System.Drawing.Point(140, 540)
         Me.cmdGoBack.Name = "cmdGoBack"
         Me.cmdGoBack.Size = New System.Drawing.Size(75, 28)
         Me.cmdGoBack.TabIndex = 13
@@ -616,7 +617,7 @@ Partial Class frmStarCourses
         '
         'cmdGoAway
         '
-        Me.cmdGoAway.Location = New System.Drawing.Point(230, 540)
+        Me.cmdGoAway.Location = New System.Drawing.Point(220, 540)
         Me.cmdGoAway.Name = "cmdGoAway"
         Me.cmdGoAway.Size = New System.Drawing.Size(75, 28)
         Me.cmdGoAway.TabIndex = 14
@@ -695,12 +696,12 @@ Partial Class frmStarCourses
         Me.txtTitle.Location = New System.Drawing.Point(80, 8)
         Me.txtTitle.MaxLength = 50
         Me.txtTitle.Name = "txtTitle"
-        Me.txtTitle.Size = New System.Drawing.Size(320, 20)
+        Me.txtTitle.Size = New System.Drawing.Size(260, 20)
         Me.txtTitle.TabIndex = 0
         '
         'Label3
         '
-        Me.Label3.Location = New System.Drawing.Point(410, 10)
+        Me.Label3.Location = New System.Drawing.Point(350, 10)
         Me.Label3.Name = "Label3"
         Me.Label3.Size = New System.Drawing.Size(40, 20)
         Me.Label3.TabIndex = 12
@@ -708,10 +709,10 @@ Partial Class frmStarCourses
         '
         'txtCode
         '
-        Me.txtCode.Location = New System.Drawing.Point(455, 8)
+        Me.txtCode.Location = New System.Drawing.Point(390, 8)
         Me.txtCode.MaxLength = 9
         Me.txtCode.Name = "txtCode"
-        Me.txtCode.Size = New System.Drawing.Size(80, 20)
+        Me.txtCode.Size = New System.Drawing.Size(70, 20)
         Me.txtCode.TabIndex = 1
         '
         'Label4
@@ -772,7 +773,7 @@ Partial Class frmStarCourses
         Me.txtComment.Location = New System.Drawing.Point(80, 60)
         Me.txtComment.Multiline = True
         Me.txtComment.Name = "txtComment"
-        Me.txtComment.Size = New System.Drawing.Size(455, 40)
+        Me.txtComment.Size = New System.Drawing.Size(380, 40)
         Me.txtComment.TabIndex = 5
         '
         'Label8
@@ -787,16 +788,16 @@ Partial Class frmStarCourses
         '
         Me.txtClasses.Location = New System.Drawing.Point(80, 106)
         Me.txtClasses.Name = "txtClasses"
-        Me.txtClasses.Size = New System.Drawing.Size(455, 20)
+        Me.txtClasses.Size = New System.Drawing.Size(380, 20)
         Me.txtClasses.TabIndex = 6
         '
         'Panel6
         '
         Me.Panel6.Controls.Add(Me.optCancelled)
         Me.Panel6.Controls.Add(Me.optCurrent)
-        Me.Panel6.Location = New System.Drawing.Point(550, 4)
+        Me.Panel6.Location = New System.Drawing.Point(470, 4)
         Me.Panel6.Name = "Panel6"
-        Me.Panel6.Size = New System.Drawing.Size(110, 50)
+        Me.Panel6.Size = New System.Drawing.Size(100, 50)
         Me.Panel6.TabIndex = 24
         '
         'optCurrent
@@ -818,49 +819,49 @@ Partial Class frmStarCourses
         '
         'Label9
         '
-        Me.Label9.Location = New System.Drawing.Point(670, 6)
+        Me.Label9.Location = New System.Drawing.Point(580, 6)
         Me.Label9.Name = "Label9"
-        Me.Label9.Size = New System.Drawing.Size(150, 18)
+        Me.Label9.Size = New System.Drawing.Size(140, 18)
         Me.Label9.TabIndex = 25
         Me.Label9.Text = "Course progress:"
         '
         'chkBools0
         '
-        Me.chkBools0.Location = New System.Drawing.Point(670, 24)
+        Me.chkBools0.Location = New System.Drawing.Point(580, 24)
         Me.chkBools0.Name = "chkBools0"
-        Me.chkBools0.Size = New System.Drawing.Size(150, 20)
+        Me.chkBools0.Size = New System.Drawing.Size(140, 20)
         Me.chkBools0.TabIndex = 26
         Me.chkBools0.Text = "Results recorded"
         '
         'chkBools1
         '
-        Me.chkBools1.Location = New System.Drawing.Point(670, 44)
+        Me.chkBools1.Location = New System.Drawing.Point(580, 44)
         Me.chkBools1.Name = "chkBools1"
-        Me.chkBools1.Size = New System.Drawing.Size(150, 20)
+        Me.chkBools1.Size = New System.Drawing.Size(140, 20)
         Me.chkBools1.TabIndex = 27
         Me.chkBools1.Text = "Attendance record"
         '
         'chkBools2
         '
-        Me.chkBools2.Location = New System.Drawing.Point(670, 64)
+        Me.chkBools2.Location = New System.Drawing.Point(580, 64)
         Me.chkBools2.Name = "chkBools2"
-        Me.chkBools2.Size = New System.Drawing.Size(150, 20)
+        Me.chkBools2.Size = New System.Drawing.Size(140, 20)
         Me.chkBools2.TabIndex = 28
         Me.chkBools2.Text = "Certificates"
         '
         'chkBools3
         '
-        Me.chkBools3.Location = New System.Drawing.Point(670, 84)
+        Me.chkBools3.Location = New System.Drawing.Point(580, 84)
         Me.chkBools3.Name = "chkBools3"
-        Me.chkBools3.Size = New System.Drawing.Size(150, 20)
+        Me.chkBools3.Size = New System.Drawing.Size(140, 20)
         Me.chkBools3.TabIndex = 29
         Me.chkBools3.Text = "Results entered"
         '
         'chkBools4
         '
-        Me.chkBools4.Location = New System.Drawing.Point(670, 104)
+        Me.chkBools4.Location = New System.Drawing.Point(580, 104)
         Me.chkBools4.Name = "chkBools4"
-        Me.chkBools4.Size = New System.Drawing.Size(150, 20)
+        Me.chkBools4.Size = New System.Drawing.Size(140, 20)
         Me.chkBools4.TabIndex = 30
         Me.chkBools4.Text = "Invoiced"
         '
@@ -888,41 +889,41 @@ Partial Class frmStarCourses
         '
         Me.cmdViewstudents.Location = New System.Drawing.Point(85, 140)
         Me.cmdViewstudents.Name = "cmdViewstudents"
-        Me.cmdViewstudents.Size = New System.Drawing.Size(110, 28)
+        Me.cmdViewstudents.Size = New System.Drawing.Size(100, 28)
         Me.cmdViewstudents.TabIndex = 33
         Me.cmdViewstudents.Text = "View students"
         Me.cmdViewstudents.UseVisualStyleBackColor = True
         '
         'cmdAttach0
         '
-        Me.cmdAttach0.Location = New System.Drawing.Point(200, 140)
+        Me.cmdAttach0.Location = New System.Drawing.Point(190, 140)
         Me.cmdAttach0.Name = "cmdAttach0"
-        Me.cmdAttach0.Size = New System.Drawing.Size(110, 28)
+        Me.cmdAttach0.Size = New System.Drawing.Size(100, 28)
         Me.cmdAttach0.TabIndex = 34
         Me.cmdAttach0.Text = "Add students"
         Me.cmdAttach0.UseVisualStyleBackColor = True
         '
         'cmdFinancials
         '
-        Me.cmdFinancials.Location = New System.Drawing.Point(315, 140)
+        Me.cmdFinancials.Location = New System.Drawing.Point(295, 140)
         Me.cmdFinancials.Name = "cmdFinancials"
-        Me.cmdFinancials.Size = New System.Drawing.Size(100, 28)
+        Me.cmdFinancials.Size = New System.Drawing.Size(90, 28)
         Me.cmdFinancials.TabIndex = 35
         Me.cmdFinancials.Text = "Financials"
         Me.cmdFinancials.UseVisualStyleBackColor = True
         '
         'cmdStandards
         '
-        Me.cmdStandards.Location = New System.Drawing.Point(420, 140)
+        Me.cmdStandards.Location = New System.Drawing.Point(390, 140)
         Me.cmdStandards.Name = "cmdStandards"
-        Me.cmdStandards.Size = New System.Drawing.Size(115, 28)
+        Me.cmdStandards.Size = New System.Drawing.Size(100, 28)
         Me.cmdStandards.TabIndex = 36
         Me.cmdStandards.Text = "Add standards"
         Me.cmdStandards.UseVisualStyleBackColor = True
         '
         'lblKidcount
         '
-        Me.lblKidcount.Location = New System.Drawing.Point(550, 146)
+        Me.lblKidcount.Location = New System.Drawing.Point(580, 146)
         Me.lblKidcount.Name = "lblKidcount"
         Me.lblKidcount.Size = New System.Drawing.Size(110, 18)
         Me.lblKidcount.TabIndex = 37
@@ -1189,6 +1190,7 @@ Partial Class frmStarCourses
         Me.Panel9.Controls.Add(Me.Label29)
         Me.Panel9.Controls.Add(Me.Label28)
         Me.Panel9.Controls.Add(Me.Label39)
+        Me.Panel9.AutoScroll = True
         Me.Panel9.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Panel9.Name = "Panel9"
         Me.Panel9.TabIndex = 0
@@ -1558,6 +1560,7 @@ Partial Class frmStarCourses
         Me.Panel10.Controls.Add(Me.lblBudget)
         Me.Panel10.Controls.Add(Me.Label43)
         Me.Panel10.Controls.Add(Me.Label15)
+        Me.Panel10.AutoScroll = True
         Me.Panel10.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Panel10.Name = "Panel10"
         Me.Panel10.TabIndex = 0

@@ -862,6 +862,8 @@ Partial Public Class frmStarCourses
             MsgBox("No course selected")
             Exit Sub
         End If
+        ' The grid is laid out again, as standards or assessments may have changed.
+        display_students()
         TabControl2.SelectedIndex = 1
     End Sub
 
