@@ -260,7 +260,7 @@ Partial Class frmStarCourses
         Me.SplitContainer1.FixedPanel = System.Windows.Forms.FixedPanel.Panel1
         Me.SplitContainer1.Name = "SplitContainer1"
         Me.SplitContainer1.Size = New System.Drawing.Size(1092, 674)
-        Me.SplitContainer1.SplitterDistance = 320
+        Me.SplitContainer1.SplitterDistance = 330
         Me.SplitContainer1.TabIndex = 0
         '
         'TabControl1

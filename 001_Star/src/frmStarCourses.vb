@@ -531,10 +531,11 @@ Partial Public Class frmStarCourses
     End Sub
 
     Private Sub txtCode_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCode.LostFocus
-        If txtCode.Text = sDatain Or currid <= 0 Then Exit Sub
+        Dim sOld As String = sDatain
+        If txtCode.Text = sOld Or currid <= 0 Then Exit Sub
         If Trim(txtCode.Text) = "" Or retrieve_field("Courses", "Code", "Code", txtCode.Text) <> "" Then
             MsgBox("The code '" & txtCode.Text & "' is blank or used by another course")
-            txtCode.Text = sDatain
+            txtCode.Text = sOld
             Exit Sub
         End If
         sDetails(1) = txtCode.Text
@@ -548,7 +549,7 @@ Partial Public Class frmStarCourses
             dorlera.SQL = "Update [" & sTable & "] set [Course ID] = ? where [Course ID] = ?"
             dorlera.InitialiseCommand()
             dorlera.Command.Parameters.AddWithValue("[Course ID]", txtCode.Text)
-            dorlera.Command.Parameters.AddWithValue("[Old ID]", sDatain)
+            dorlera.Command.Parameters.AddWithValue("[Old ID]", sOld)
             dorlera.Command.ExecuteNonQuery()
             dorlera.Dispose()
         Next
@@ -558,14 +559,16 @@ Partial Public Class frmStarCourses
         update_caption()
     End Sub
 
-    ' Saves a course box that changed through save_course; a date that check_date refuses is put back.
+    ' Saves a course box that changed through save_course; a date that check_date refuses is put back
+    ' (from sOld, as focus moving under the message box sets sDatain again).
     Private Sub txtStart_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtStart.LostFocus, txtEnd.LostFocus, txtHours.LostFocus, txtHours.TextChanged, txtComment.TextChanged, txtClasses.TextChanged
         Dim tBox As TextBox = sender
+        Dim sOld As String = sDatain
         Dim i As Integer = Array.IndexOf(New TextBox() {txtStart, txtEnd, txtHours, txtComment, txtClasses}, tBox)
         If bSetting Or tBox.Text = sDatain Then Exit Sub
         If i < 2 And tBox.Text <> "" Then
             If check_date(tBox.Text) = "" Then
-                tBox.Text = sDatain
+                tBox.Text = sOld
                 Exit Sub
             End If
             tBox.Text = check_date(tBox.Text)
@@ -902,14 +905,13 @@ Partial Public Class frmStarCourses
     End Sub
 
     ' The school's students, from selbetor.csv (KAMAR or The Edge) or MUSAC's cm.mdb as the
-    ' Defaults CMPath says, go into lstHold as "ID|Family|First names|Year|Gender|Ethnicity|NSID|DOB".
+    ' Defaults CMPath (bKamar, sCMPath) says, go into lstHold as "ID|Family|First names|Year|Gender|Ethnicity|NSID|DOB".
     Private Sub load_school_students()
         Dim i As Integer
         Dim sLine As String
         Dim s() As String
-        Dim sPath As String = get_default("CMPath")
         lstHold.Items.Clear()
-        If sPath = "KAMAR" Or sPath = "The Edge" Then
+        If bKamar Then
             If Dir(sApppath & "\selbetor.csv") = "" Then
                 MsgBox("The export file 'selbetor.csv' cannot be found in the star folder.")
                 Exit Sub
@@ -923,11 +925,11 @@ Partial Public Class frmStarCourses
                 If s(0) = "S" And s.Length > 15 Then lstHold.Items.Add(s(1) & "|" & s(3) & "|" & s(4) & "|" & s(5) & "|" & s(13) & "|" & s(14) & "|" & s(2) & "|" & s(6))
             Loop
             FileClose(i)
-        ElseIf sPath <> "" And sPath <> "Neither" And sPath <> "Not using CM" Then
+        ElseIf sCMPath <> "" Then
             ' MUSAC keeps one row per student: names, NSID and DOB in Cells1, the year level in
             ' Cells0 and gender and ethnicity as Enumerated entries in Cells4.
             Dim dt As New DataTable
-            Dim cn As New System.Data.OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & sPath & "\cm.mdb;Jet OLEDB:Database Password=YOUR_MUSAC_PASSWORD")
+            Dim cn As New System.Data.OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & sCMPath & "\cm.mdb;Jet OLEDB:Database Password=YOUR_MUSAC_PASSWORD")
             Dim da As New System.Data.OleDb.OleDbDataAdapter
             da.SelectCommand = New System.Data.OleDb.OleDbCommand("SELECT [Row] FROM [Cells1] WHERE [Col] = 1", cn)
             da.Fill(dt)

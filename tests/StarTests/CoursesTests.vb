@@ -1,0 +1,151 @@
+Public Class CoursesTests
+    Implements IDisposable
+    'The courses screen's rules, through frmStarCourses' own code on a fresh year's database.
+    Private ReadOnly sFolder As String = Path.Combine(Path.GetTempPath(), "coursetest" & Guid.NewGuid.ToString("N"))
+    Private f As Star.frmStarCourses
+
+    Public Sub New()
+        Directory.CreateDirectory(sFolder)
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "starbase.sql"), Path.Combine(sFolder, "starbase.sql"))
+        Call New Star.frmStarSplash().set_globals(sFolder)
+        Star.sYear = "2030"
+        fill("Insert into [Units] ([Code],[Version],[Level],[Credits],[Title],[Domain]) values ('2418',5,2,4,'Documents','Computing')")
+        f = New Star.frmStarCourses
+        f.Show()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        f.Close()
+        Star.bKamar = False
+        Directory.Delete(sFolder, True)
+    End Sub
+
+    Private Function fill(ByVal sSql As String) As System.Data.DataTable
+        Dim dba As New Star.DORLERABase, dt As New System.Data.DataTable
+        dba.SQL = sSql
+        If sSql.StartsWith("Select") Then dba.FillDataTable(dt) Else dba.update(sSql)
+        dba.Dispose()
+        Return dt
+    End Function
+
+    Private Sub run(ByVal sHandler As String, ByVal ParamArray args() As Object)
+        f.GetType().GetMethod(sHandler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, args)
+    End Sub
+
+    ' Answers the message boxes that come up, in turn, with the buttons captioned sButtons.
+    Private Function answer(ByVal ParamArray sButtons() As String) As Timer
+        Dim i As Integer
+        Dim t As New Timer With {.Interval = 100, .Enabled = True}
+        AddHandler t.Tick, Sub()
+                               For Each frm As Form In Application.OpenForms
+                                   For Each c As Control In frm.Controls
+                                       If i < sButtons.Length AndAlso TypeOf c Is Button AndAlso c.Text.Replace("&", "") = sButtons(i) Then i += 1 : CType(c, Button).PerformClick() : Exit Sub
+                                   Next
+                               Next
+                           End Sub
+        Return t
+    End Function
+
+    ' Types into a course box as the user does: focus, text, leaving the box.
+    Private Sub enter_box(ByVal tBox As TextBox, ByVal sText As String, ByVal sLeave As String)
+        run("txtTitle_GotFocus", tBox, EventArgs.Empty)
+        tBox.Text = sText
+        run(sLeave, tBox, EventArgs.Empty)
+    End Sub
+
+    Private Sub add_course(ByVal sTitle As String)
+        f.cmdAddcourse.PerformClick()
+        enter_box(f.txtTitle, sTitle, "txtTitle_LostFocus")
+    End Sub
+
+    <Fact>
+    Public Sub A_course_added_is_saved_with_a_new_code_and_reads_back()
+        add_course("Maths Skills")
+        enter_box(f.txtStart, "3/2/2030", "txtStart_LostFocus")
+        f.chkBools4.Checked = True
+        f.optCancelled.Checked = True
+        Assert.Equal("MAT01", f.txtCode.Text)
+        Assert.Equal("03/02/2030", f.txtStart.Text)
+        f.Close()
+        f = New Star.frmStarCourses
+        f.Show()
+        Assert.Equal("Maths Skills", f.grdCourses.Cell(1, 2).Text)
+        run("show_course", 1)
+        Assert.Equal("MAT01", f.txtCode.Text)
+        Assert.Equal("03/02/2030", f.txtStart.Text)
+        Assert.Equal("31/12/2030", f.txtEnd.Text)
+        Assert.True(f.chkBools4.Checked)
+        Assert.True(f.optCancelled.Checked)
+    End Sub
+
+    <Fact>
+    Public Sub A_date_that_check_date_refuses_is_refused()
+        add_course("Maths Skills")
+        Using answer("OK")
+            enter_box(f.txtEnd, "31/02/2030", "txtStart_LostFocus")
+        End Using
+        Assert.Equal("31/12/2030", f.txtEnd.Text)
+        Assert.Equal("31/12/2030", Star.retrieve_field("Courses", "End", "Code", "MAT01"))
+    End Sub
+
+    <Fact>
+    Public Sub A_duplicate_gets_a_new_code_and_the_standards_and_a_delete_removes_the_course_and_its_rows()
+        add_course("Maths Skills")
+        f.cmdStandards.PerformClick()
+        f.grdSelStandards.Cell(1, 2).BackColor = Drawing.Color.LightSkyBlue
+        f.cmdAddStandards.PerformClick()
+        fill("Insert into [Student courses] ([Student ID],[Course ID]) values (5,'MAT01')")
+        Using answer("OK")
+            f.cmdDuplicate.PerformClick()
+        End Using
+        Assert.Equal("MAT02", f.txtCode.Text)
+        Dim dt = fill("Select [Course ID],[Code],[Location] from [Course units] order by [Course ID]")
+        Assert.Equal(2, dt.Rows.Count)
+        Assert.Equal("MAT02 2418 01", dt.Rows(1)(0) & " " & dt.Rows(1)(1) & " " & dt.Rows(1)(2))
+        run("show_course", 1)
+        Using answer("Yes")
+            f.cmdDelcourse.PerformClick()
+        End Using
+        Assert.Equal(1, fill("Select * from [Courses]").Rows.Count)
+        Assert.Equal(0, fill("Select * from [Course units] where [Course ID] = 'MAT01'").Rows.Count)
+        Assert.Equal(0, fill("Select * from [Student courses]").Rows.Count)
+        Assert.Equal("MAT02", f.grdCourses.Cell(1, 1).Text)
+    End Sub
+
+    <Fact>
+    Public Sub The_school_students_from_selbetor_csv_are_filtered_by_year_and_results_are_checked_and_saved()
+        File.WriteAllLines(Path.Combine(sFolder, "selbetor.csv"), {"H,export", "S,1001,NSN1,Smith,John,11,12/03/2014,,,,,,15,M,NZ European",
+                                                                  "S,1002,NSN2,Tane,Aroha,12,05/07/2013,,,,,,16,F,Maori"})
+        Star.bKamar = True
+        add_course("Maths Skills")
+        f.cmdStandards.PerformClick()
+        f.grdSelStandards.Cell(1, 2).BackColor = Drawing.Color.LightSkyBlue
+        f.cmdAddStandards.PerformClick()
+        f.cmdAttach0.PerformClick()
+        Assert.Equal(3, f.grdSelStudents.Rows)
+        f.chk11.Checked = True
+        Assert.Equal(2, f.grdSelStudents.Rows)
+        f.grdSelStudents.Cell(1, 2).BackColor = Drawing.Color.LightSkyBlue
+        f.cmdSelect.PerformClick()
+        Assert.Equal("Smith, John", f.grdStudents.Cell(3, 2).Text)
+        Assert.Equal("1001", Star.retrieve_field("Student courses", "Student ID", "Course ID", "MAT01"))
+        For Each sResult As String In {"q", "a", ""}
+            run("grdStudents_RowColChange", f.grdStudents, New FlexCell.Grid.RowColChangeEventArgs(3, 8))
+            f.grdStudents.Cell(3, 8).Text = sResult
+            Using answer(If(sResult = "", "Yes", "OK"))
+                run("grdStudents_LeaveCell", f.grdStudents, New FlexCell.Grid.LeaveCellEventArgs(3, 8))
+            End Using
+            If sResult <> "" Then Assert.Equal(If(sResult = "a", "A", ""), Star.retrieve_field("Results", "Result", "Code", "2418"))
+        Next
+        Assert.Equal("", f.grdStudents.Cell(3, 8).Text)
+        Assert.Equal(0, fill("Select * from [Results]").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub The_cost_lines_of_a_cost_centre_are_totalled()
+        Dim c As New Star.frmStarCosts With {.sDetails = "01/02/2030^10^Bus^^No~^5.5^Fuel^^~"}
+        c.Show()
+        c.Button2.PerformClick()
+        Assert.Equal("15.50", c.sBudget)
+    End Sub
+End Class
