@@ -80,7 +80,7 @@ Partial Public Class frmStarCourses
                         sRDetails(6) = ""
                         Dim WDAl As New DORLERABase
                         Dim s(4) As String
-                        s(0) = "Delete * [Date] from [Results] where [Student ID] = "
+                        s(0) = "Update [Results] set [Date] = Null where [Student ID] = "
                         s(1) = CStr(Val(sRDetails(1)))
                         s(2) = " and [Code] = '"
                         s(3) = Replace(sRDetails(2), "'", "''")
