@@ -666,7 +666,6 @@ Partial Public Class frmStarCourses
         display_standards()
         display_others()
         display_students()
-        update_caption()
     End Sub
 
     ' Copies sDetails() into the course's fields; the columns are those of save_course.
