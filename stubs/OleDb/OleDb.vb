@@ -204,9 +204,9 @@ Namespace Global.System.Data.OleDb
             Return rows.Count
         End Function
 
-        ' A stored value as Jet returns it for the column's type; what can't be read so is Null.
+        ' A stored value as Jet returns it for the column's type (a Yes/No is never Null); what can't be read so is Null.
         Private Function ToJet(ByVal v As Object, ByVal t As Type) As Object
-            If v Is DBNull.Value Then Return v
+            If v Is DBNull.Value Then Return If(t Is GetType(Boolean), CObj(False), v)
             Dim s As String = Convert.ToString(v, Invariant), d As DateTime
             If t Is GetType(String) Then Return s
             If t Is GetType(Boolean) Then Return s.Equals("True", StringComparison.OrdinalIgnoreCase) OrElse Conversion.Val(s) <> 0
