@@ -229,6 +229,7 @@ Partial Public Class frmStarPrints
         s5.Height = 1
         TabControl5.ItemSize = s5
         TabControl5.SelectedIndex = 0
+        rtbDoc.Top = TabControl5.Bottom
         Panel12.BackColor = Color.Black
         Call load_fonts()
         Call load_design_documents()
@@ -367,7 +368,7 @@ Partial Public Class frmStarPrints
             ' The logo loads only when the file exists under sApppath. Otherwise picLogo keeps its
             ' previous image.
             If Not Dir(sApppath & "\" & txtLogo.Text) = "" Then
-                picLogo.Load(sApppath & "\" & txtLogo.Text)
+                picLogo.Load(System.IO.Path.Combine(sApppath, txtLogo.Text))
             End If
         End If
         iLogopos = Val(grdDocs.Cell(iRow, 5).Text)
@@ -611,10 +612,9 @@ Partial Public Class frmStarPrints
         iRow = grdData.MouseRow
         If iRow > 0 Then
             rtbDoc.Focus()
-            ' SendKeys treats braces and parentheses as special, so each is wrapped in braces to
-            ' be typed literally. Code 102 types "{Spec.col(102)} " at the caret in rtbDoc, which
-            ' is why rtbDoc takes focus first.
-            SendKeys.Send("{{}Spec.col{(}" + grdData.Cell(iRow, 0).Text.ToString + "{)}{}} ")
+            ' Code 102 puts "{Spec.col(102)} " at the caret in rtbDoc (Mono's SendKeys cannot type
+            ' braces), before the contents are saved below.
+            rtbDoc.SelectedText = "{Spec.col(" + grdData.Cell(iRow, 0).Text.ToString + ")} "
             grdDocs.Cell(iDocrow, 3).Text = rtbDoc.Rtf
             Call load_docdetails()
             Dim iDORLERA As New DORLERABase
@@ -632,10 +632,9 @@ Partial Public Class frmStarPrints
         iRow = grdTables.MouseRow
         If iRow > 0 Then
             rtbDoc.Focus()
-            ' Same escaping as for data fields, so code 91 types "{Spec.table(91)} ". Table codes
-            ' 101 to 104 overlap the course data codes, and only the col or table prefix tells
-            ' them apart.
-            SendKeys.Send("{{}Spec.table{(}" + grdTables.Cell(iRow, 0).Text.ToString + "{)}{}} ")
+            ' As for data fields, code 91 puts "{Spec.table(91)} ". Table codes 101 to 104 overlap
+            ' the course data codes, and only the col or table prefix tells them apart.
+            rtbDoc.SelectedText = "{Spec.table(" + grdTables.Cell(iRow, 0).Text.ToString + ")} "
             grdDocs.Cell(iDocrow, 3).Text = rtbDoc.Rtf
             Call load_docdetails()
             Dim iDORLERA As New DORLERABase
@@ -763,7 +762,8 @@ Partial Public Class frmStarPrints
 
     ''' <summary>
     ''' Shows the document in the preview below the design tools: its orientation, logo and text,
-    ''' merged with the first course or student, with the document preview tools above.
+    ''' merged with the first course or student, with the document preview tools (TabControl5,
+    ''' moved onto the preview page) above.
     ''' </summary>
     Private Sub display_doc()
         Dim oDA As New DORLERABase
@@ -789,6 +789,7 @@ Partial Public Class frmStarPrints
         cpd1.EndDoc()
         dt.Dispose()
         oDA.Dispose()
+        TabPage18.Controls.Add(TabControl5)
         TabControl2.SelectedIndex = 1
     End Sub
 
@@ -802,6 +803,7 @@ Partial Public Class frmStarPrints
         Call start_document()
         print_document(0, False)
         cpd1.EndDoc()
+        TabPage18.Controls.Add(TabControl5)
         TabControl2.SelectedIndex = 1
     End Sub
 
@@ -933,6 +935,8 @@ Partial Public Class frmStarPrints
         bDisplayingdoc = False
         bDisplayinglogo = False
         TabControl5.SelectedIndex = 0
+        TabPage17.Controls.Add(TabControl5)
+        TabControl5.BringToFront()
         TabControl2.SelectedIndex = 0
     End Sub
 
@@ -1013,10 +1017,11 @@ Partial Public Class frmStarPrints
             End If
             txtLogo.Text = System.IO.Path.GetFileName(ofd1.FileName)
         End If
+        ofd1.Filter = ""
     End Sub
 
     Private Sub txtLogo_TextChanged(sender As Object, e As EventArgs) Handles txtLogo.TextChanged
-        If txtLogo.Text <> "" AndAlso Dir(sApppath & "\" & txtLogo.Text) <> "" Then picLogo.Load(sApppath & "\" & txtLogo.Text)
+        If txtLogo.Text <> "" AndAlso Dir(sApppath & "\" & txtLogo.Text) <> "" Then picLogo.Load(System.IO.Path.Combine(sApppath, txtLogo.Text))
         save_docfield(4, txtLogo.Text, "[Logo]")
         If bDisplayinglogo Then Call display_logo()
     End Sub
