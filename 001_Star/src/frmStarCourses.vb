@@ -80,7 +80,7 @@ Partial Public Class frmStarCourses
                         sRDetails(6) = ""
                         Dim WDAl As New DORLERABase
                         Dim s(4) As String
-                        s(0) = "Delete * [Date] from [Results] where [Student ID] = "
+                        s(0) = "Update [Results] set [Date] = Null where [Student ID] = "
                         s(1) = CStr(Val(sRDetails(1)))
                         s(2) = " and [Code] = '"
                         s(3) = Replace(sRDetails(2), "'", "''")
@@ -531,10 +531,11 @@ Partial Public Class frmStarCourses
     End Sub
 
     Private Sub txtCode_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCode.LostFocus
-        If txtCode.Text = sDatain Or currid <= 0 Then Exit Sub
+        Dim sOld As String = sDatain
+        If txtCode.Text = sOld Or currid <= 0 Then Exit Sub
         If Trim(txtCode.Text) = "" Or retrieve_field("Courses", "Code", "Code", txtCode.Text) <> "" Then
             MsgBox("The code '" & txtCode.Text & "' is blank or used by another course")
-            txtCode.Text = sDatain
+            txtCode.Text = sOld
             Exit Sub
         End If
         sDetails(1) = txtCode.Text
@@ -548,7 +549,7 @@ Partial Public Class frmStarCourses
             dorlera.SQL = "Update [" & sTable & "] set [Course ID] = ? where [Course ID] = ?"
             dorlera.InitialiseCommand()
             dorlera.Command.Parameters.AddWithValue("[Course ID]", txtCode.Text)
-            dorlera.Command.Parameters.AddWithValue("[Old ID]", sDatain)
+            dorlera.Command.Parameters.AddWithValue("[Old ID]", sOld)
             dorlera.Command.ExecuteNonQuery()
             dorlera.Dispose()
         Next
@@ -558,14 +559,16 @@ Partial Public Class frmStarCourses
         update_caption()
     End Sub
 
-    ' Saves a course box that changed through save_course; a date that check_date refuses is put back.
+    ' Saves a course box that changed through save_course; a date that check_date refuses is put back
+    ' (from sOld, as focus moving under the message box sets sDatain again).
     Private Sub txtStart_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtStart.LostFocus, txtEnd.LostFocus, txtHours.LostFocus, txtHours.TextChanged, txtComment.TextChanged, txtClasses.TextChanged
         Dim tBox As TextBox = sender
+        Dim sOld As String = sDatain
         Dim i As Integer = Array.IndexOf(New TextBox() {txtStart, txtEnd, txtHours, txtComment, txtClasses}, tBox)
         If bSetting Or tBox.Text = sDatain Then Exit Sub
         If i < 2 And tBox.Text <> "" Then
             If check_date(tBox.Text) = "" Then
-                tBox.Text = sDatain
+                tBox.Text = sOld
                 Exit Sub
             End If
             tBox.Text = check_date(tBox.Text)
@@ -663,7 +666,6 @@ Partial Public Class frmStarCourses
         display_standards()
         display_others()
         display_students()
-        update_caption()
     End Sub
 
     ' Copies sDetails() into the course's fields; the columns are those of save_course.
@@ -862,6 +864,8 @@ Partial Public Class frmStarCourses
             MsgBox("No course selected")
             Exit Sub
         End If
+        ' The grid is laid out again, as standards or assessments may have changed.
+        display_students()
         TabControl2.SelectedIndex = 1
     End Sub
 
@@ -900,14 +904,13 @@ Partial Public Class frmStarCourses
     End Sub
 
     ' The school's students, from selbetor.csv (KAMAR or The Edge) or MUSAC's cm.mdb as the
-    ' Defaults CMPath says, go into lstHold as "ID|Family|First names|Year|Gender|Ethnicity|NSID|DOB".
+    ' Defaults CMPath (bKamar, sCMPath) says, go into lstHold as "ID|Family|First names|Year|Gender|Ethnicity|NSID|DOB".
     Private Sub load_school_students()
         Dim i As Integer
         Dim sLine As String
         Dim s() As String
-        Dim sPath As String = get_default("CMPath")
         lstHold.Items.Clear()
-        If sPath = "KAMAR" Or sPath = "The Edge" Then
+        If bKamar Then
             If Dir(sApppath & "\selbetor.csv") = "" Then
                 MsgBox("The export file 'selbetor.csv' cannot be found in the star folder.")
                 Exit Sub
@@ -921,11 +924,11 @@ Partial Public Class frmStarCourses
                 If s(0) = "S" And s.Length > 15 Then lstHold.Items.Add(s(1) & "|" & s(3) & "|" & s(4) & "|" & s(5) & "|" & s(13) & "|" & s(14) & "|" & s(2) & "|" & s(6))
             Loop
             FileClose(i)
-        ElseIf sPath <> "" And sPath <> "Neither" And sPath <> "Not using CM" Then
+        ElseIf sCMPath <> "" Then
             ' MUSAC keeps one row per student: names, NSID and DOB in Cells1, the year level in
             ' Cells0 and gender and ethnicity as Enumerated entries in Cells4.
             Dim dt As New DataTable
-            Dim cn As New System.Data.OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & sPath & "\cm.mdb;Jet OLEDB:Database Password=YOUR_MUSAC_PASSWORD")
+            Dim cn As New System.Data.OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & sCMPath & "\cm.mdb;Jet OLEDB:Database Password=YOUR_MUSAC_PASSWORD")
             Dim da As New System.Data.OleDb.OleDbDataAdapter
             da.SelectCommand = New System.Data.OleDb.OleDbCommand("SELECT [Row] FROM [Cells1] WHERE [Col] = 1", cn)
             da.Fill(dt)
