@@ -438,6 +438,10 @@ Public Class frmStarMain
         Return True
     End Function
 
+    Private Sub DownloadTheLatestVersionToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DownloadTheLatestVersionToolStripMenuItem.Click
+        download(True, False)
+    End Sub
+
     Private Sub cmdSkip_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSkip.Click
         pnlVersion.Visible = False
     End Sub
