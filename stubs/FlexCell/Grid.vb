@@ -166,6 +166,7 @@ Namespace Global.FlexCell
       Controls.AddRange({tb, vs, hs})
       AddHandler vs.Scroll, Sub(s As Object, e As ScrollEventArgs) ScrollTo(e.NewValue, lft)
       AddHandler hs.Scroll, Sub(s As Object, e As ScrollEventArgs) ScrollTo(tr, e.NewValue)
+      AddHandler tb.KeyDown, Sub(s As Object, e As KeyEventArgs) If e.KeyData = Keys.Up OrElse e.KeyData = Keys.Down Then e.Handled = ProcessDialogKey(e.KeyData)
       Cols = 5 : Rows = 10
     End Sub
 
@@ -190,10 +191,13 @@ Namespace Global.FlexCell
       End If
       Return cs(col).Combo
     End Function
+    ' A row moving up into the current position is entered (RowColChange).
     Public Sub RemoveItem(row As Integer)
       EndEdit(False)
+      Dim moved = row <= cr
       rs.RemoveAt(row)
       Changed()
+      If moved AndAlso HasCur() Then RaiseEvent RowColChange(Me, New RowColChangeEventArgs(cr, cc))
     End Sub
 
     Public Property Rows As Integer
@@ -447,7 +451,7 @@ Namespace Global.FlexCell
       MyBase.OnKeyDown(e)
       If e.KeyCode = Keys.F2 Then BeginEdit(Nothing)
     End Sub
-    ' Arrows and Enter move the current cell (ending an edit); Escape drops an edit.
+    ' Arrows and Enter move the current cell (ending an edit, also at the grid's edge); Escape drops an edit.
     Protected Overrides Function ProcessDialogKey(k As Keys) As Boolean
       Dim dr = 0, dc = 0
       Select Case k
@@ -461,8 +465,8 @@ Namespace Global.FlexCell
         Case Else : Return MyBase.ProcessDialogKey(k)
       End Select
       If ed IsNot Nothing AndAlso ed IsNot tb AndAlso k <> Keys.Enter Then Return MyBase.ProcessDialogKey(k)
-      EndEdit(True)
-      MoveTo(NextVisible(False, cr, dr), NextVisible(True, cc, dc))
+      Dim r = NextVisible(False, cr, dr), c = NextVisible(True, cc, dc)
+      If r = cr AndAlso c = cc Then EndTyping() Else MoveTo(r, c)
       Return True
     End Function
     ' Mono raises Enter and Leave again when focus moves to or from the cell editor: Enter is passed on once, and
@@ -477,10 +481,14 @@ Namespace Global.FlexCell
     Private Sub LeftGrid()
       If IsDisposed OrElse Not inside OrElse ContainsFocus Then Return
       inside = False
+      EndTyping()
+      MyBase.OnLeave(EventArgs.Empty)
+    End Sub
+    ' Ends an edit that keeps the current cell, with LeaveCell for the typed cell.
+    Private Sub EndTyping()
       Dim typed = ed IsNot Nothing
       EndEdit(True)
       If typed AndAlso HasCur() Then RaiseEvent LeaveCell(Me, New LeaveCellEventArgs(cr, cc))
-      MyBase.OnLeave(EventArgs.Empty)
     End Sub
   End Class
 End Namespace
