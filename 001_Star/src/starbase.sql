@@ -2,7 +2,7 @@ CREATE TABLE [Courses] ([ID] COUNTER, [Code] TEXT(9), [Title] TEXT(50), [Type] L
 CREATE TABLE [Course units] ([ID] COUNTER, [Course ID] TEXT(9), [Code] TEXT(6), [Version] LONG, [Level] LONG, [Credits] LONG, [Title] TEXT(140), [Provider] TEXT(10), [Location] TEXT(10), [Domain] TEXT(60), [Provider name] TEXT(30), [Field11] YESNO, [Sort order] LONG);
 CREATE TABLE [Course Assessments] ([ID] COUNTER, [Course ID] TEXT(9), [Certificate] TEXT(50), [Abbreviation] TEXT(8), [Provider] TEXT(50), [Code] TEXT(10));
 CREATE TABLE [Student courses] ([ID] COUNTER, [Student ID] LONG, [Course ID] TEXT(9), [Family name] TEXT(50), [First names] TEXT(50), [Year] TEXT(10), [Gender] TEXT(10), [Ethncity] TEXT(50), [NSID] TEXT(20), [DOB] TEXT(10), [Comment] TEXT(255));
-CREATE TABLE [Results] ([ID] COUNTER, [Student ID] LONG, [Code] TEXT(10), [Version] TEXT(5), [Result] TEXT(5), [Date] TEXT(10));
+CREATE TABLE [Results] ([ID] COUNTER, [Student ID] LONG, [Code] TEXT(10), [Version] TEXT(5) DEFAULT '', [Result] TEXT(5), [Date] TEXT(10));
 CREATE TABLE [Providers] ([ID] COUNTER, [Provider] TEXT(50), [Provider code] TEXT(10), [Location] TEXT(10), [Accredited] LONG);
 CREATE TABLE [Users] ([ID] COUNTER, [Logon] TEXT(50), [Password] TEXT(10), [Rights] TEXT(20));
 CREATE TABLE [Defaults] ([Description] TEXT(50), [Value] MEMO);
