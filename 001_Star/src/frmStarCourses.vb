@@ -910,7 +910,7 @@ Partial Public Class frmStarCourses
         Dim sLine As String
         Dim s() As String
         lstHold.Items.Clear()
-        If bKamar Then
+        If bKamar Or sCMPath = "KAMAR" Or sCMPath = "The Edge" Then
             If Dir(sApppath & "\selbetor.csv") = "" Then
                 MsgBox("The export file 'selbetor.csv' cannot be found in the star folder.")
                 Exit Sub
@@ -924,7 +924,7 @@ Partial Public Class frmStarCourses
                 If s(0) = "S" And s.Length > 15 Then lstHold.Items.Add(s(1) & "|" & s(3) & "|" & s(4) & "|" & s(5) & "|" & s(13) & "|" & s(14) & "|" & s(2) & "|" & s(6))
             Loop
             FileClose(i)
-        ElseIf sCMPath <> "" Then
+        ElseIf sCMPath <> "" And sCMPath <> "Neither" And sCMPath <> "Not using CM" Then
             ' MUSAC keeps one row per student: names, NSID and DOB in Cells1, the year level in
             ' Cells0 and gender and ethnicity as Enumerated entries in Cells4.
             Dim dt As New DataTable
