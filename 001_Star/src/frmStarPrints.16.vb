@@ -171,7 +171,7 @@ Partial Public Class frmStarPrints
                             ' code. If that code equals sschoolnumber, the whole course total goes
                             ' to school expenditure; otherwise it all goes to non-school, whatever
                             ' providers the later units have.
-                            If oTable1.Rows(i3).Item(7) = sschoolnumber Then
+                            If ("" & oTable1.Rows(i3).Item(7)) = sschoolnumber Then
                                 iSchoolprovided = iSchoolprovided + 1
                                 sSchoolexpenditure = sSchoolexpenditure + sTotal
                             Else

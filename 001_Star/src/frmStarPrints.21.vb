@@ -121,6 +121,7 @@ Partial Public Class frmStarPrints
                     lstEmails.Items.RemoveAt(lstEmails.SelectedIndex)
                     lstEmails.Items.Add(TextBox5.Text)
                     TextBox5.Text = ""
+                    sClicked = ""
                 Else
                     lstEmails.Items.Add(TextBox5.Text)
                     TextBox5.Text = ""
