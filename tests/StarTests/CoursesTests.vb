@@ -32,13 +32,14 @@ Public Class CoursesTests
         f.GetType().GetMethod(sHandler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, args)
     End Sub
 
-    ' Answers the message boxes that come up, in turn, with the buttons captioned sButtons.
+    ' Answers the message boxes that come up, in turn, with the buttons captioned sButtons; "=text" types text in an input box.
     Private Function answer(ByVal ParamArray sButtons() As String) As Timer
         Dim i As Integer
         Dim t As New Timer With {.Interval = 100, .Enabled = True}
         AddHandler t.Tick, Sub()
                                For Each frm As Form In Application.OpenForms
                                    For Each c As Control In frm.Controls
+                                       If i < sButtons.Length AndAlso TypeOf c Is TextBox AndAlso sButtons(i).StartsWith("=") Then c.Text = sButtons(i).Substring(1) : i += 1
                                        If i < sButtons.Length AndAlso TypeOf c Is Button AndAlso c.Text.Replace("&", "") = sButtons(i) Then i += 1 : CType(c, Button).PerformClick() : Exit Sub
                                    Next
                                Next
@@ -56,6 +57,33 @@ Public Class CoursesTests
     Private Sub add_course(ByVal sTitle As String)
         f.cmdAddcourse.PerformClick()
         enter_box(f.txtTitle, sTitle, "txtTitle_LostFocus")
+    End Sub
+
+    ' Clicks a grid cell: the pointer goes over it, where MouseRow and MouseCol read it, and the handler runs.
+    Private Sub click(ByVal g As FlexCell.Grid, ByVal sHandler As String, ByVal iRow As Integer, ByVal iCol As Integer, Optional ByVal b As MouseButtons = MouseButtons.Left)
+        Dim x, y, i As Integer
+        For i = 0 To iCol - 1 : x += g.Column(i).Width : Next
+        For i = 0 To iRow - 1 : y += g.Row(i).Height : Next
+        Cursor.Position = g.PointToScreen(New Drawing.Point(x + 2, y + 2))
+        run(sHandler, g, New MouseEventArgs(b, 1, x + 2, y + 2, 0))
+    End Sub
+
+    ' A query's rows as "field field;" text.
+    Private Function rows(ByVal sSql As String) As String
+        Dim s As String = ""
+        For Each dr As System.Data.DataRow In fill(sSql).Rows
+            s &= String.Join(" ", dr.ItemArray) & ";"
+        Next
+        Return s
+    End Function
+
+    ' Picks standards (by row in the picker) and attaches them to the course.
+    Private Sub attach(ByVal ParamArray iRows() As Integer)
+        f.cmdStandards.PerformClick()
+        For Each i As Integer In iRows
+            f.grdSelStandards.Cell(i, 2).BackColor = Drawing.Color.LightSkyBlue
+        Next
+        f.cmdAddStandards.PerformClick()
     End Sub
 
     <Fact>
@@ -91,9 +119,7 @@ Public Class CoursesTests
     <Fact>
     Public Sub A_duplicate_gets_a_new_code_and_the_standards_and_a_delete_removes_the_course_and_its_rows()
         add_course("Maths Skills")
-        f.cmdStandards.PerformClick()
-        f.grdSelStandards.Cell(1, 2).BackColor = Drawing.Color.LightSkyBlue
-        f.cmdAddStandards.PerformClick()
+        attach(1)
         fill("Insert into [Student courses] ([Student ID],[Course ID]) values (5,'MAT01')")
         Using answer("OK")
             f.cmdDuplicate.PerformClick()
@@ -118,9 +144,7 @@ Public Class CoursesTests
                                                                   "S,1002,NSN2,Tane,Aroha,12,05/07/2013,,,,,,16,F,Maori"})
         Star.bKamar = True
         add_course("Maths Skills")
-        f.cmdStandards.PerformClick()
-        f.grdSelStandards.Cell(1, 2).BackColor = Drawing.Color.LightSkyBlue
-        f.cmdAddStandards.PerformClick()
+        attach(1)
         f.cmdAttach0.PerformClick()
         Assert.Equal(3, f.grdSelStudents.Rows)
         f.chk11.Checked = True
@@ -139,6 +163,63 @@ Public Class CoursesTests
         Next
         Assert.Equal("", f.grdStudents.Cell(3, 8).Text)
         Assert.Equal(0, fill("Select * from [Results]").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub Standards_take_the_provider_of_the_row_above_and_a_picked_provider_fills_down_the_blank_rows()
+        fill("Insert into [Units] ([Code],[Version],[Level],[Credits],[Title],[Domain]) values ('2419',3,2,3,'Spreadsheets','Computing')")
+        fill("Insert into [Units] ([Code],[Version],[Level],[Credits],[Title],[Domain]) values ('2420',4,2,3,'Databases','Computing')")
+        fill("Insert into [Providers] ([Provider],[Provider code],[Location],[Accredited]) values ('Tech College','8001','12',1)")
+        fill("Insert into [Providers] ([Provider],[Provider code],[Location],[Accredited]) values ('Uni','8002','14',1)")
+        add_course("Maths Skills")
+        attach(1, 2)
+        click(f.grdStandards, "grdStandards_MouseClick", 1, 6)
+        click(f.grdProviders, "grdProviders_MouseClick", 1, 1)
+        attach(3)
+        click(f.grdStandards, "grdStandards_MouseClick", 1, 6)
+        click(f.grdProviders, "grdProviders_MouseClick", 2, 1)
+        Assert.Equal("2418 8002 14 Uni;2419 8001 12 Tech College;2420 8001 12 Tech College;", rows("Select [Code],[Provider],[Location],[Provider name] from [Course units] order by [Code]"))
+    End Sub
+
+    <Fact>
+    Public Sub An_other_assessment_gets_an_unused_code_and_its_removal_sets_its_results_to_X()
+        fill("Insert into [Course Assessments] ([Course ID],[Certificate],[Abbreviation]) values ('ENG01','Work-based learning','WOR01')")
+        add_course("Maths Skills")
+        f.grdOthers.Cell(1, 1).Text = "Work-based learning"
+        Assert.Equal("WOR02", f.grdOthers.Cell(1, 2).Text)
+        Assert.Equal("WOR02", Star.retrieve_field("Course Assessments", "Abbreviation", "Course ID", "MAT01"))
+        fill("Insert into [Results] ([Student ID],[Code],[Result]) values (1,'WOR02','Y')")
+        fill("Insert into [Results] ([Student ID],[Code],[Result]) values (2,'WOR02','N')")
+        Using answer("Yes")
+            click(f.grdOthers, "grdOthers_MouseDown", 1, 1, MouseButtons.Right)
+        End Using
+        Assert.Equal("", f.grdOthers.Cell(1, 1).Text)
+        Assert.Equal(1, fill("Select * from [Course Assessments]").Rows.Count)
+        Assert.Equal("X;N;", rows("Select [Result] from [Results] order by [Student ID]"))
+    End Sub
+
+    <Fact>
+    Public Sub A_column_fill_replaces_only_worse_results_and_a_removed_student_takes_their_results()
+        add_course("Maths Skills")
+        attach(1)
+        Dim sResults() As String = {"N", "M", "X", ""}
+        For i As Integer = 1 To 4
+            fill("Insert into [Student courses] ([Student ID],[Course ID],[Family name],[First names]) values (" & i & ",'MAT01','Smith" & i & "','Jo')")
+            If sResults(i - 1) <> "" Then fill("Insert into [Results] ([Student ID],[Code],[Version],[Result]) values (" & i & ",'2418','5','" & sResults(i - 1) & "')")
+        Next
+        f.cmdViewstudents.PerformClick()
+        Const sSql As String = "Select [Result] from [Results] order by [Student ID]"
+        Using answer("=a", "OK", "OK", "Yes")
+            click(f.grdStudents, "grdStudents_MouseDown", 0, 8, MouseButtons.Right)
+        End Using
+        Assert.Equal("A;M;X;A;", rows(sSql))
+        Assert.Equal("A", f.grdStudents.Cell(6, 8).Text)
+        Using answer("Yes")
+            click(f.grdStudents, "grdStudents_MouseDown", 3, 2, MouseButtons.Right)
+        End Using
+        Assert.Equal("M;X;A;", rows(sSql))
+        Assert.Equal(3, fill("Select * from [Student courses]").Rows.Count)
+        Assert.Equal("Smith2, Jo", f.grdStudents.Cell(3, 2).Text)
     End Sub
 
     <Fact>
