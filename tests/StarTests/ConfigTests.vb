@@ -1,12 +1,9 @@
 Public Class ConfigTests
     'The configuration screen's rules, through frmStarConfig's own code on a fresh year's database.
-    Private ReadOnly sFolder As String = Path.Combine(Path.GetTempPath(), "configtest" & Guid.NewGuid.ToString("N"))
+    Private ReadOnly sFolder As String = start_folder("configtest")
 
     Public Sub New()
-        Directory.CreateDirectory(sFolder)
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "starbase.sql"), Path.Combine(sFolder, "starbase.sql"))
         File.WriteAllText(Path.Combine(sFolder, "star.exe"), "")
-        Call New Star.frmStarSplash().set_globals(sFolder)
     End Sub
 
     Private Function open_config() As Star.frmStarConfig

@@ -1,13 +1,10 @@
 Public Class CoursesTests
     Implements IDisposable
     'The courses screen's rules, through frmStarCourses' own code on a fresh year's database.
-    Private ReadOnly sFolder As String = Path.Combine(Path.GetTempPath(), "coursetest" & Guid.NewGuid.ToString("N"))
+    Private ReadOnly sFolder As String = start_folder("coursetest")
     Private f As Star.frmStarCourses
 
     Public Sub New()
-        Directory.CreateDirectory(sFolder)
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "starbase.sql"), Path.Combine(sFolder, "starbase.sql"))
-        Call New Star.frmStarSplash().set_globals(sFolder)
         Star.sYear = "2030"
         fill("Insert into [Units] ([Code],[Version],[Level],[Credits],[Title],[Domain]) values ('2418',5,2,4,'Documents','Computing')")
         f = New Star.frmStarCourses

@@ -2,15 +2,13 @@ Public Class MainTests
     Implements IDisposable
     'The main window's start checks, through frmStarMain_Load as the log-on shows it, against the web site
     'stand-in on this machine.
-    Private ReadOnly sFolder As String = Path.Combine(Path.GetTempPath(), "maintest" & Guid.NewGuid.ToString("N"))
+    Private ReadOnly sFolder As String = start_folder("maintest")
     Private web As Process
 
     Public Sub New()
         Dim sBin As String = AppDomain.CurrentDomain.BaseDirectory
         Directory.CreateDirectory(Path.Combine(sFolder, "site", "Downloads"))
-        File.Copy(Path.Combine(sBin, "starbase.sql"), Path.Combine(sFolder, "starbase.sql"))
         File.WriteAllText(Path.Combine(sFolder, "star.exe"), "")
-        Call New Star.frmStarSplash().set_globals(sFolder)
         web = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(sBin, "WebSite.exe") & """ 18081 """ & Path.Combine(sFolder, "site") & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         web.StandardOutput.ReadLine()
         Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:18081")

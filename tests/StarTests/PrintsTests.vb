@@ -4,15 +4,12 @@ Public Class PrintsTests
     Implements IDisposable
     'The printing screen's reports and documents through frmStarPrints' own buttons, on a year's database the
     'test makes, read from the print document stand-in's text and the files written. Message boxes answer OK.
-    Private ReadOnly sFolder As String = Path.Combine(Path.GetTempPath(), "printtest" & Guid.NewGuid.ToString("N"))
-    Private ReadOnly tAnswer As New Timer With {.Interval = 100}
+    Private ReadOnly sFolder As String = start_folder("printtest", "2030")
+    Private ReadOnly tAnswer As Timer = answer_yes()
     Private ReadOnly f As Star.frmStarPrints
 
     Public Sub New()
         Directory.CreateDirectory(Path.Combine(sFolder, "Emailed returns"))
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "starbase.sql"), Path.Combine(sFolder, "starbase.sql"))
-        File.WriteAllText(Path.Combine(sFolder, "{prefyear}.cfg"), "2030")
-        Call New Star.frmStarSplash().set_globals(sFolder)
         Star.My.MyProject.Forms.frmStarMain.lblYear.Text = "Year 2030"
         For Each s As String In {"Insert into [Courses] ([Code],[Title],[Type],[Start],[End],[Hours],[Comment],[School staff],[Staff school budget],[Details school staff]) values ('C1','Carpentry',0,#2030-02-04#,#2030-11-29#,'40','Workshop','300','500','T1^300^Relief^P1^~')",
                 "Insert into [Courses] ([Code],[Title],[Type],[Start],[End]) values ('C2','Hospitality',0,#2030-03-01#,#2030-11-29#)",
@@ -35,14 +32,6 @@ Public Class PrintsTests
             Dim dba As New Star.DORLERABase
             dba.update(s)
         Next
-        AddHandler tAnswer.Tick, Sub()
-                                     For Each frm As Form In Application.OpenForms
-                                         For Each c As Control In frm.Controls
-                                             If frm.Modal AndAlso TypeOf c Is Button AndAlso (c.Text.Replace("&", "") = "Yes" Or c.Text.Replace("&", "") = "OK") Then CType(c, Button).PerformClick() : Exit Sub
-                                         Next
-                                     Next
-                                 End Sub
-        tAnswer.Enabled = True
         f = New Star.frmStarPrints
         f.Show()
     End Sub

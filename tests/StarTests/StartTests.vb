@@ -1,15 +1,11 @@
 Public Class StartTests
     'The start's rules, through frmStarSplash as the program starts: the year's database, the default year,
     'the log-on and the first entry.
-    Private ReadOnly sFolder As String = Path.Combine(Path.GetTempPath(), "startest" & Guid.NewGuid.ToString("N"))
+    Private sFolder As String
 
     Private Function start_in(ByVal sYearfile As String) As Star.frmStarSplash
-        Directory.CreateDirectory(sFolder)
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "starbase.sql"), Path.Combine(sFolder, "starbase.sql"))
-        If sYearfile <> "" Then File.WriteAllText(Path.Combine(sFolder, "{prefyear}.cfg"), sYearfile)
-        Dim f As New Star.frmStarSplash
-        f.set_globals(sFolder)
-        Return f
+        sFolder = start_folder("startest", sYearfile)
+        Return New Star.frmStarSplash
     End Function
 
     <Fact>

@@ -2,15 +2,12 @@ Public Class UtilitiesTests
     Implements IDisposable
     'The utilities' rules through frmStarUtilities' own buttons, on a year's database and files the test makes.
     'Every message box is answered Yes (or OK).
-    Private ReadOnly sFolder As String = Path.Combine(Path.GetTempPath(), "utiltest" & Guid.NewGuid.ToString("N"))
-    Private ReadOnly tAnswer As New Timer With {.Interval = 100}
+    Private ReadOnly sFolder As String = start_folder("utiltest", "2030")
+    Private ReadOnly tAnswer As Timer = answer_yes()
     Private ReadOnly f As Star.frmStarUtilities
 
     Public Sub New()
         Directory.CreateDirectory(Path.Combine(sFolder, "backup"))
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "starbase.sql"), Path.Combine(sFolder, "starbase.sql"))
-        File.WriteAllText(Path.Combine(sFolder, "{prefyear}.cfg"), "2030")
-        Call New Star.frmStarSplash().set_globals(sFolder)
         Star.My.MyProject.Forms.frmStarMain.lblYear.Text = "Year 2030"
         Star.bKamar = True
         Star.save_default("CMPath", "KAMAR")
@@ -27,14 +24,6 @@ Public Class UtilitiesTests
             Dim dba As New Star.DORLERABase
             dba.update(s)
         Next
-        AddHandler tAnswer.Tick, Sub()
-                                     For Each frm As Form In Application.OpenForms
-                                         For Each c As Control In frm.Controls
-                                             If frm.Modal AndAlso TypeOf c Is Button AndAlso (c.Text.Replace("&", "") = "Yes" Or c.Text.Replace("&", "") = "OK") Then CType(c, Button).PerformClick() : Exit Sub
-                                         Next
-                                     Next
-                                 End Sub
-        tAnswer.Enabled = True
         f = New Star.frmStarUtilities
         f.Show()
     End Sub
