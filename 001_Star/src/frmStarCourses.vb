@@ -532,12 +532,14 @@ Partial Public Class frmStarCourses
 
     Private Sub txtCode_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCode.LostFocus
         Dim sOld As String = sDatain
-        If txtCode.Text = sOld Or currid <= 0 Then Exit Sub
+        If txtCode.Text = sOld Or currid = 0 Then Exit Sub
         If Trim(txtCode.Text) = "" Or retrieve_field("Courses", "Code", "Code", txtCode.Text) <> "" Then
             MsgBox("The code '" & txtCode.Text & "' is blank or used by another course")
             txtCode.Text = sOld
             Exit Sub
         End If
+        ' A new course (-999) is saved, with this code, once its title is entered.
+        If currid < 0 Then Exit Sub
         sDetails(1) = txtCode.Text
         Dim dorlera As New DORLERABase
         dorlera.save_course(currid, "[Code]")

@@ -114,6 +114,20 @@ Public Class CoursesTests
     End Sub
 
     <Fact>
+    Public Sub A_new_course_given_a_used_code_is_refused_and_is_saved_under_an_unused_one()
+        add_course("Maths Skills")
+        f.cmdAddcourse.PerformClick()
+        Using answer("OK")
+            enter_box(f.txtCode, "MAT01", "txtCode_LostFocus")
+        End Using
+        Assert.Equal("", f.txtCode.Text)
+        enter_box(f.txtCode, "MAT77", "txtCode_LostFocus")
+        enter_box(f.txtTitle, "Maths Extra", "txtTitle_LostFocus")
+        Assert.Equal("Maths Skills;", rows("Select [Title] from [Courses] where [Code] = 'MAT01'"))
+        Assert.Equal("Maths Extra;", rows("Select [Title] from [Courses] where [Code] = 'MAT77'"))
+    End Sub
+
+    <Fact>
     Public Sub A_duplicate_gets_a_new_code_and_the_standards_and_a_delete_removes_the_course_and_its_rows()
         add_course("Maths Skills")
         attach(1)
