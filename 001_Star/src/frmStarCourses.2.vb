@@ -166,6 +166,12 @@ Partial Public Class frmStarCourses
         dorleraL.InitialiseDataAdapter()
         dorleraL.FillDataTable(dt)
         dorleraL.Dispose()
+        ' Unless Configuration says "Show ALL versions", each standard is listed at its highest version only.
+        If get_default("Versions") <> "All" Then
+            For i = dt.Rows.Count - 2 To 0 Step -1
+                If dt.Rows(i)(0) = dt.Rows(i + 1)(0) Then dt.Rows.RemoveAt(i)
+            Next
+        End If
         With grdSelStandards
             .Range(1, 0, .Rows - 1, .Cols - 1).ClearAll()
             .Rows = dt.Rows.Count + 1

@@ -128,6 +128,25 @@ Public Class CoursesTests
     End Sub
 
     <Fact>
+    Public Sub The_standards_picker_lists_only_the_latest_version_of_each_standard_unless_all_versions_are_asked_for()
+        fill("Insert into [Units] ([Code],[Version],[Level],[Credits],[Title],[Domain]) values ('2418',6,2,4,'Documents','Computing')")
+        fill("Insert into [Units] ([Code],[Version],[Level],[Credits],[Title],[Domain]) values ('2419',1,2,3,'Spreadsheets','Computing')")
+        add_course("Maths Skills")
+        Dim listed = Function()
+                         Dim s As String = ""
+                         For i As Integer = 1 To f.grdSelStandards.Rows - 1
+                             s &= f.grdSelStandards.Cell(i, 0).Text & " " & f.grdSelStandards.Cell(i, 1).Text & ";"
+                         Next
+                         Return s
+                     End Function
+        f.cmdStandards.PerformClick()
+        Assert.Equal("2418 6;2419 1;", listed())
+        Star.save_default("Versions", "All")
+        f.cmdStandards.PerformClick()
+        Assert.Equal("2418 5;2418 6;2419 1;", listed())
+    End Sub
+
+    <Fact>
     Public Sub A_duplicate_gets_a_new_code_and_the_standards_and_a_delete_removes_the_course_and_its_rows()
         add_course("Maths Skills")
         attach(1)
