@@ -162,6 +162,9 @@ Public Class PrintsTests
         End Sub
         Public Function Pages() As Integer
             Dim e As Drawing.Printing.PrintPageEventArgs
+            ' Earlier tests' fonts and images are finalized first: libgdiplus crashed (SIGSEGV) now and then
+            ' when the finalizer thread freed them while this text was being laid out.
+            GC.Collect() : GC.WaitForPendingFinalizers()
             Using g = Drawing.Graphics.FromImage(New Drawing.Bitmap(850, 1100))
                 OnBeginPrint(New Drawing.Printing.PrintEventArgs)
                 Do
