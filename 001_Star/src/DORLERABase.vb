@@ -62,6 +62,17 @@ Public Class DORLERABase
         End Try
     End Sub
 
+    Private Function ExecuteAndRelease() As Integer
+        Try
+            Me.OpenConnection()
+            Return Me.Command.ExecuteNonQuery()
+        Finally
+            Me.CloseConnection()
+            Me.Command.Dispose()
+            Me.Command = Nothing
+        End Try
+    End Function
+
     Public Sub InitialiseCommand()
         If Me.Command Is Nothing Then
             Try
@@ -515,9 +526,7 @@ Public Class DORLERABase
                 Command.Parameters.AddWithValue("?", oValue)
             Next
         End If
-        Me.OpenConnection()
-        Dim iRowsAffected As Integer = Me.Command.ExecuteNonQuery()
-        Me.CloseConnection()
+        Dim iRowsAffected As Integer = ExecuteAndRelease()
         If bNew Then
             Dim otherconn As New DORLERABase
             Dim dt As New DataTable
@@ -688,9 +697,7 @@ Public Class DORLERABase
                 Command.Parameters.AddWithValue("?", oValue)
             Next
         End If
-        Me.OpenConnection()
-        Dim iRowsAffected As Integer = Me.Command.ExecuteNonQuery()
-        Me.CloseConnection()
+        Dim iRowsAffected As Integer = ExecuteAndRelease()
         If bNew Then
             Dim otherconn As New DORLERABase
             Dim dt As New DataTable
@@ -844,9 +851,7 @@ Public Class DORLERABase
                 Command.Parameters.AddWithValue("?", oValue)
             Next
         End If
-        Me.OpenConnection()
-        iRowsAffected = Me.Command.ExecuteNonQuery()
-        Me.CloseConnection()
+        iRowsAffected = ExecuteAndRelease()
         If bNew Then
             Dim otherconn As New DORLERABase
             Dim dt As New DataTable
@@ -952,9 +957,7 @@ Public Class DORLERABase
                 Command.Parameters.AddWithValue("?", oValue)
             Next
         End If
-        Me.OpenConnection()
-        iRowsAffected = Me.Command.ExecuteNonQuery()
-        Me.CloseConnection()
+        iRowsAffected = ExecuteAndRelease()
         If bNew Then
             Dim otherconn As New DORLERABase
             Dim dt As New DataTable
@@ -1109,9 +1112,7 @@ Public Class DORLERABase
                 Command.Parameters.AddWithValue("?", oValue)
             Next
         End If
-        Me.OpenConnection()
-        iRowsAffected = Me.Command.ExecuteNonQuery()
-        Me.CloseConnection()
+        iRowsAffected = ExecuteAndRelease()
         If bNew Then
             Dim otherconn As New DORLERABase
             Dim dt As New DataTable
@@ -1249,9 +1250,7 @@ Public Class DORLERABase
                 Command.Parameters.AddWithValue("?", oValue)
             Next
         End If
-        Me.OpenConnection()
-        iRowsAffected = Me.Command.ExecuteNonQuery()
-        Me.CloseConnection()
+        iRowsAffected = ExecuteAndRelease()
     End Sub
 
 
@@ -1306,9 +1305,7 @@ Public Class DORLERABase
                 iPos = InStr(sFields, ",")
             Loop
 
-            OpenConnection()
-            iRowsAffected = Me.Command.ExecuteNonQuery()
-            CloseConnection()
+            iRowsAffected = ExecuteAndRelease()
         End If
     End Sub
 
@@ -1400,9 +1397,7 @@ Public Class DORLERABase
                 Command.Parameters.AddWithValue("?", oValue)
             Next
         End If
-        Me.OpenConnection()
-        iRowsAffected = Me.Command.ExecuteNonQuery()
-        Me.CloseConnection()
+        iRowsAffected = ExecuteAndRelease()
         If bNew Then
             Dim otherconn As New DORLERABase
             Dim dt As New DataTable
@@ -1495,9 +1490,7 @@ Public Class DORLERABase
                 Command.Parameters.AddWithValue("?", oValue)
             Next
         End If
-        Me.OpenConnection()
-        Dim iRowsAffected As Integer = Me.Command.ExecuteNonQuery()
-        Me.CloseConnection()
+        Dim iRowsAffected As Integer = ExecuteAndRelease()
         If bNew Then
             Dim otherconn As New DORLERABase
             Dim dt As New DataTable
@@ -1528,9 +1521,7 @@ Public Class DORLERABase
         Dim iResult As Integer
         SQL = sSql
         InitialiseCommand()
-        OpenConnection()
-        iResult = Command.ExecuteNonQuery
-        CloseConnection()
+        iResult = ExecuteAndRelease()
     End Sub
 
 End Class
