@@ -285,8 +285,8 @@ Public Class Spec
                                         dta3.Dispose()
                                     Next i
                                 End If
-                                provider.Dispose()
-                                dta.Dispose()
+                                provider1.Dispose()
+                                dta2.Dispose()
                             End If
                             If lCol = 115 Then
                                 'total actual exams
@@ -418,7 +418,7 @@ Public Class Spec
                                                         Else
                                                             'passed / exemption - Exam
                                                             If lCol = 212 Or lCol = 214 Then
-                                                                o = o + provider.Rows(iPass)(5)
+                                                                o = o + provider5.Rows(i)(5)
                                                             End If
                                                             'passed / exemption - coursework
                                                             If "" & provider3.Rows(0)(0) = "E" Or
@@ -428,7 +428,7 @@ Public Class Spec
                                                                 If lCol = 211 Then
                                                                     o = o + 1
                                                                 ElseIf lCol = 213 Or lCol = 214 Then
-                                                                    m = m + provider.Rows(iPass)(5)
+                                                                    m = m + provider5.Rows(i)(5)
                                                                 End If
                                                             End If
                                                         End If
