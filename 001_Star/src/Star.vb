@@ -145,16 +145,17 @@ End Function
 Public Sub add_check(sTest As String)
     Dim dba As New DORLERABase, iOK As Integer
     dba.OpenConnection()
-    dba.SQL = "Select * from [Structests] where [Title] = '" & twinapostrophes(sTest) & "'"
+    dba.SQL = "Select Count(*) from [Structests] where [Title] = '" & twinapostrophes(sTest) & "'"
     dba.InitialiseCommand()
-    iOK = dba.Command.ExecuteNonQuery()
+    iOK = CInt(dba.Command.ExecuteScalar())
     dba.Dispose()
     If iOK = 0 Then
         Try
             dba = New DORLERABase
             dba.OpenConnection()
-            dba.SQL = "Insert Into [Structests] ([ID], [Title], [Date]) Values ('999' , '" & twinapostrophes(sTest) & "'," & Today & ")"
+            dba.SQL = "Insert Into [Structests] ([ID], [Title], [Date]) Values ('999' , '" & twinapostrophes(sTest) & "',?)"
             dba.InitialiseCommand()
+            dba.Command.Parameters.AddWithValue("?", Today)
             iOK = dba.Command.ExecuteNonQuery()
             dba.Dispose()
         Catch ex As System.Data.OleDb.OleDbException
@@ -201,12 +202,13 @@ Public Sub test_for_structests_table()
     End If
 
     Try
-        Dim cn As New System.Data.OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & dbname & ";Jet OLEDB:database Password=YOUR_DB_PASSWORD;")
+        Using cn As New System.Data.OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & dbname & ";Jet OLEDB:database Password=YOUR_DB_PASSWORD;")
         cn.Open()
         Dim sSql As String = "Alter Table [Structests] ADD COLUMN [Date] DateTime"
         Dim cm As New System.Data.OleDb.OleDbCommand(sSql, cn)
         cm.ExecuteNonQuery()
         cm.Dispose()
+        End Using
     Catch
 
     End Try
@@ -219,6 +221,7 @@ Public Sub add_UDLists()
     Dim sSQL As String, cn As System.Data.OleDb.OleDbConnection, cm As System.Data.OleDb.OleDbCommand
     Dim dba As New DORLERABase, btest As Boolean
 
+    Dim bMissing As Boolean = False
     btest = False
     Try
         dba.OpenConnection()    'if table missing this will throw an error
@@ -234,12 +237,14 @@ Public Sub add_UDLists()
     Catch                  'no table
         dba.Dispose()
         btest = True
+        bMissing = True
     End Try
 
     If btest Then
         sSQL = "CREATE TABLE UDLists"
         cn = New System.Data.OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & dbname & ";Jet OLEDB:database Password=YOUR_DB_PASSWORD;")
         cn.Open()
+        If bMissing Then
         cm = New System.Data.OleDb.OleDbCommand(sSQL, cn)
         cm.ExecuteNonQuery()
         cm.Dispose()
@@ -256,6 +261,7 @@ Public Sub add_UDLists()
         cm = New System.Data.OleDb.OleDbCommand(sSQL, cn)
         cm.ExecuteNonQuery()
         cm.Dispose()
+        End If
         sSQL = "Insert Into [UDLIsts] ([Title], [Details]) Values ('Course Sample','0LandTitle~<~~101~185|Code~<~~102~80|Students~>~Total~111~57|Units taken~>~Total~112~64|Units passed~>~Total~113~69|% passed~>~~114~80|')"
         cm = New System.Data.OleDb.OleDbCommand(sSQL, cn)
         cm.ExecuteNonQuery()
@@ -273,6 +279,7 @@ Public Sub add_Documents()
     Dim sSQL As String, cn As System.Data.OleDb.OleDbConnection, cm As System.Data.OleDb.OleDbCommand
     Dim dba As New DORLERABase, btest As Boolean
     Dim sRTF As String
+    Dim bMissing As Boolean = False
     btest = False
     Try
         dba.OpenConnection()    'if table missing this will throw an error
@@ -288,12 +295,14 @@ Public Sub add_Documents()
     Catch                  'no table
         dba.Dispose()
         btest = True
+        bMissing = True
     End Try
 
     If btest Then
         sSQL = "CREATE TABLE Documents"
         cn = New System.Data.OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & dbname & ";Jet OLEDB:database Password=YOUR_DB_PASSWORD;")
         cn.Open()
+        If bMissing Then
         cm = New System.Data.OleDb.OleDbCommand(sSQL, cn)
         cm.ExecuteNonQuery()
         cm.Dispose()
@@ -334,6 +343,7 @@ Public Sub add_Documents()
         cm = New System.Data.OleDb.OleDbCommand(sSQL, cn)
         cm.ExecuteNonQuery()
         cm.Dispose()
+        End If
         sSQL = "Insert Into [Documents] ([Title], [Type], [Logo], [Position], [Width], [Height], [Format]) Values ('Course Document','Course','sample logo.jpg','1','695','200',0)"
         cm = New System.Data.OleDb.OleDbCommand(sSQL, cn)
         cm.ExecuteNonQuery()
@@ -364,6 +374,7 @@ Public Sub add_units_table()
     Dim sSQL As String, cn As System.Data.OleDb.OleDbConnection, cm As System.Data.OleDb.OleDbCommand
     Dim dba As New DORLERABase, btest As Boolean
 
+    Dim bMissing As Boolean = False
     btest = False
     Try
         dba.OpenConnection()    'if table missing this will throw an error
@@ -379,9 +390,10 @@ Public Sub add_units_table()
     Catch                  'no table
         dba.Dispose()
         btest = True
+        bMissing = True
     End Try
 
-    If btest Then
+    If btest AndAlso bMissing Then
         Try
             sSQL = "CREATE TABLE Units"
             cn = New System.Data.OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & dbname & ";Jet OLEDB:database Password=YOUR_DB_PASSWORD;")
@@ -506,8 +518,10 @@ Public Sub save_field(ByVal sTablename As String, ByVal sTestfield As String, By
         Try
             dba = New DORLERABase
             dba.OpenConnection()
-            dba.SQL = "Delete * from [" & sTablename & "] where [" & sFieldname & "] = '" & twinapostrophes(sFieldentry) & "'"
+            dba.SQL = "Insert Into [" & sTablename & "] ([" & sTestfield & "], [" & sFieldname & "]) Values (? , ?)"
             dba.InitialiseCommand()
+            dba.Command.Parameters.AddWithValue("?", sTestvalue)
+            dba.Command.Parameters.AddWithValue("?", sFieldentry)
             iOK = dba.Command.ExecuteNonQuery()
             dba.Dispose()
         Catch ex As System.Data.OleDb.OleDbException
@@ -753,6 +767,7 @@ Public Function SplitandMerge(ByVal raw As String, ByVal lRec As Long) As String
                     iloop = InStr(iloop, sBracket, "\")
                     If iloop > 0 Then
                         iTemp = InStr(iloop, sBracket, " ")
+                        If iTemp = 0 Then iTemp = Len(sBracket)
                         sBracket = sLeft(sBracket, iloop - 1) & sRight(sBracket, Len(sBracket) - iTemp)
                     End If
                 Loop While iloop <> 0
@@ -796,7 +811,7 @@ Public Function SplitandMerge(ByVal raw As String, ByVal lRec As Long) As String
                         oTemp = baser.sOput(CInt(lToget))
                         '' to extract the info from the appropriate record and do date field and carrage returns - not sure about commas etc...
                         iTemp = InStr(oTemp, vbCr)
-                        Do While iTemp > 9
+                        Do While iTemp > 0
                             oTemp = sLeft(oTemp, iTemp - 1) & ", " & sRight(oTemp, Len(oTemp) - iTemp)
                             iTemp = InStr(oTemp, vbCr)
                         Loop
@@ -945,7 +960,7 @@ Public Function Join(ByVal s1 As String, ByVal s2 As String) As String
     Join = s1 & s2
 
 End Function
-Public Function TableToArray(ByVal Src As String, ByVal n As Integer, ByVal Arr() As String) As Long
+Public Function TableToArray(ByVal Src As String, ByRef n As Integer, ByRef Arr() As String) As Long
     'routine to extract the tables from the RTF of two documents so they can be joined
     'Src is the full RTF string, n is the table index and Arr() (carry left} is the array to be built
     Static p As Integer, s As Integer
@@ -1122,15 +1137,15 @@ Public Function eth(ByVal Ethin As String) As String
         eth = "Polynesian"
     ElseIf InStr(Ethin, "Cook") > 0 Then
         eth = "Polynesian"
-    ElseIf sLeft(Ethin, 8) = "Other" Then
+    ElseIf sLeft(Ethin, 5) = "Other" Then
         eth = "Other"
-    ElseIf sLeft(Ethin, 8) = "Middle" Then
+    ElseIf sLeft(Ethin, 6) = "Middle" Then
         eth = "Other"
-    ElseIf sLeft(Ethin, 8) = "Latin" Then
+    ElseIf sLeft(Ethin, 5) = "Latin" Then
         eth = "Other"
-    ElseIf sLeft(Ethin, 8) = "African" Then
+    ElseIf sLeft(Ethin, 7) = "African" Then
         eth = "Other"
-    ElseIf sLeft(Ethin, 8) = "Not stated" Then
+    ElseIf sLeft(Ethin, 10) = "Not stated" Then
         eth = "Other"
     End If
 End Function

@@ -66,6 +66,11 @@ Namespace Global.System.Data.OleDb
         Public Function ExecuteNonQuery() As Integer
             Return JetSql.Run(Me, Nothing)
         End Function
+        Public Function ExecuteScalar() As Object
+            Dim dt As New DataTable
+            JetSql.Run(Me, dt)
+            Return If(dt.Rows.Count > 0, dt.Rows(0)(0), Nothing)
+        End Function
         Public Sub Dispose() Implements IDisposable.Dispose
         End Sub
     End Class
