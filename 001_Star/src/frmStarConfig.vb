@@ -508,8 +508,8 @@ Partial Public Class frmStarConfig
                 End If
 
                 bSetting = False
-                bad.Dispose()
             End If
+            bad.Dispose()
         End If
     End Sub
 
@@ -585,8 +585,17 @@ Partial Public Class frmStarConfig
         pb1.Value = e.ProgressPercentage
         Dim double1 As Double = Double.Parse(e.BytesReceived.ToString())
         Dim double2 As Double = Double.Parse(e.TotalBytesToReceive.ToString())
-        Label57.Text = Format(double1 / 1000, style4) _
-                      & " 0f " & Format(double2 / 1000, style4) & " meg"
+        Label57.Text = Format(double1 / 1000000, style4) _
+                      & " 0f " & Format(double2 / 1000000, style4) & " meg"
+    End Sub
+
+    Private Sub DownloadDone(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles client.DownloadFileCompleted
+        If e.Error Is Nothing And Not e.Cancelled Then
+            pb1.Value = 100
+        Else
+            Timer2.Enabled = False
+            MsgBox("The download failed")
+        End If
     End Sub
 
     Private Sub load_utilities()
@@ -661,8 +670,8 @@ Partial Public Class frmStarConfig
             Dim client As New System.Net.WebClient
             Dim awebfile As String = client.DownloadString("http://www.selbetorsoftware.example/Downloads/starversion.txt")
 
-            iCurrent = (100 * Val(My.Application.Info.Version.Major) _
-                        + 10 * Val(My.Application.Info.Version.Minor)) _
+            iCurrent = (1000000 * Val(My.Application.Info.Version.Major) _
+                        + 1000 * Val(My.Application.Info.Version.Minor)) _
                         + Val(My.Application.Info.Version.Build)
             stemp = awebfile & "."
 
@@ -672,12 +681,12 @@ Partial Public Class frmStarConfig
                 sStandards = Trim(sRight(awebfile, Len(awebfile) - ipos))
                 sStar = sStar & "."
                 ipos = InStr(sStar, ".")
-                newversion = 100 * Val(sLeft(sStar, ipos - 1))
+                newversion = 1000000 * Val(sLeft(sStar, ipos - 1))
                 sStar = sRight(sStar, Len(sStar) - ipos)
                 ipos = InStr(sStar, ".")
                 If ipos > 0 Then
 
-                    newversion = newversion + 10 * Val(sLeft(sStar, ipos - 1))
+                    newversion = newversion + 1000 * Val(sLeft(sStar, ipos - 1))
                     sStar = sRight(sStar, Len(sStar) - ipos)
                     ipos = InStr(sStar, ".")
                     If ipos > 0 Then
@@ -700,7 +709,9 @@ Partial Public Class frmStarConfig
                 bDoupdate = True
             End If
         Catch ex As Exception
-
+            MsgBox("Unable to check for new versions at this time." & vbCr & ex.Message)
+            pnlVersion.Visible = False
+            Exit Sub
         End Try
 
         If sStandards <> "" Then
