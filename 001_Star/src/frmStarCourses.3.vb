@@ -15,6 +15,7 @@ Partial Public Class frmStarCourses
         bSetting = True
         txtCode.Text = snewcode
         cmdViewstudents.Text = "View students"
+        txtCosts0.Text = "" : txtDetails0.Text = ""
         txtCosts1.Text = "" : txtDetails1.Text = ""
         txtCosts2.Text = "" : txtDetails2.Text = ""
         txtCosts3.Text = "" : txtDetails3.Text = ""
@@ -22,6 +23,7 @@ Partial Public Class frmStarCourses
         txtCosts5.Text = "" : txtDetails5.Text = ""
         txtCosts6.Text = "" : txtDetails6.Text = ""
         txtCosts7.Text = "" : txtDetails7.Text = ""
+        txtCosts8.Text = "" : txtDetails8.Text = ""
         chkBools0.Checked = False
         chkBools1.Checked = False
         chkBools2.Checked = False
@@ -477,7 +479,7 @@ Partial Public Class frmStarCourses
             If istart = 3 Then
                 ' The two fixed columns are 2.0 and 0.4 wide, so every page starts at 2.4 before
                 ' any data column is added.
-                j1 = 4 : sHorz0 = shead0 : ftotal = 2.4
+                j1 = 4 : j2 = j1 : sHorz0 = shead0 : ftotal = 2.4
             Else
                 sHorz0 = shead0 : ftotal = 2.4
                 ' Setting j2 here means istart moves on by at least one column each pass, even
