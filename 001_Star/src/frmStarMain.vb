@@ -57,6 +57,9 @@ Public Class frmStarMain
                 End If
                 lblKamar.Visible = False
             Catch
+                MsgBox("Please note that the path to MUSAC  " & sCMPath & "  cannot be found.")
+                sCMPath = ""
+                lblKamar.Visible = False
             End Try
         End If
         lblYear.Text = "Year " & sDefault_year
@@ -133,7 +136,7 @@ Public Class frmStarMain
             Try
                 Dim request As New Net.WebClient
                 Dim sourceCode As String = request.DownloadString("http://www.coursemanager.example/Downloads/starversion.txt")
-                iStarversion = 100 * Val(My.Application.Info.Version.Major) + 10 * Val(My.Application.Info.Version.Minor) _
+                iStarversion = 1000000 * Val(My.Application.Info.Version.Major) + 1000 * Val(My.Application.Info.Version.Minor) _
                             + Val(My.Application.Info.Version.Build)
                 sAvcreds = sourceCode & "."
                 iScancode = InStr(sourceCode, " ")
@@ -144,11 +147,11 @@ Public Class frmStarMain
                     'get all values and join together
                     sNewversion = sNewversion & "."
                     iScancode = InStr(sNewversion, ".")
-                    iScand = 100 * Val(sLeft(sNewversion, iScancode - 1))
+                    iScand = 1000000 * Val(sLeft(sNewversion, iScancode - 1))
                     sNewversion = sRight(sNewversion, Len(sNewversion) - iScancode)
                     iScancode = InStr(sNewversion, ".")
                     If iScancode > 0 Then
-                        iScand = iScand + 10 * Val(sLeft(sNewversion, iScancode - 1))
+                        iScand = iScand + 1000 * Val(sLeft(sNewversion, iScancode - 1))
                         sNewversion = sRight(sNewversion, Len(sNewversion) - iScancode)
                         iScancode = InStr(sNewversion, ".")
                         If iScancode > 0 Then
@@ -205,7 +208,7 @@ Public Class frmStarMain
         If Dir(sApppath & "\standards.txt", vbNormal) <> "" Then
             iScand = FreeFile()
             FileOpen(iScand, sApppath & "\standards.txt", OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
-            sinstallerversion = LineInput(iScand)
+            If Not EOF(iScand) Then sinstallerversion = LineInput(iScand)
             FileClose(iScand)
         End If
         If sinstallerversion <> "" Then
@@ -336,7 +339,7 @@ Public Class frmStarMain
     End Sub
     Private Sub cmdConfiguration_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdConfiguration.Click
         'check if allowed access
-        If check_rights(5) Or bFirst_entry Then
+        If bFirst_entry OrElse check_rights(5) Then
             clear_buttons()
             unload_others()
             cmdConfiguration.Image = picStars.Image
@@ -471,7 +474,18 @@ Public Class frmStarMain
         pb1.Value = e.ProgressPercentage
         Dim br As Double = System.Double.Parse(e.BytesReceived.ToString())
         Dim tot As Double = System.Double.Parse(e.TotalBytesToReceive.ToString())
-        Label2.Text = Format(br / 1000, style4) & " 0f " & Format(tot / 1000, style4) & " meg"
+        Label2.Text = Format(br / 1000000, style4) & " 0f " & Format(tot / 1000000, style4) & " meg"
+    End Sub
+
+    Private Sub DownloadDone(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles client.DownloadFileCompleted
+        If e.Error Is Nothing And Not e.Cancelled Then
+            pb1.Value = 100
+        Else
+            Timer2.Enabled = False
+            cmdDownload.Enabled = True
+            cmdSkip.Enabled = True
+            MsgBox("The download failed")
+        End If
     End Sub
 
 
