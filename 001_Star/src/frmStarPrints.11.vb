@@ -14,7 +14,7 @@ Partial Public Class frmStarPrints
         bSetting = True
 
         sUser_courses4 = get_default("User_geneth_analysis")
-        If sUser_courses3 = "" Then sUser_courses3 = "1000                     "
+        If sUser_courses4 = "" Then sUser_courses4 = "1000                     "
 
         ' The first character of the saved value picks the analysis type from 1 to 3. Any other
         ' character, or an empty saved value, falls back to optAnal1.
