@@ -34,9 +34,9 @@ Partial Public Class frmStarPrints
                     Student = "" & dttable.Rows(idx)(1)
                     Title = "" & dttable.Rows(idx)(2)
                 Else
-                    If Student = "" & dttable.Rows(idx)(1) And Title = "" & dttable.Rows(idx)(2) And Id <> "" & dttable.Rows(idx)(2) Then
+                    If Student = "" & dttable.Rows(idx)(1) And Title = "" & dttable.Rows(idx)(2) And Id <> "" & dttable.Rows(idx)(0) Then
                         'update
-                        Dim sSQL As String = "Update [Results] Set [Version] = '99' where [Id] = " + Id.ToString
+                        Dim sSQL As String = "Update [Results] Set [Version] = '99' where [Id] = " + ("" & dttable.Rows(idx)(0))
                         Dim DORLERAAssessment2 As New DORLERABase
                         DORLERAAssessment2.update(sSQL)
                         DORLERAAssessment2.Dispose()
