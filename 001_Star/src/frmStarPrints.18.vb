@@ -54,6 +54,7 @@ Partial Public Class frmStarPrints
             FileOpen(iFileD, sApppath & "\selbetor.csv", OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
 
             Dim bFirstVersion As Boolean
+            Dim bWarned As Boolean
             Do Until EOF(iFileD)
 
                 sLine = LineInput(iFileD)
@@ -67,8 +68,8 @@ Partial Public Class frmStarPrints
                 sDummy = sLeft(sLine & "  ", 2)
 
                 ' Only lines starting with one of these prefixes are parsed. This test runs on
-                ' every line, so each line that fails it raises its own message and is not
-                ' counted.
+                ' every line; a line that fails it is not counted, and only the first non-blank
+                ' such line raises a message.
                 If sDummy = "ï»" Or sDummy = "H," Or sDummy = "S," Or sDummy = "R," Or sDummy = "M," Or sDummy = "F," Then
 
                     bFirstVersion = True
@@ -81,7 +82,12 @@ Partial Public Class frmStarPrints
 
                 If bFirstVersion = False Then
 
-                    MsgBox("You seem to have a very old version of the export file from Kamar or PCSchool" + vbCr + "Please contact Selbetor Software for assistance.")
+                    If Not bWarned And Trim(Replace(sLine, sComma, "")) <> "" Then
+
+                        bWarned = True
+                        MsgBox("You seem to have a very old version of the export file from Kamar or PCSchool" + vbCr + "Please contact Selbetor Software for assistance.")
+
+                    End If
 
                 Else
 
