@@ -23,7 +23,7 @@ Partial Public Class frmStarPrints
         Dim y As DORLERABase
         Dim sCodeValues As String, sRowVal As String, sCourseline As String
         Dim sSearchString As String, sSearchResults As String
-        Dim sPercentage As Single
+        Dim sPercentage As String
 
         sCodeValues = "<3.0|^3.0|^1.0|^1.0|^1.0|" 'Outcome|Course|Total Students|Number of Passes|Percentage|
         'Start printing
@@ -530,11 +530,11 @@ Partial Public Class frmStarPrints
                 sfd1.FileName = "*.pdf"
         End Select
 
-        sfd1.ShowDialog()
+        If sfd1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then sfd1.FileName = ""
         ' No export happens when the name is empty or still the "*.pdf" placeholder.
         If sfd1.FileName <> "" And sfd1.FileName <> "*.pdf" Then
-            ' This looks for a dot anywhere in the full path, not only in the file name.
-            If InStr(sfd1.FileName, ".") = 0 Then sfd1.FileName = sfd1.FileName & ".pdf"
+            ' This looks for an extension on the file name only, not on the folders in the path.
+            If System.IO.Path.GetExtension(sfd1.FileName) = "" Then sfd1.FileName = sfd1.FileName & ".pdf"
             Me.Cursor = Cursors.WaitCursor
             cpd1.ExportToPDF(sfd1.FileName, True)
             MsgBox("Document " & sfd1.FileName & " saved")
