@@ -46,22 +46,24 @@ Partial Public Class frmStarPrints
                 sfd1.FileName = "*.pdf"
         End Select
 
-        sfd1.ShowDialog()
+        Dim dlgResult As DialogResult = sfd1.ShowDialog()
 
-        ' Exports only when a real name was chosen. A name still equal to "*.pdf" counts as
-        ' cancelled.
-        If sfd1.FileName <> "" And sfd1.FileName <> "*.pdf" Then
-            ' Adds ".pdf" only when the name contains no dot at all.
-            If InStr(sfd1.FileName, ".") = 0 Then
+        ' Exports only when the dialog was accepted with a real name. A name still equal to "*.pdf"
+        ' counts as cancelled.
+        If dlgResult = DialogResult.OK And sfd1.FileName <> "" And sfd1.FileName <> "*.pdf" Then
+            ' Adds ".pdf" only when the file name has no extension.
+            If System.IO.Path.GetExtension(sfd1.FileName) = "" Then
                 sfd1.FileName = sfd1.FileName & ".pdf"
             End If
             Me.Cursor = Cursors.WaitCursor
             cpd1.ExportToPDF(sfd1.FileName, True, False)
         End If
 
-        ' The label shows whatever name the dialog now holds, and the send step attaches the path
+        ' The label shows the exported name only, and the send step attaches the path
         ' in this label.
-        lblEmailDoc.Text = sfd1.FileName
+        If dlgResult = DialogResult.OK And sfd1.FileName <> "" And sfd1.FileName <> "*.pdf" Then
+            lblEmailDoc.Text = sfd1.FileName
+        End If
         lstEmails.Items.Clear()
         show_emails()
 
@@ -152,9 +154,11 @@ Partial Public Class frmStarPrints
     Private Sub lstEmails_DoubleClick(sender As Object, e As EventArgs) Handles lstEmails.DoubleClick
         ' Puts TextBox5_KeyDown into edit mode. It removes whichever item is still selected when
         ' Enter is pressed.
-        sClicked = lstEmails.Items(lstEmails.SelectedIndex)
-        TextBox5.Text = lstEmails.Items(lstEmails.SelectedIndex)
-        TextBox5.Focus()
+        If lstEmails.SelectedIndex > -1 Then
+            sClicked = lstEmails.Items(lstEmails.SelectedIndex)
+            TextBox5.Text = lstEmails.Items(lstEmails.SelectedIndex)
+            TextBox5.Focus()
+        End If
     End Sub
 
     Private Sub lstEmails_MouseDown(sender As Object, e As MouseEventArgs) Handles lstEmails.MouseDown
@@ -697,13 +701,15 @@ Partial Public Class frmStarPrints
 
             load_udlists()
 
-            ' After the reload, the record number is found again by title. With duplicate titles
-            ' the last match in title order wins.
-            For i = 0 To grdUDLists.Rows - 1
-                If grdUDLists.Cell(i, 1).Text = txtListtitle.Text Then
-                    lUDListrec = Val(grdUDLists.Cell(i, 0).Text)
-                End If
-            Next i
+            ' After an insert and the reload, the record number is found again by title: the new
+            ' list has the highest ID of that title. An update keeps its record number.
+            If lUDListrec = 0 Then
+                For i = 0 To grdUDLists.Rows - 1
+                    If grdUDLists.Cell(i, 1).Text = txtListtitle.Text And Val(grdUDLists.Cell(i, 0).Text) > lUDListrec Then
+                        lUDListrec = Val(grdUDLists.Cell(i, 0).Text)
+                    End If
+                Next i
+            End If
         End If
     End Sub
 
