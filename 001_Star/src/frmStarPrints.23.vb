@@ -506,10 +506,10 @@ Partial Public Class frmStarPrints
                                 ' The two spaces make sure sLeft always gets two characters, even
                                 ' from an empty line.
                                 sField = sLeft(sCMPointer + "  ", 2)
-                                ' A line matches when the text of objrow(8) appears anywhere in
-                                ' it, not only in the ID field. Reading goes on after a match, so
-                                ' the last matching "S" line supplies the value.
-                                If InStr(sCMPointer, "" & objrow(8)) > 0 Then
+                                ' A line matches when the text of objrow(8) is a whole
+                                ' comma-separated field of it, not only the ID field. Reading goes
+                                ' on after a match, so the last matching "S" line supplies the value.
+                                If "" & objrow(8) <> "" AndAlso InStr("," & sCMPointer, "," & objrow(8) & ",") > 0 Then
                                     ' These two-character prefixes are the accepted record types.
                                     ' Any other prefix on a matching line ends the search.
                                     If sField = "ï»" Or sField = "H," Or sField = "S," Or sField = "R," Or sField = "M," Or sField = "F," Then
@@ -522,6 +522,7 @@ Partial Public Class frmStarPrints
                                         "Please contact Selbetor Software for assistance.")
                                         ' The value found from earlier matching lines, or "", is
                                         ' returned as it is.
+                                        FileClose(iJn)
                                         Return objKidR
                                     ElseIf sLeft(sCMPointer, 1) = "S" Then
                                         ' Field 219 takes the 19th comma-separated field and 220
