@@ -109,9 +109,9 @@ Partial Public Class frmStarPrints
         lDocstyleA8R = New C1DocStyle(cpd)
         lDocstyleA8R.Font = sfont10
         lDocstyleA26R = New C1DocStyle(cpd)
-        lDocstyleA26R.Font = sfont11
+        lDocstyleA26R.Font = sfont12
         lDocstyleA26B = New C1DocStyle(cpd)
-        lDocstyleA26B.Font = sfont12
+        lDocstyleA26B.Font = sfont11
 
         'set up font information
         sFontnameF = ("Times New Roman")
