@@ -111,15 +111,16 @@ Partial Public Class frmStarPrints
             'less verbose
         ElseIf optInclude5.Checked Then
             sfd1.FileName = "Star results " & sYear & ".txt"
-            sfd1.ShowDialog()
+            If sfd1.ShowDialog() <> DialogResult.OK Then
+                Exit Sub
+            End If
             ' Output stops here when the chosen name is empty or only "*.txt".
             If sfd1.FileName = "" Or sfd1.FileName = "*.txt" Then
                 Exit Sub
             End If
 
-            ' Any dot in the full path counts, including one in a folder name, so ".txt" is added
-            ' only when the whole path has none.
-            If InStr(sfd1.FileName, ".") = 0 Then
+            ' ".txt" is added only when the file name has no extension.
+            If System.IO.Path.GetExtension(sfd1.FileName) = "" Then
                 sfd1.FileName = sfd1.FileName & ".txt"
             End If
 
@@ -341,7 +342,7 @@ Partial Public Class frmStarPrints
                                             Print(ires, "      Standard : " & trd2.Rows(ik).Item(0) & "  Version : " & trd2.Rows(ik).Item(1) & "  Level : " & trd2.Rows(ik).Item(2) & "    Result : not yet entered" & vbNewLine)
                                         End If
                                     End If
-                                    If aresdate <> "X" Then
+                                    If aresdate <> "X" And optInclude6.Checked Then
 
                                         'need these source fields in the order of the destination results table columns
                                         atitle = "" & trd2.Rows(ik).Item(5)
