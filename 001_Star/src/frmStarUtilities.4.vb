@@ -236,7 +236,7 @@ nextrecord:
         VersionDate = Format(CDate(version), "dd/MM/yyyy")
         Dim sDate = sRight(version, 4) & Mid(version, 4, 2) & sLeft(version, 2)
         Dim mydate = get_default("Units date")
-        If mydate = "" Then Exit Function
+        If mydate = "" Then Return True
         If Val(sDate) > Val(mydate) Then
             MsgBox("There is a new version")
             Return True
