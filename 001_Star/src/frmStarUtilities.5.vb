@@ -116,12 +116,18 @@ Partial Public Class frmStarUtilities
         Dim g As Short
         lblCopying.Visible = True
         Me.Cursor = Cursors.WaitCursor
-        ' FileCopy overwrites the backup file. If it throws, the lines below do not run, so the
-        ' wait cursor and copying label stay on.
-        FileCopy(dbname, sDest & "\" & sFilename)
-        Me.Cursor = Cursors.Arrow
-        lblCopying.Visible = False
-        g = MsgBox("File copied")
+        ' FileCopy overwrites the backup file. If it throws, the error is shown and the wait
+        ' cursor and copying label are cleared.
+        Try
+            FileCopy(dbname, sDest & "\" & sFilename)
+            Me.Cursor = Cursors.Arrow
+            lblCopying.Visible = False
+            g = MsgBox("File copied")
+        Catch ex As Exception
+            Me.Cursor = Cursors.Arrow
+            lblCopying.Visible = False
+            g = MsgBox(ex.Message)
+        End Try
         update_labels()
     End Sub
 
@@ -134,10 +140,16 @@ Partial Public Class frmStarUtilities
         If g = MsgBoxResult.Yes Then
             lblCopying.Visible = True
             Me.Cursor = Cursors.WaitCursor
-            FileCopy(sDest & "\" & sFilename, dbname)
-            Me.Cursor = Cursors.Arrow
-            lblCopying.Visible = False
-            MsgBox("File copied")
+            Try
+                FileCopy(sDest & "\" & sFilename, dbname)
+                Me.Cursor = Cursors.Arrow
+                lblCopying.Visible = False
+                MsgBox("File copied")
+            Catch ex As Exception
+                Me.Cursor = Cursors.Arrow
+                lblCopying.Visible = False
+                MsgBox(ex.Message)
+            End Try
             update_labels()
         End If
     End Sub
