@@ -41,13 +41,18 @@ Public Class frmStarupdater
     End Sub
     Private Sub get_version()
         Dim objClient As New Net.WebClient
-        Dim page As String = objClient.DownloadString("http://updates.example/Downloads/starversion.txt")
-        Dim s13 As Integer
-        s13 = InStr(page, " ")
-        Label1.Text = "Star " & sLeft(page, s13 - 1) & " is being downloaded for installation"
-        Label1.Visible = True
-        Label1.Refresh()
-        objClient.Dispose()
+        Try
+            Dim page As String = objClient.DownloadString("http://updates.example/Downloads/starversion.txt")
+            Dim s13 As Integer
+            s13 = InStr(page, " ")
+            Label1.Text = "Star " & sLeft(page, s13 - 1) & " is being downloaded for installation"
+            Label1.Visible = True
+            Label1.Refresh()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            objClient.Dispose()
+        End Try
     End Sub
     Private Sub download()
         Dim uriSource As Uri
@@ -83,7 +88,7 @@ Public Class frmStarupdater
             Timer3.Enabled = False
             proc.StartInfo.FileName = sPath
             proc.Start()
-            proc.WaitForExit(32768)
+            proc.WaitForExit()
             bOK = True
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -125,8 +130,22 @@ Public Class frmStarupdater
         Dim total As Double
         received = Double.Parse(e.BytesReceived.ToString)
         total = Double.Parse(e.TotalBytesToReceive.ToString)
-        Label4.Text = Format(received / 1000, style4) & " 0f " & Format((total / 1000), style4) & " meg"
+        Label4.Text = Format(received / 1000000, style4) & " 0f " & Format((total / 1000000), style4) & " meg"
 
+    End Sub
+
+    Private Sub DownloadDone(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles client1.DownloadFileCompleted
+        If e.Cancelled OrElse e.Error IsNot Nothing Then
+            Timer4.Enabled = False
+            Me.Cursor = Cursors.Default
+            If e.Error IsNot Nothing Then
+                MsgBox(e.Error.Message)
+            Else
+                MsgBox("The download was cancelled.")
+            End If
+        Else
+            pb1.Value = 100
+        End If
     End Sub
     Public Function sRight(ByVal sTemp As String, ByVal iLen As Integer) As String
         ' Returns the rightmost iLen characters from the passed sTemp
