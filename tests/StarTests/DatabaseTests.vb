@@ -40,6 +40,7 @@ Public Class DatabaseTests
         Assert.Equal(695, dt.Rows(0)(6))
         Assert.Equal(7, fill("Select * from [Units]").Columns.Count)
         Assert.Equal("Category", fill("Select * from [Courses]").Columns(49).ColumnName)
+        Assert.Equal(4, fill("Select * from [Structests] where [ID] = 999").Rows.Count)
     End Sub
 
     <Fact>

@@ -107,10 +107,13 @@ Public Class PrintsTests
         Assert.Contains("Level 2 credits attempted : 7", t)
         Assert.Contains("Level 2 credits gained : 4", t)
         Assert.Contains("Level 1 credits gained : 3", t)
+        Assert.DoesNotContain("12345,2,Make joints", t)
     End Sub
 
     <Fact>
     Public Sub The_funding_report_previews_writes_the_returns_csv_and_removes_duplicate_results()
+        Dim dba As New Star.DORLERABase
+        dba.update("Insert into [Results] ([Student ID],[Code],[Version],[Result]) values (1003,'167','7','A')")
         f.CmdFRF.PerformClick()
         f.cmdGenerateFRF.PerformClick()
         Dim sLines() As String = File.ReadAllLines(Directory.GetFiles(Path.Combine(sFolder, "Emailed returns"))(0))
@@ -189,6 +192,10 @@ Public Class PrintsTests
         Assert.Contains("Course  Carpentry", Star.sRTFs(1))
         Assert.Contains("Spec.table(101)", Star.sRTFs)
         Assert.Contains("Smith", Star.SplitandMerge("{\rtf1\ansi\deff0 Dear \{Spec.col(201)\}\par}", 1001))
+        Assert.Contains("gained  7 credits", Star.SplitandMerge("{\rtf1\ansi\deff0 gained \{Spec.col(213)\} credits\par}", 1001))
+        Dim sJoined As String = Star.Join("{\rtf1{\fonttbl{\f0\fnil Arial;}}\f0 A}", "{\rtf1{\fonttbl{\f0\fnil Courier;}}\f0 B}")
+        Assert.Contains("Arial", sJoined)
+        Assert.Contains("Courier", sJoined)
     End Sub
 
     <Fact>
