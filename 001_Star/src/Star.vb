@@ -147,7 +147,7 @@ Public Sub add_check(sTest As String)
     dba.OpenConnection()
     dba.SQL = "Select Count(*) from [Structests] where [Title] = '" & twinapostrophes(sTest) & "'"
     dba.InitialiseCommand()
-    iOK = CInt(dba.Command.ExecuteScalar())
+    iOK = dba.Command.ExecuteScalar()
     dba.Dispose()
     If iOK = 0 Then
         Try
@@ -393,7 +393,7 @@ Public Sub add_units_table()
         bMissing = True
     End Try
 
-    If btest AndAlso bMissing Then
+    If bMissing Then
         Try
             sSQL = "CREATE TABLE Units"
             cn = New System.Data.OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & dbname & ";Jet OLEDB:database Password=YOUR_DB_PASSWORD;")

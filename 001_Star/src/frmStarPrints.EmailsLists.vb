@@ -57,11 +57,8 @@ Partial Public Class frmStarPrints
             End If
             Me.Cursor = Cursors.WaitCursor
             cpd1.ExportToPDF(sfd1.FileName, True, False)
-        End If
-
-        ' The label shows the exported name only, and the send step attaches the path
-        ' in this label.
-        If dlgResult = DialogResult.OK And sfd1.FileName <> "" And sfd1.FileName <> "*.pdf" Then
+            ' The label shows the exported name only, and the send step attaches the path
+            ' in this label.
             lblEmailDoc.Text = sfd1.FileName
         End If
         lstEmails.Items.Clear()
