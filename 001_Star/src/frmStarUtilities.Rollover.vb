@@ -377,7 +377,7 @@ Partial Public Class frmStarUtilities
                 Mid(s1stdow, 7, 4) = Val(sRight(frmStarMain.lblYear.Text, 4)) + 1
                 iLastx = Weekday(CDate(s1stdow), FirstDayOfWeek.Sunday)
                 iShift = iLastx - iFirx
-                If iLastx < iFirx Then
+                If iLastx > iFirx Then
                     If iShift <= 3 Then
                         sResult = DateAdd("d", -iShift, CDate(s1stdow))
                     Else
@@ -387,7 +387,7 @@ Partial Public Class frmStarUtilities
                     If iShift >= -3 Then
                         sResult = DateAdd("d", -iShift, CDate(s1stdow))
                     Else
-                        sResult = DateAdd("d", -(7 - iShift), CDate(s1stdow))
+                        sResult = DateAdd("d", -(7 + iShift), CDate(s1stdow))
 
                     End If
 

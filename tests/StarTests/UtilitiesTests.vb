@@ -12,7 +12,7 @@ Public Class UtilitiesTests
         Star.bKamar = True
         Star.save_default("CMPath", "KAMAR")
         For Each s As String In {"Insert into [Courses] ([Code],[Title],[Type],[Start],[End],[Budget]) values ('C1','Carpentry',0,#2030-02-04#,#2030-11-29#,'500')",
-                "Insert into [Courses] ([Code],[Title],[Type]) values ('C2','Hospitality',0)",
+                "Insert into [Courses] ([Code],[Title],[Type],[Start]) values ('C2','Hospitality',0,#2030-02-09#)",
                 "Insert into [Course units] ([Course ID],[Code],[Version],[Title],[Domain]) values ('C1','12345',2,'Make joints','Carpentry')",
                 "Insert into [Course units] ([Course ID],[Code],[Version],[Title],[Domain]) values ('C2','90001',1,'Solve equations','Algebra')",
                 "Insert into [Units] ([Code],[Version],[Domain]) values ('12345',5,'Carpentry')",
@@ -62,6 +62,7 @@ Public Class UtilitiesTests
             Dim r = fill("Select [Start],[End],[Budget] from [Courses] where [Code] = 'C1'", "2031").Rows(0)
             Assert.Equal(New Date(2031, 2, 3), r(0))
             Assert.Equal(New Date(2031, 11, 28), r(1))
+            Assert.Equal(New Date(2031, 2, 8), fill("Select [Start] from [Courses] where [Code] = 'C2'", "2031").Rows(0)(0))
             Assert.Equal("0", r(2))
             Assert.Equal(5, fill("Select [Version] from [Course units] where [Code] = '12345'", "2031").Rows(0)(0))
         End If
