@@ -765,7 +765,7 @@ Partial Public Class frmStarPrints
         For iH = 1 To 18
             sBCol2 = sBCol2 & grdHold2.Cell(4, iH).Text & "|"
         Next iH
-        sOutLinep = "2|Number of unit standards achieved,"
+        sOutLinep = "2|Number of unit standards achieved," & sBCol2
         PrintLine(iK, sOutLinep)
 
         rendertable(cpd1, sBCol3, sBCol2, 8, False, Drawing.Color.White, 0, "")
@@ -774,7 +774,7 @@ Partial Public Class frmStarPrints
         For iH = 1 To 18
             sBCol2 = sBCol2 & grdHold2.Cell(5, iH).Text & "|"
         Next iH
-        sOutLinep = "3|Success rate for students pursuing unit standards,"
+        sOutLinep = "3|Success rate for students pursuing unit standards," & sBCol2
         PrintLine(iK, sOutLinep)
         rendertable(cpd1, sBCol3, sBCol2, 8, False, Drawing.Color.White, 0, "")
         '
@@ -793,7 +793,7 @@ Partial Public Class frmStarPrints
         For iH = 1 To 18
             sBCol2 = sBCol2 & grdHold2.Cell(7, iH).Text & "|"
         Next iH
-        sOutLinep = "5|Number of Part B outcomes achieved,"
+        sOutLinep = "5|Number of Part B outcomes achieved," & sBCol2
         PrintLine(iK, sOutLinep)
         rendertable(cpd1, sBCol3, sBCol2, 8, False, Drawing.Color.White, 0, "")
 
@@ -802,7 +802,7 @@ Partial Public Class frmStarPrints
         For iH = 1 To 18
             sBCol2 = sBCol2 & grdHold2.Cell(8, iH).Text & "|"
         Next iH
-        sOutLinep = "6|Success rate for students pursuing Part B outcomes,"
+        sOutLinep = "6|Success rate for students pursuing Part B outcomes," & sBCol2
         PrintLine(iK, sOutLinep)
         rendertable(cpd1, sBCol3, sBCol2, 8, False, Drawing.Color.White, 0, "")
         '
@@ -822,7 +822,7 @@ Partial Public Class frmStarPrints
         For iH = 1 To 18
             sBCol2 = sBCol2 & grdHold2.Cell(10, iH).Text & "|"
         Next iH
-        sOutLinep = "8|Total number of outcomes / assessments achieved,"
+        sOutLinep = "8|Total number of outcomes / assessments achieved," & sBCol2
         PrintLine(iK, sOutLinep)
         rendertable(cpd1, sBCol3, sBCol2, 8, False, Drawing.Color.White, 0, "")
 
@@ -830,7 +830,7 @@ Partial Public Class frmStarPrints
         For iH = 1 To 18
             sBCol2 = sBCol2 & grdHold2.Cell(11, iH).Text & "|"
         Next iH
-        sOutLinep = "9|Overall success rate,"
+        sOutLinep = "9|Overall success rate," & sBCol2
         PrintLine(iK, sOutLinep)
         rendertable(cpd1, sBCol3, sBCol2, 8, False, Drawing.Color.White, 0, "")
 
@@ -1242,7 +1242,7 @@ Partial Public Class frmStarPrints
                     sTotal = cTotalsC(13)
                 Case 7
                     sHeading = "Capital costs"
-                    sBCol2 = "Select [Title], [Capital], [Details capital] from [Courses] where '' & val([Capital]) <> 0 order by [Title], [Code]" 'number sorts out the annoying characters!!
+                    sBCol2 = "Select [Title], [Capital], [Details capital] from [Courses] where val('' & [Capital]) <> 0 order by [Title], [Code]" 'number sorts out the annoying characters!!
                     sTotal = cTotalsC(14)
 
                 Case 8

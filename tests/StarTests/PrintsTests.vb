@@ -120,6 +120,7 @@ Public Class PrintsTests
         Assert.Contains("Course,Domain,Students,Standards,Achieved,Credits,Length,Provider,Prov. Code", sLines)
         Assert.Contains("Part C : Financial Record", sLines)
         Assert.Contains("Staffing provided by the school (2) (Details attached),$300.00", sLines)
+        Assert.Contains("2|Number of unit standards achieved,2|Number of unit standards achieved||1|1|1||1||1|1|||||||1|2|3|", sLines)
         Assert.Equal(1, fill("Select * from [Results] where [Student ID] = 1003").Rows.Count)
         Assert.Contains("SECONDARY TERTIARY ALIGNMENT RESOURCE (STAR)", f.cpd1.Text)
     End Sub
