@@ -63,14 +63,15 @@ Partial Public Class frmStarPrints
                 If tc > 0 Then
                     iRetval = MsgBox("Remove this column?", vbYesNo)
                     If iRetval = vbYes Then
-                        ' Rows 1 to 4 shift left over the removed column. Row 0 is left alone, so
-                        ' it still numbers columns 1, 2, 3 after the shrink. C is reused here as a
-                        ' row index.
+                        ' Rows 1 to 4 and the widths shift left over the removed column. Row 0 is
+                        ' left alone, so it still numbers columns 1, 2, 3 after the shrink. C is
+                        ' reused here as a row index.
                         If tc < grdList.Cols - 1 Then
                             For I = tc + 1 To grdList.Cols - 1
                                 For C = 1 To 4
                                     grdList.Cell(C, I - 1).Text = grdList.Cell(C, I).Text
                                 Next C
+                                grdList.Column(I - 1).Width = grdList.Column(I).Width
                             Next I
                         End If
                         grdList.Cols = grdList.Cols - 1
@@ -147,11 +148,13 @@ Partial Public Class frmStarPrints
                     If C > 0 Then
                         If C < .Cols - 1 Then
                             ' Unlike removal from grdFields, all of rows 0 to 5 shift, so the
-                            ' numbers in row 0 move with their columns. Column 0 is never removed.
+                            ' numbers in row 0 move with their columns. The widths shift too.
+                            ' Column 0 is never removed.
                             For I = C To .Cols - 2
                                 For R = 0 To 5
                                     .Cell(R, I).Text = .Cell(R, I + 1).Text
                                 Next R
+                                .Column(I).Width = .Column(I + 1).Width
                             Next I
                         End If
                         .Cols = .Cols - 1
@@ -336,9 +339,8 @@ Partial Public Class frmStarPrints
     Private Sub grdDocs_Click(Sender As Object, e As EventArgs) Handles grdDocs.Click
         Dim iRow As Integer
         iRow = grdDocs.MouseRow
-        ' iDocrow is set before the check, so a click on the hidden header row also changes it.
-        iDocrow = iRow
         If iRow <= 0 Then Exit Sub
+        iDocrow = iRow
         Call load_the_document(iRow)
     End Sub
 

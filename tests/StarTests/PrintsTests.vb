@@ -158,6 +158,21 @@ Public Class PrintsTests
         f.chk13.Checked = False
         run("generate_UDList", 1)
         Assert.Equal({"Family name,Year,Courses", "Brown,11,1", "Smith,12,2"}, File.ReadAllLines(Path.Combine(sFolder, "kids.csv")))
+        ' A click on a listed field removes its column: the later columns keep their own widths.
+        f.grdList.Column(2).Width = 90
+        f.grdList.Column(3).Width = 150
+        mouse_over(f.grdFields, Enumerable.Range(1, 30).First(Function(i) f.grdFields.Cell(i, 0).Text = "203"), 1)
+        run("grdFields_Click", f.grdFields, EventArgs.Empty)
+        Assert.Equal({"Courses", "150"}, {f.grdList.Cell(1, 2).Text, f.grdList.Column(2).Width.ToString})
+        ' and so does a right click on a column
+        mouse_over(f.grdList, 1, 1)
+        run("grdList_MouseDown", f.grdList, New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0))
+        Assert.Equal({"Courses", "150"}, {f.grdList.Cell(1, 1).Text, f.grdList.Column(1).Width.ToString})
+    End Sub
+
+    Private Sub mouse_over(ByVal g As FlexCell.Grid, ByVal iRow As Integer, ByVal iCol As Integer)
+        Dim rc As Drawing.Rectangle = g.GetType.GetMethod("CellRect", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {iRow, iCol})
+        Cursor.Position = g.PointToScreen(New Drawing.Point(rc.X + rc.Width \ 2, rc.Y + rc.Height \ 2))
     End Sub
 
     Private Class PagedPrint : Inherits Star.textprint
@@ -226,6 +241,14 @@ Public Class PrintsTests
         Assert.Contains("[image", f.cpd1.Pages(1))
         Assert.Contains("Jane", f.cpd1.Pages(1))
         Assert.Contains("12345 | 2 | 2 | 4 | Make joints | A", f.cpd1.Pages(1))
+        ' A click below the listed documents leaves the loaded one to take the new title.
+        f.cmdDocuments.PerformClick()
+        run("load_the_document", 1)
+        Cursor.Position = f.grdDocs.PointToScreen(New Drawing.Point(-5, -5))
+        run("grdDocs_Click", f.grdDocs, EventArgs.Empty)
+        f.txtTitle.Text = "Letter home"
+        run("txtTitle_LostFocus", f.txtTitle, EventArgs.Empty)
+        Assert.Equal(1, fill("Select * from [Documents] where [Title] = 'Letter home'").Rows.Count)
     End Sub
 
     <Fact>
