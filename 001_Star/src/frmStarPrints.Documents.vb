@@ -281,6 +281,11 @@ Partial Public Class frmStarPrints
     Private Sub load_design_documents()
 
         Call setup_grdDocs()
+        ' The rows are rebuilt in title order, so no document stays open in the editor.
+        iDocrow = 0
+        lDocrec = 0
+        txtTitle.Text = ""
+        rtbDoc.Clear()
         lstDocs.Items.Clear()
         Dim iDatatable As DataTable
         Dim I As Integer
@@ -708,6 +713,7 @@ Partial Public Class frmStarPrints
             .Cell(.Rows - 1, 8).Text = "0"
         End With
         optLogoleft.Checked = True
+        optDocPortrait.Checked = True
         bLoading = False
         Call save_new_doc()
         txtTitle.Focus()
@@ -718,6 +724,7 @@ Partial Public Class frmStarPrints
         Dim iDORLERA As New DORLERABase
         Call iDORLERA.save_document(lDocrec, "")
         iDORLERA.Dispose()
+        grdDocs.Cell(iDocrow, 0).Text = lDocrec.ToString
     End Sub
 
     Private Sub rtbDoc_Leave(sender As Object, e As EventArgs) Handles rtbDoc.Leave

@@ -68,7 +68,10 @@ Partial Public Class frmStarPrints
         iNonschoolprovided = 0
         '
         iNounits = 0
+        iFaults = 0
         sNetstudents = "|"
+        ReDim ReturnsB(28, 400)
+        grdHold2.Range(0, 0, grdHold2.Rows - 1, grdHold2.Cols - 1).ClearAll()
         grpFaults2.Visible = False
         grpProgress.Visible = True
         ' picDot steps down 24 per completed stage, starting in the column at Left 10. From Table

@@ -120,9 +120,15 @@ Public Class PrintsTests
         Assert.Contains("Course,Domain,Students,Standards,Achieved,Credits,Length,Provider,Prov. Code", sLines)
         Assert.Contains("Part C : Financial Record", sLines)
         Assert.Contains("Staffing provided by the school (2) (Details attached),$300.00", sLines)
-        Assert.Contains("2|Number of unit standards achieved,2|Number of unit standards achieved||1|1|1||1||1|1|||||||1|2|3|", sLines)
         Assert.Equal(1, fill("Select * from [Results] where [Student ID] = 1003").Rows.Count)
         Assert.Contains("SECONDARY TERTIARY ALIGNMENT RESOURCE (STAR)", f.cpd1.Text)
+        ' A second run gives the same figures, fault count and Part B lines.
+        Dim sFaults As String = f.Label25.Text
+        f.cmdGenerateFRF.PerformClick()
+        sLines = File.ReadAllLines(Directory.GetFiles(Path.Combine(sFolder, "Emailed returns"))(0))
+        Assert.Contains("2|Number of unit standards achieved,2|Number of unit standards achieved||1|1|1||1||1|1|||||||1|2|3|", sLines)
+        Assert.Contains("Carpentry,2,First aid,1,40,St John,9999,", sLines)
+        Assert.Equal(sFaults, f.Label25.Text)
     End Sub
 
     <Fact>
@@ -219,10 +225,15 @@ Public Class PrintsTests
         Dim bmp As New Drawing.Bitmap(60, 20)
         bmp.Save(Path.Combine(sFolder, "logo.png"), Drawing.Imaging.ImageFormat.Png)
         f.cmdDocuments.PerformClick()
+        f.optDocLandscape.Checked = True
         f.cmdNewdoc.PerformClick()
+        Assert.True(f.optDocPortrait.Checked)
         f.optStudent.PerformClick()
         f.txtTitle.Text = "Letter"
         run("txtTitle_LostFocus", f.txtTitle, EventArgs.Empty)
+        ' The new document picked again in the list keeps its record.
+        mouse_over(f.grdDocs, f.grdDocs.Rows - 1, 1)
+        run("grdDocs_Click", f.grdDocs, EventArgs.Empty)
         f.rtbDoc.Text = "Dear {Spec.col(202)} {Spec.col(201)} " & vbLf & "{Spec.table(201)} "
         run("rtbDoc_Leave", f.rtbDoc, EventArgs.Empty)
         f.txtLogo.Text = "logo.png"
@@ -243,12 +254,24 @@ Public Class PrintsTests
         Assert.Contains("12345 | 2 | 2 | 4 | Make joints | A", f.cpd1.Pages(1))
         ' A click below the listed documents leaves the loaded one to take the new title.
         f.cmdDocuments.PerformClick()
-        run("load_the_document", 1)
+        mouse_over(f.grdDocs, 2, 1)
+        run("grdDocs_Click", f.grdDocs, EventArgs.Empty)
         Cursor.Position = f.grdDocs.PointToScreen(New Drawing.Point(-5, -5))
         run("grdDocs_Click", f.grdDocs, EventArgs.Empty)
         f.txtTitle.Text = "Letter home"
         run("txtTitle_LostFocus", f.txtTitle, EventArgs.Empty)
         Assert.Equal(1, fill("Select * from [Documents] where [Title] = 'Letter home'").Rows.Count)
+        ' Back on the documents after a new one, typing writes into none of them.
+        f.cmdNewdoc.PerformClick()
+        f.txtTitle.Text = "Apple"
+        run("txtTitle_LostFocus", f.txtTitle, EventArgs.Empty)
+        f.cmdDocuments.PerformClick()
+        f.rtbDoc.Text = "Apple text"
+        run("rtbDoc_Leave", f.rtbDoc, EventArgs.Empty)
+        mouse_over(f.grdDocs, 4, 1)
+        run("grdDocs_Click", f.grdDocs, EventArgs.Empty)
+        run("rtbDoc_Leave", f.rtbDoc, EventArgs.Empty)
+        Assert.Equal(0, fill("Select * from [Documents] where [Contents] like '*Apple text*'").Rows.Count)
     End Sub
 
     <Fact>
