@@ -221,7 +221,7 @@ Partial Public Class frmStarUtilities
             Dim oDA15 As New DORLERABase
             oDA15.update(s)
             oDA15.Dispose()
-        Else
+        ElseIf chkUpdatestandards.Checked Then
             ' 2.4.0.4 roll over standards
             update_standards()
         End If
@@ -364,7 +364,7 @@ Partial Public Class frmStarUtilities
             ' 1 March of that year before the weekday step.
             If sLeft(s1stdow, 5) = "29/02" Then
                 ' special case if date is 29th of feb
-                iTemp = Val(CStr(Val(frmStarMain.lblYear.Text) + 1))
+                iTemp = Val(CStr(Val(sRight(frmStarMain.lblYear.Text, 4)) + 1))
                 If iTemp / 4 <> iTemp \ 4 Then
                     s1stdow = "01/03/" & iTemp
                 End If

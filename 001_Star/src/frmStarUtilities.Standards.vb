@@ -74,7 +74,7 @@ Partial Public Class frmStarUtilities
                 grpDone.Visible = True
             End If
         Else
-            Button5.Enabled = True
+            Button5.Enabled = (Dir(sApppath & "\standards.txt") <> "")
             grpDone.Visible = False
         End If
 
@@ -140,7 +140,7 @@ Partial Public Class frmStarUtilities
                 If sCodeAll <> "" Then
 
                     If InStr(UCase$(sExclusions), "|" & UCase$(sCodeAll) & "|") = 0 Or sLevel >= "4" _
-                    Or sLeft(LCase$(sSitename), 6) <> "evbetec" Or chkIgnore.Checked = True Then ' one site has a problem with capitalisation of A
+                    Or sLeft(LCase$(sSitename), 6) = "evbetec" Or chkIgnore.Checked = True Then ' one site has a problem with capitalisation of A
                         n = n + 1
                         sSQL = "INSERT INTO [Units] ([Code],[Version],[Level],[Credits],[Title],[Domain]) VALUES (?,?,?,?,?,?)"
                         myCommand = New OleDbCommand(sSQL, con)

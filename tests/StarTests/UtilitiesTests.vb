@@ -12,7 +12,7 @@ Public Class UtilitiesTests
         Star.bKamar = True
         Star.save_default("CMPath", "KAMAR")
         For Each s As String In {"Insert into [Courses] ([Code],[Title],[Type],[Start],[End],[Budget]) values ('C1','Carpentry',0,#2030-02-04#,#2030-11-29#,'500')",
-                "Insert into [Courses] ([Code],[Title],[Type],[Start]) values ('C2','Hospitality',0,#2030-02-09#)",
+                "Insert into [Courses] ([Code],[Title],[Type],[Start],[End]) values ('C2','Hospitality',0,#2030-02-09#,#2028-02-29#)",
                 "Insert into [Course units] ([Course ID],[Code],[Version],[Title],[Domain]) values ('C1','12345',2,'Make joints','Carpentry')",
                 "Insert into [Course units] ([Course ID],[Code],[Version],[Title],[Domain]) values ('C2','90001',1,'Solve equations','Algebra')",
                 "Insert into [Units] ([Code],[Version],[Domain]) values ('12345',5,'Carpentry')",
@@ -62,15 +62,25 @@ Public Class UtilitiesTests
             Dim r = fill("Select [Start],[End],[Budget] from [Courses] where [Code] = 'C1'", "2031").Rows(0)
             Assert.Equal(New Date(2031, 2, 3), r(0))
             Assert.Equal(New Date(2031, 11, 28), r(1))
-            Assert.Equal(New Date(2031, 2, 8), fill("Select [Start] from [Courses] where [Code] = 'C2'", "2031").Rows(0)(0))
+            Assert.Equal({New Date(2031, 2, 8), New Date(2031, 3, 1)}, fill("Select [Start],[End] from [Courses] where [Code] = 'C2'", "2031").Rows(0).ItemArray)
             Assert.Equal("0", r(2))
             Assert.Equal(5, fill("Select [Version] from [Course units] where [Code] = '12345'", "2031").Rows(0)(0))
         End If
     End Sub
 
     <Fact>
+    Public Sub Unticked_the_rollover_keeps_the_standards_versions()
+        f.cmdEOY.PerformClick()
+        f.chkUpdatestandards.Checked = False
+        f.cmdRollover.PerformClick()
+        Assert.Equal(2, fill("Select [Version] from [Course units] where [Code] = '12345'", "2031").Rows(0)(0))
+    End Sub
+
+    <Fact>
     Public Sub Standards_are_imported_from_standards_txt_leaving_out_achievement_standards_unless_asked()
-        File.WriteAllText(Path.Combine(sFolder, "standards.txt"), "header" & vbCrLf & "12345*6*Joints*Make joints*2*4*a*b*c*d*e*Carpentry*" & vbCrLf & "90001*2*Equations*Solve equations*1*4*a*b*c*d*e*Algebra*" & vbCrLf)
+        f.cmdNZQA.PerformClick()
+        Assert.False(f.Button5.Enabled)
+        File.WriteAllText(Path.Combine(sFolder, "standards.txt"), "header" & vbCrLf & "12345*6*Joints*Make joints*2*4*a*b*c*d*e*Carpentry*" & vbCrLf & "90001*2*Equations*Solve equations*1*4*a*b*c*d*e*Algebra*" & vbCrLf & "2000*1*Wars*Write on wars*2*4*a*b*c*d*e*History*" & vbCrLf)
         Star.save_default("Exclusions", "0")
         f.cmdNZQA.PerformClick()
         f.Button5.PerformClick()
@@ -80,7 +90,7 @@ Public Class UtilitiesTests
         Assert.Equal(Format(FileDateTime(Path.Combine(sFolder, "standards.txt")), "yyyyMMdd"), Star.get_default("Units date"))
         f.chkIgnore.Checked = True
         f.Button5.PerformClick()
-        Assert.Equal(2, fill("Select * from [Units]").Rows.Count)
+        Assert.Equal(3, fill("Select * from [Units]").Rows.Count)
         Assert.Equal("1", Star.get_default("Exclusions"))
     End Sub
 
