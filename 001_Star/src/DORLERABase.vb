@@ -1495,7 +1495,7 @@ Public Class DORLERABase
             Dim otherconn As New DORLERABase
             Dim dt As New DataTable
             otherconn.OpenConnection()
-            otherconn.SQL = "Select [ID] from [Course Assessments] where [Course ID] = '" & twinapostrophes(sODetails(1)) & "' and [Certificate] = '" & twinapostrophes(sODetails(2)) & "'"
+            otherconn.SQL = "Select [ID] from [Course Assessments] where [Course ID] = '" & twinapostrophes(sODetails(1)) & "' and [Certificate] = '" & twinapostrophes(sODetails(2)) & "' order by [ID] DESC"
             otherconn.InitialiseCommand()
             otherconn.InitialiseDataAdapter()
             otherconn.FillDataTable(dt)

@@ -548,6 +548,7 @@ Partial Public Class frmStarCourses
                 grdOthers.Cell(iRow, iCol).Text = Trim(sLeft(grdOthers.Cell(iRow, iCol).Text & Space(8), 8))
                 bSave = True
                 save_other(iORowknown)
+                grdOthers.Cell(iRow, 0).Text = sODetails(0)
             End If
         End If
         bEnter = False

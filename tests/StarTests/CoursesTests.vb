@@ -229,6 +229,17 @@ Public Class CoursesTests
     End Sub
 
     <Fact>
+    Public Sub Each_other_assessment_row_saves_to_its_own_record_when_named_twice_or_coded_first()
+        add_course("Maths Skills")
+        f.grdOthers.Cell(1, 1).Text = "First aid"
+        f.grdOthers.Cell(2, 1).Text = "First aid"
+        f.grdOthers.Cell(2, 2).Text = "FAX"
+        f.grdOthers.Cell(3, 2).Text = "CPR1"
+        f.grdOthers.Cell(3, 1).Text = "CPR"
+        Assert.Equal("First aid FIR01;First aid FAX;CPR CPR1;", rows("Select [Certificate],[Abbreviation] from [Course Assessments] order by [ID]"))
+    End Sub
+
+    <Fact>
     Public Sub A_column_fill_replaces_only_worse_results_and_a_removed_student_takes_their_results()
         add_course("Maths Skills")
         attach(1)
