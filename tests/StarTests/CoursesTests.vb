@@ -58,11 +58,8 @@ Public Class CoursesTests
 
     ' Clicks a grid cell: the pointer goes over it, where MouseRow and MouseCol read it, and the handler runs.
     Private Sub click(ByVal g As FlexCell.Grid, ByVal sHandler As String, ByVal iRow As Integer, ByVal iCol As Integer, Optional ByVal b As MouseButtons = MouseButtons.Left)
-        Dim x, y, i As Integer
-        For i = 0 To iCol - 1 : x += g.Column(i).Width : Next
-        For i = 0 To iRow - 1 : y += g.Row(i).Height : Next
-        Cursor.Position = g.PointToScreen(New Drawing.Point(x + 2, y + 2))
-        run(sHandler, g, New MouseEventArgs(b, 1, x + 2, y + 2, 0))
+        Dim p As Drawing.Point = point_at(g, iRow, iCol)
+        run(sHandler, g, New MouseEventArgs(b, 1, p.X, p.Y, 0))
     End Sub
 
     ' A query's rows as "field field;" text.

@@ -10,6 +10,15 @@ Module Fresh
         Return sFolder
     End Function
 
+    'Puts the pointer over a grid cell, where MouseRow and MouseCol read it; returns the point in the grid.
+    Function point_at(ByVal g As FlexCell.Grid, ByVal iRow As Integer, ByVal iCol As Integer) As Drawing.Point
+        Dim x, y, i As Integer
+        For i = 0 To iCol - 1 : x += g.Column(i).Width : Next
+        For i = 0 To iRow - 1 : y += g.Row(i).Height : Next
+        Cursor.Position = g.PointToScreen(New Drawing.Point(x + 2, y + 2))
+        Return New Drawing.Point(x + 2, y + 2)
+    End Function
+
     'Answers every modal message box Yes (or OK).
     Function answer_yes() As Timer
         Dim t As New Timer With {.Interval = 100, .Enabled = True}

@@ -167,18 +167,13 @@ Public Class PrintsTests
         ' A click on a listed field removes its column: the later columns keep their own widths.
         f.grdList.Column(2).Width = 90
         f.grdList.Column(3).Width = 150
-        mouse_over(f.grdFields, Enumerable.Range(1, 30).First(Function(i) f.grdFields.Cell(i, 0).Text = "203"), 1)
+        point_at(f.grdFields, Enumerable.Range(1, 30).First(Function(i) f.grdFields.Cell(i, 0).Text = "203"), 1)
         run("grdFields_Click", f.grdFields, EventArgs.Empty)
         Assert.Equal({"Courses", "150"}, {f.grdList.Cell(1, 2).Text, f.grdList.Column(2).Width.ToString})
         ' and so does a right click on a column
-        mouse_over(f.grdList, 1, 1)
+        point_at(f.grdList, 1, 1)
         run("grdList_MouseDown", f.grdList, New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0))
         Assert.Equal({"Courses", "150"}, {f.grdList.Cell(1, 1).Text, f.grdList.Column(1).Width.ToString})
-    End Sub
-
-    Private Sub mouse_over(ByVal g As FlexCell.Grid, ByVal iRow As Integer, ByVal iCol As Integer)
-        Dim rc As Drawing.Rectangle = g.GetType.GetMethod("CellRect", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {iRow, iCol})
-        Cursor.Position = g.PointToScreen(New Drawing.Point(rc.X + rc.Width \ 2, rc.Y + rc.Height \ 2))
     End Sub
 
     Private Class PagedPrint : Inherits Star.textprint
@@ -232,7 +227,7 @@ Public Class PrintsTests
         f.txtTitle.Text = "Letter"
         run("txtTitle_LostFocus", f.txtTitle, EventArgs.Empty)
         ' The new document picked again in the list keeps its record.
-        mouse_over(f.grdDocs, f.grdDocs.Rows - 1, 1)
+        point_at(f.grdDocs, f.grdDocs.Rows - 1, 1)
         run("grdDocs_Click", f.grdDocs, EventArgs.Empty)
         f.rtbDoc.Text = "Dear {Spec.col(202)} {Spec.col(201)} " & vbLf & "{Spec.table(201)} "
         run("rtbDoc_Leave", f.rtbDoc, EventArgs.Empty)
@@ -254,7 +249,7 @@ Public Class PrintsTests
         Assert.Contains("12345 | 2 | 2 | 4 | Make joints | A", f.cpd1.Pages(1))
         ' A click below the listed documents leaves the loaded one to take the new title.
         f.cmdDocuments.PerformClick()
-        mouse_over(f.grdDocs, 2, 1)
+        point_at(f.grdDocs, 2, 1)
         run("grdDocs_Click", f.grdDocs, EventArgs.Empty)
         Cursor.Position = f.grdDocs.PointToScreen(New Drawing.Point(-5, -5))
         run("grdDocs_Click", f.grdDocs, EventArgs.Empty)
@@ -268,7 +263,7 @@ Public Class PrintsTests
         f.cmdDocuments.PerformClick()
         f.rtbDoc.Text = "Apple text"
         run("rtbDoc_Leave", f.rtbDoc, EventArgs.Empty)
-        mouse_over(f.grdDocs, 4, 1)
+        point_at(f.grdDocs, 4, 1)
         run("grdDocs_Click", f.grdDocs, EventArgs.Empty)
         run("rtbDoc_Leave", f.rtbDoc, EventArgs.Empty)
         Assert.Equal(0, fill("Select * from [Documents] where [Contents] like '*Apple text*'").Rows.Count)
